@@ -1,0 +1,212 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class s2_ttest1
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.txtmean = New System.Windows.Forms.TextBox
+        Me.lblmean = New System.Windows.Forms.Label
+        Me.txttitle = New System.Windows.Forms.TextBox
+        Me.lbltitle = New System.Windows.Forms.Label
+        Me.cbxpopslt = New System.Windows.Forms.ComboBox
+        Me.lblpopslt = New System.Windows.Forms.Label
+        Me.lstxvar = New System.Windows.Forms.ListView
+        Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader
+        Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader
+        Me.ColumnHeader3 = New System.Windows.Forms.ColumnHeader
+        Me.ColumnHeader6 = New System.Windows.Forms.ColumnHeader
+        Me.btnrun = New System.Windows.Forms.Button
+        Me.lblxvar = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.btnaboutme = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        '
+        'txtmean
+        '
+        Me.txtmean.Location = New System.Drawing.Point(12, 304)
+        Me.txtmean.Name = "txtmean"
+        Me.txtmean.Size = New System.Drawing.Size(227, 20)
+        Me.txtmean.TabIndex = 221
+        Me.txtmean.Text = "0"
+        '
+        'lblmean
+        '
+        Me.lblmean.AutoSize = True
+        Me.lblmean.Location = New System.Drawing.Point(12, 288)
+        Me.lblmean.Name = "lblmean"
+        Me.lblmean.Size = New System.Drawing.Size(93, 13)
+        Me.lblmean.TabIndex = 228
+        Me.lblmean.Text = "Compare to mean:"
+        '
+        'txttitle
+        '
+        Me.txttitle.BackColor = System.Drawing.SystemColors.Control
+        Me.txttitle.Location = New System.Drawing.Point(12, 54)
+        Me.txttitle.Margin = New System.Windows.Forms.Padding(2)
+        Me.txttitle.Name = "txttitle"
+        Me.txttitle.Size = New System.Drawing.Size(345, 20)
+        Me.txttitle.TabIndex = 216
+        Me.txttitle.Text = "One sample t-test"
+        '
+        'lbltitle
+        '
+        Me.lbltitle.AutoSize = True
+        Me.lbltitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbltitle.Location = New System.Drawing.Point(12, 39)
+        Me.lbltitle.Name = "lbltitle"
+        Me.lbltitle.Size = New System.Drawing.Size(83, 13)
+        Me.lbltitle.TabIndex = 227
+        Me.lbltitle.Text = "Enter table title: "
+        '
+        'cbxpopslt
+        '
+        Me.cbxpopslt.BackColor = System.Drawing.SystemColors.Control
+        Me.cbxpopslt.FormattingEnabled = True
+        Me.cbxpopslt.Location = New System.Drawing.Point(12, 100)
+        Me.cbxpopslt.Margin = New System.Windows.Forms.Padding(2)
+        Me.cbxpopslt.Name = "cbxpopslt"
+        Me.cbxpopslt.Size = New System.Drawing.Size(346, 21)
+        Me.cbxpopslt.TabIndex = 217
+        '
+        'lblpopslt
+        '
+        Me.lblpopslt.AutoSize = True
+        Me.lblpopslt.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblpopslt.ForeColor = System.Drawing.SystemColors.HotTrack
+        Me.lblpopslt.Location = New System.Drawing.Point(12, 85)
+        Me.lblpopslt.Name = "lblpopslt"
+        Me.lblpopslt.Size = New System.Drawing.Size(92, 13)
+        Me.lblpopslt.TabIndex = 226
+        Me.lblpopslt.Text = "Select population:"
+        '
+        'lstxvar
+        '
+        Me.lstxvar.AllowDrop = True
+        Me.lstxvar.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader6})
+        Me.lstxvar.FullRowSelect = True
+        Me.lstxvar.Location = New System.Drawing.Point(12, 147)
+        Me.lstxvar.Name = "lstxvar"
+        Me.lstxvar.Size = New System.Drawing.Size(346, 133)
+        Me.lstxvar.TabIndex = 218
+        Me.lstxvar.TabStop = False
+        Me.lstxvar.UseCompatibleStateImageBehavior = False
+        Me.lstxvar.View = System.Windows.Forms.View.Details
+        '
+        'ColumnHeader1
+        '
+        Me.ColumnHeader1.Text = "varid"
+        Me.ColumnHeader1.Width = 0
+        '
+        'ColumnHeader2
+        '
+        Me.ColumnHeader2.Text = "Varname"
+        Me.ColumnHeader2.Width = 0
+        '
+        'ColumnHeader3
+        '
+        Me.ColumnHeader3.Text = "Variable"
+        Me.ColumnHeader3.Width = 215
+        '
+        'ColumnHeader6
+        '
+        Me.ColumnHeader6.Text = "type"
+        Me.ColumnHeader6.Width = 0
+        '
+        'btnrun
+        '
+        Me.btnrun.Location = New System.Drawing.Point(257, 288)
+        Me.btnrun.Name = "btnrun"
+        Me.btnrun.Size = New System.Drawing.Size(101, 37)
+        Me.btnrun.TabIndex = 222
+        Me.btnrun.Text = "Run"
+        Me.btnrun.UseVisualStyleBackColor = True
+        '
+        'lblxvar
+        '
+        Me.lblxvar.AutoSize = True
+        Me.lblxvar.Location = New System.Drawing.Point(12, 131)
+        Me.lblxvar.Name = "lblxvar"
+        Me.lblxvar.Size = New System.Drawing.Size(101, 13)
+        Me.lblxvar.TabIndex = 224
+        Me.lblxvar.Text = "Selected Variable(s)"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.SystemColors.ActiveCaption
+        Me.Label1.Location = New System.Drawing.Point(12, 9)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(106, 13)
+        Me.Label1.TabIndex = 223
+        Me.Label1.Text = "One sample t-test"
+        '
+        'btnaboutme
+        '
+        Me.btnaboutme.BackColor = System.Drawing.Color.Yellow
+        Me.btnaboutme.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnaboutme.Location = New System.Drawing.Point(330, 9)
+        Me.btnaboutme.Name = "btnaboutme"
+        Me.btnaboutme.Size = New System.Drawing.Size(27, 23)
+        Me.btnaboutme.TabIndex = 391
+        Me.btnaboutme.Text = "?"
+        Me.btnaboutme.UseVisualStyleBackColor = False
+        '
+        's2_ttest1
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(383, 346)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.btnaboutme)
+        Me.Controls.Add(Me.txtmean)
+        Me.Controls.Add(Me.lblmean)
+        Me.Controls.Add(Me.txttitle)
+        Me.Controls.Add(Me.lbltitle)
+        Me.Controls.Add(Me.cbxpopslt)
+        Me.Controls.Add(Me.lblpopslt)
+        Me.Controls.Add(Me.lstxvar)
+        Me.Controls.Add(Me.btnrun)
+        Me.Controls.Add(Me.lblxvar)
+        Me.Controls.Add(Me.Label1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "s2_ttest1"
+        Me.Text = "s2_mean_1"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents txtmean As System.Windows.Forms.TextBox
+    Friend WithEvents lblmean As System.Windows.Forms.Label
+    Friend WithEvents txttitle As System.Windows.Forms.TextBox
+    Friend WithEvents lbltitle As System.Windows.Forms.Label
+    Friend WithEvents cbxpopslt As System.Windows.Forms.ComboBox
+    Friend WithEvents lblpopslt As System.Windows.Forms.Label
+    Friend WithEvents lstxvar As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btnrun As System.Windows.Forms.Button
+    Friend WithEvents lblxvar As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnaboutme As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,365 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class s5_gam
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.chklogistic = New System.Windows.Forms.CheckBox
+        Me.chklinear = New System.Windows.Forms.CheckBox
+        Me.btnrun = New System.Windows.Forms.Button
+        Me.lbldist = New System.Windows.Forms.Label
+        Me.cbxdist = New System.Windows.Forms.ComboBox
+        Me.lblbyvar = New System.Windows.Forms.Label
+        Me.cbxbyvar = New System.Windows.Forms.ComboBox
+        Me.cbxyvar = New System.Windows.Forms.ComboBox
+        Me.lblyvar = New System.Windows.Forms.Label
+        Me.txttitle = New System.Windows.Forms.TextBox
+        Me.lbltitle = New System.Windows.Forms.Label
+        Me.cbxpopslt = New System.Windows.Forms.ComboBox
+        Me.lblpopslt = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblxvar = New System.Windows.Forms.Label
+        Me.lstcovf = New System.Windows.Forms.ListView
+        Me.ColumnHeader7 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader8 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader9 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader12 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.lblcovf = New System.Windows.Forms.Label
+        Me.lstxvar = New System.Windows.Forms.ListView
+        Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader2 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader3 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader6 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader4 = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.btnaboutme = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        '
+        'chklogistic
+        '
+        Me.chklogistic.AutoSize = True
+        Me.chklogistic.Location = New System.Drawing.Point(361, 149)
+        Me.chklogistic.Name = "chklogistic"
+        Me.chklogistic.Size = New System.Drawing.Size(62, 17)
+        Me.chklogistic.TabIndex = 364
+        Me.chklogistic.Text = "Logistic"
+        Me.chklogistic.UseVisualStyleBackColor = True
+        '
+        'chklinear
+        '
+        Me.chklinear.AutoSize = True
+        Me.chklinear.Location = New System.Drawing.Point(270, 149)
+        Me.chklinear.Name = "chklinear"
+        Me.chklinear.Size = New System.Drawing.Size(55, 17)
+        Me.chklinear.TabIndex = 363
+        Me.chklinear.Text = "Linear"
+        Me.chklinear.UseVisualStyleBackColor = True
+        '
+        'btnrun
+        '
+        Me.btnrun.Location = New System.Drawing.Point(270, 353)
+        Me.btnrun.Name = "btnrun"
+        Me.btnrun.Size = New System.Drawing.Size(158, 44)
+        Me.btnrun.TabIndex = 362
+        Me.btnrun.Text = "Run"
+        Me.btnrun.UseVisualStyleBackColor = True
+        '
+        'lbldist
+        '
+        Me.lbldist.AutoSize = True
+        Me.lbldist.Location = New System.Drawing.Point(249, 175)
+        Me.lbldist.Name = "lbldist"
+        Me.lbldist.Size = New System.Drawing.Size(110, 13)
+        Me.lbldist.TabIndex = 359
+        Me.lbldist.Text = "Or, specify distribution"
+        '
+        'cbxdist
+        '
+        Me.cbxdist.FormattingEnabled = True
+        Me.cbxdist.Items.AddRange(New Object() {"GAUSSIAN", "BINOMIAL", "BINARY", "GAMMA", "IGAUSSIAN", "POISSON"})
+        Me.cbxdist.Location = New System.Drawing.Point(270, 191)
+        Me.cbxdist.Name = "cbxdist"
+        Me.cbxdist.Size = New System.Drawing.Size(158, 21)
+        Me.cbxdist.TabIndex = 358
+        '
+        'lblbyvar
+        '
+        Me.lblbyvar.AutoSize = True
+        Me.lblbyvar.Location = New System.Drawing.Point(249, 276)
+        Me.lblbyvar.Name = "lblbyvar"
+        Me.lblbyvar.Size = New System.Drawing.Size(119, 13)
+        Me.lblbyvar.TabIndex = 357
+        Me.lblbyvar.Text = "Select stratified variable"
+        '
+        'cbxbyvar
+        '
+        Me.cbxbyvar.AllowDrop = True
+        Me.cbxbyvar.FormattingEnabled = True
+        Me.cbxbyvar.Items.AddRange(New Object() {"Anderson-Darling test for normality", "Cramer-von Mises test for normality", "Lilliefors (Kolmogorov-Smirnov) test for normality", "Pearson chi-square test for normality", "Shapiro-Francia test for normality"})
+        Me.cbxbyvar.Location = New System.Drawing.Point(249, 292)
+        Me.cbxbyvar.Name = "cbxbyvar"
+        Me.cbxbyvar.Size = New System.Drawing.Size(179, 21)
+        Me.cbxbyvar.TabIndex = 356
+        '
+        'cbxyvar
+        '
+        Me.cbxyvar.AllowDrop = True
+        Me.cbxyvar.FormattingEnabled = True
+        Me.cbxyvar.Items.AddRange(New Object() {"Anderson-Darling test for normality", "Cramer-von Mises test for normality", "Lilliefors (Kolmogorov-Smirnov) test for normality", "Pearson chi-square test for normality", "Shapiro-Francia test for normality"})
+        Me.cbxyvar.Location = New System.Drawing.Point(12, 145)
+        Me.cbxyvar.Name = "cbxyvar"
+        Me.cbxyvar.Size = New System.Drawing.Size(225, 21)
+        Me.cbxyvar.TabIndex = 354
+        '
+        'lblyvar
+        '
+        Me.lblyvar.AutoSize = True
+        Me.lblyvar.Location = New System.Drawing.Point(12, 129)
+        Me.lblyvar.Name = "lblyvar"
+        Me.lblyvar.Size = New System.Drawing.Size(131, 13)
+        Me.lblyvar.TabIndex = 355
+        Me.lblyvar.Text = "Select dependent variable"
+        '
+        'txttitle
+        '
+        Me.txttitle.BackColor = System.Drawing.SystemColors.Control
+        Me.txttitle.Location = New System.Drawing.Point(12, 54)
+        Me.txttitle.Margin = New System.Windows.Forms.Padding(2)
+        Me.txttitle.Name = "txttitle"
+        Me.txttitle.Size = New System.Drawing.Size(416, 20)
+        Me.txttitle.TabIndex = 349
+        Me.txttitle.Text = "Generalized additive model"
+        '
+        'lbltitle
+        '
+        Me.lbltitle.AutoSize = True
+        Me.lbltitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbltitle.Location = New System.Drawing.Point(12, 39)
+        Me.lbltitle.Name = "lbltitle"
+        Me.lbltitle.Size = New System.Drawing.Size(83, 13)
+        Me.lbltitle.TabIndex = 353
+        Me.lbltitle.Text = "Enter table title: "
+        '
+        'cbxpopslt
+        '
+        Me.cbxpopslt.BackColor = System.Drawing.SystemColors.Control
+        Me.cbxpopslt.FormattingEnabled = True
+        Me.cbxpopslt.Location = New System.Drawing.Point(12, 100)
+        Me.cbxpopslt.Margin = New System.Windows.Forms.Padding(2)
+        Me.cbxpopslt.Name = "cbxpopslt"
+        Me.cbxpopslt.Size = New System.Drawing.Size(416, 21)
+        Me.cbxpopslt.TabIndex = 350
+        '
+        'lblpopslt
+        '
+        Me.lblpopslt.AutoSize = True
+        Me.lblpopslt.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblpopslt.ForeColor = System.Drawing.SystemColors.HotTrack
+        Me.lblpopslt.Location = New System.Drawing.Point(12, 85)
+        Me.lblpopslt.Name = "lblpopslt"
+        Me.lblpopslt.Size = New System.Drawing.Size(92, 13)
+        Me.lblpopslt.TabIndex = 352
+        Me.lblpopslt.Text = "Select population:"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.SystemColors.ActiveCaption
+        Me.Label1.Location = New System.Drawing.Point(12, 9)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(355, 13)
+        Me.Label1.TabIndex = 351
+        Me.Label1.Text = "Generalized Additive Model Regression (Spline Smoothing,...)"
+        '
+        'lblxvar
+        '
+        Me.lblxvar.AutoSize = True
+        Me.lblxvar.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblxvar.Location = New System.Drawing.Point(12, 169)
+        Me.lblxvar.Name = "lblxvar"
+        Me.lblxvar.Size = New System.Drawing.Size(178, 13)
+        Me.lblxvar.TabIndex = 347
+        Me.lblxvar.Text = "Select independent smoothing terms"
+        '
+        'lstcovf
+        '
+        Me.lstcovf.AllowDrop = True
+        Me.lstcovf.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader7, Me.ColumnHeader8, Me.ColumnHeader9, Me.ColumnHeader12})
+        Me.lstcovf.FullRowSelect = True
+        Me.lstcovf.Location = New System.Drawing.Point(12, 292)
+        Me.lstcovf.Name = "lstcovf"
+        Me.lstcovf.Size = New System.Drawing.Size(225, 105)
+        Me.lstcovf.TabIndex = 370
+        Me.lstcovf.UseCompatibleStateImageBehavior = False
+        Me.lstcovf.View = System.Windows.Forms.View.Details
+        '
+        'ColumnHeader7
+        '
+        Me.ColumnHeader7.Text = "varid"
+        Me.ColumnHeader7.Width = 0
+        '
+        'ColumnHeader8
+        '
+        Me.ColumnHeader8.Text = "Varname"
+        Me.ColumnHeader8.Width = 0
+        '
+        'ColumnHeader9
+        '
+        Me.ColumnHeader9.Text = "Variable"
+        Me.ColumnHeader9.Width = 175
+        '
+        'ColumnHeader12
+        '
+        Me.ColumnHeader12.Text = "type"
+        Me.ColumnHeader12.Width = 0
+        '
+        'lblcovf
+        '
+        Me.lblcovf.AutoSize = True
+        Me.lblcovf.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblcovf.Location = New System.Drawing.Point(12, 276)
+        Me.lblcovf.Name = "lblcovf"
+        Me.lblcovf.Size = New System.Drawing.Size(172, 13)
+        Me.lblcovf.TabIndex = 371
+        Me.lblcovf.Text = "Select linear independent variables"
+        '
+        'lstxvar
+        '
+        Me.lstxvar.AllowDrop = True
+        Me.lstxvar.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader6, Me.ColumnHeader4})
+        Me.lstxvar.FullRowSelect = True
+        Me.lstxvar.Location = New System.Drawing.Point(12, 185)
+        Me.lstxvar.Name = "lstxvar"
+        Me.lstxvar.Size = New System.Drawing.Size(225, 87)
+        Me.lstxvar.TabIndex = 368
+        Me.lstxvar.TabStop = False
+        Me.lstxvar.UseCompatibleStateImageBehavior = False
+        Me.lstxvar.View = System.Windows.Forms.View.Details
+        '
+        'ColumnHeader1
+        '
+        Me.ColumnHeader1.Text = "varid"
+        Me.ColumnHeader1.Width = 0
+        '
+        'ColumnHeader2
+        '
+        Me.ColumnHeader2.Text = "Varname"
+        Me.ColumnHeader2.Width = 0
+        '
+        'ColumnHeader3
+        '
+        Me.ColumnHeader3.Text = "Variable"
+        Me.ColumnHeader3.Width = 184
+        '
+        'ColumnHeader6
+        '
+        Me.ColumnHeader6.Text = "type"
+        Me.ColumnHeader6.Width = 0
+        '
+        'ColumnHeader4
+        '
+        Me.ColumnHeader4.Text = "DF."
+        Me.ColumnHeader4.Width = 37
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(249, 129)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(132, 13)
+        Me.Label3.TabIndex = 372
+        Me.Label3.Text = "Select regression function:"
+        '
+        'btnaboutme
+        '
+        Me.btnaboutme.BackColor = System.Drawing.Color.Yellow
+        Me.btnaboutme.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnaboutme.Location = New System.Drawing.Point(401, 9)
+        Me.btnaboutme.Name = "btnaboutme"
+        Me.btnaboutme.Size = New System.Drawing.Size(27, 23)
+        Me.btnaboutme.TabIndex = 392
+        Me.btnaboutme.Text = "?"
+        Me.btnaboutme.UseVisualStyleBackColor = False
+        '
+        's5_gam
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(454, 421)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.btnaboutme)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.lstcovf)
+        Me.Controls.Add(Me.lblcovf)
+        Me.Controls.Add(Me.lstxvar)
+        Me.Controls.Add(Me.chklogistic)
+        Me.Controls.Add(Me.chklinear)
+        Me.Controls.Add(Me.btnrun)
+        Me.Controls.Add(Me.lbldist)
+        Me.Controls.Add(Me.cbxdist)
+        Me.Controls.Add(Me.lblbyvar)
+        Me.Controls.Add(Me.cbxbyvar)
+        Me.Controls.Add(Me.cbxyvar)
+        Me.Controls.Add(Me.lblyvar)
+        Me.Controls.Add(Me.txttitle)
+        Me.Controls.Add(Me.lbltitle)
+        Me.Controls.Add(Me.cbxpopslt)
+        Me.Controls.Add(Me.lblpopslt)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblxvar)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "s5_gam"
+        Me.Text = "s4_reg2"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents chklogistic As System.Windows.Forms.CheckBox
+    Friend WithEvents chklinear As System.Windows.Forms.CheckBox
+    Friend WithEvents btnrun As System.Windows.Forms.Button
+    Friend WithEvents lbldist As System.Windows.Forms.Label
+    Friend WithEvents cbxdist As System.Windows.Forms.ComboBox
+    Friend WithEvents lblbyvar As System.Windows.Forms.Label
+    Friend WithEvents cbxbyvar As System.Windows.Forms.ComboBox
+    Friend WithEvents cbxyvar As System.Windows.Forms.ComboBox
+    Friend WithEvents lblyvar As System.Windows.Forms.Label
+    Friend WithEvents txttitle As System.Windows.Forms.TextBox
+    Friend WithEvents lbltitle As System.Windows.Forms.Label
+    Friend WithEvents cbxpopslt As System.Windows.Forms.ComboBox
+    Friend WithEvents lblpopslt As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblxvar As System.Windows.Forms.Label
+    Friend WithEvents lstcovf As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader12 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lblcovf As System.Windows.Forms.Label
+    Friend WithEvents lstxvar As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents btnaboutme As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,275 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class s5_rbreg
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.btnrun = New System.Windows.Forms.Button()
+        Me.lblbyvar = New System.Windows.Forms.Label()
+        Me.cbxbyvar = New System.Windows.Forms.ComboBox()
+        Me.cbxyvar = New System.Windows.Forms.ComboBox()
+        Me.lblyvar = New System.Windows.Forms.Label()
+        Me.txttitle = New System.Windows.Forms.TextBox()
+        Me.lbltitle = New System.Windows.Forms.Label()
+        Me.cbxpopslt = New System.Windows.Forms.ComboBox()
+        Me.lblpopslt = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lstxvar = New System.Windows.Forms.ListView()
+        Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader2 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader3 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader6 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.lblxvar = New System.Windows.Forms.Label()
+        Me.cbxgeesubj = New System.Windows.Forms.ComboBox()
+        Me.lblgeesubj = New System.Windows.Forms.Label()
+        Me.btnaboutme = New System.Windows.Forms.Button()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.SuspendLayout()
+        '
+        'btnrun
+        '
+        Me.btnrun.Location = New System.Drawing.Point(287, 368)
+        Me.btnrun.Name = "btnrun"
+        Me.btnrun.Size = New System.Drawing.Size(166, 45)
+        Me.btnrun.TabIndex = 362
+        Me.btnrun.Text = "Run"
+        Me.btnrun.UseVisualStyleBackColor = True
+        '
+        'lblbyvar
+        '
+        Me.lblbyvar.AutoSize = True
+        Me.lblbyvar.Location = New System.Drawing.Point(243, 129)
+        Me.lblbyvar.Name = "lblbyvar"
+        Me.lblbyvar.Size = New System.Drawing.Size(119, 13)
+        Me.lblbyvar.TabIndex = 357
+        Me.lblbyvar.Text = "Select stratified variable"
+        '
+        'cbxbyvar
+        '
+        Me.cbxbyvar.AllowDrop = True
+        Me.cbxbyvar.FormattingEnabled = True
+        Me.cbxbyvar.Items.AddRange(New Object() {"Anderson-Darling test for normality", "Cramer-von Mises test for normality", "Lilliefors (Kolmogorov-Smirnov) test for normality", "Pearson chi-square test for normality", "Shapiro-Francia test for normality"})
+        Me.cbxbyvar.Location = New System.Drawing.Point(243, 145)
+        Me.cbxbyvar.Name = "cbxbyvar"
+        Me.cbxbyvar.Size = New System.Drawing.Size(210, 21)
+        Me.cbxbyvar.TabIndex = 356
+        '
+        'cbxyvar
+        '
+        Me.cbxyvar.AllowDrop = True
+        Me.cbxyvar.FormattingEnabled = True
+        Me.cbxyvar.Items.AddRange(New Object() {"Anderson-Darling test for normality", "Cramer-von Mises test for normality", "Lilliefors (Kolmogorov-Smirnov) test for normality", "Pearson chi-square test for normality", "Shapiro-Francia test for normality"})
+        Me.cbxyvar.Location = New System.Drawing.Point(12, 145)
+        Me.cbxyvar.Name = "cbxyvar"
+        Me.cbxyvar.Size = New System.Drawing.Size(225, 21)
+        Me.cbxyvar.TabIndex = 354
+        '
+        'lblyvar
+        '
+        Me.lblyvar.AutoSize = True
+        Me.lblyvar.Location = New System.Drawing.Point(12, 129)
+        Me.lblyvar.Name = "lblyvar"
+        Me.lblyvar.Size = New System.Drawing.Size(131, 13)
+        Me.lblyvar.TabIndex = 355
+        Me.lblyvar.Text = "Select dependent variable"
+        '
+        'txttitle
+        '
+        Me.txttitle.BackColor = System.Drawing.SystemColors.Control
+        Me.txttitle.Location = New System.Drawing.Point(12, 54)
+        Me.txttitle.Margin = New System.Windows.Forms.Padding(2)
+        Me.txttitle.Name = "txttitle"
+        Me.txttitle.Size = New System.Drawing.Size(441, 20)
+        Me.txttitle.TabIndex = 349
+        Me.txttitle.Text = "Robust regression"
+        '
+        'lbltitle
+        '
+        Me.lbltitle.AutoSize = True
+        Me.lbltitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbltitle.Location = New System.Drawing.Point(12, 39)
+        Me.lbltitle.Name = "lbltitle"
+        Me.lbltitle.Size = New System.Drawing.Size(83, 13)
+        Me.lbltitle.TabIndex = 353
+        Me.lbltitle.Text = "Enter table title: "
+        '
+        'cbxpopslt
+        '
+        Me.cbxpopslt.BackColor = System.Drawing.SystemColors.Control
+        Me.cbxpopslt.FormattingEnabled = True
+        Me.cbxpopslt.Location = New System.Drawing.Point(12, 100)
+        Me.cbxpopslt.Margin = New System.Windows.Forms.Padding(2)
+        Me.cbxpopslt.Name = "cbxpopslt"
+        Me.cbxpopslt.Size = New System.Drawing.Size(441, 21)
+        Me.cbxpopslt.TabIndex = 350
+        '
+        'lblpopslt
+        '
+        Me.lblpopslt.AutoSize = True
+        Me.lblpopslt.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblpopslt.ForeColor = System.Drawing.SystemColors.HotTrack
+        Me.lblpopslt.Location = New System.Drawing.Point(12, 85)
+        Me.lblpopslt.Name = "lblpopslt"
+        Me.lblpopslt.Size = New System.Drawing.Size(92, 13)
+        Me.lblpopslt.TabIndex = 352
+        Me.lblpopslt.Text = "Select population:"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.SystemColors.ActiveCaption
+        Me.Label1.Location = New System.Drawing.Point(12, 9)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(290, 13)
+        Me.Label1.TabIndex = 351
+        Me.Label1.Text = "Robust Regression (detect outliers, stable results)"
+        '
+        'lstxvar
+        '
+        Me.lstxvar.AllowDrop = True
+        Me.lstxvar.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader6})
+        Me.lstxvar.FullRowSelect = True
+        Me.lstxvar.Location = New System.Drawing.Point(12, 185)
+        Me.lstxvar.Name = "lstxvar"
+        Me.lstxvar.Size = New System.Drawing.Size(225, 228)
+        Me.lstxvar.TabIndex = 348
+        Me.lstxvar.TabStop = False
+        Me.lstxvar.UseCompatibleStateImageBehavior = False
+        Me.lstxvar.View = System.Windows.Forms.View.Details
+        '
+        'ColumnHeader1
+        '
+        Me.ColumnHeader1.Text = "varid"
+        Me.ColumnHeader1.Width = 0
+        '
+        'ColumnHeader2
+        '
+        Me.ColumnHeader2.Text = "Varname"
+        Me.ColumnHeader2.Width = 0
+        '
+        'ColumnHeader3
+        '
+        Me.ColumnHeader3.Text = "Variable"
+        Me.ColumnHeader3.Width = 194
+        '
+        'ColumnHeader6
+        '
+        Me.ColumnHeader6.Text = "type"
+        Me.ColumnHeader6.Width = 0
+        '
+        'lblxvar
+        '
+        Me.lblxvar.AutoSize = True
+        Me.lblxvar.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblxvar.Location = New System.Drawing.Point(12, 169)
+        Me.lblxvar.Name = "lblxvar"
+        Me.lblxvar.Size = New System.Drawing.Size(150, 13)
+        Me.lblxvar.TabIndex = 347
+        Me.lblxvar.Text = "Select independent variables: "
+        '
+        'cbxgeesubj
+        '
+        Me.cbxgeesubj.AllowDrop = True
+        Me.cbxgeesubj.BackColor = System.Drawing.SystemColors.Control
+        Me.cbxgeesubj.FormattingEnabled = True
+        Me.cbxgeesubj.Location = New System.Drawing.Point(246, 243)
+        Me.cbxgeesubj.Name = "cbxgeesubj"
+        Me.cbxgeesubj.Size = New System.Drawing.Size(207, 21)
+        Me.cbxgeesubj.TabIndex = 373
+        Me.cbxgeesubj.TabStop = False
+        '
+        'lblgeesubj
+        '
+        Me.lblgeesubj.AutoSize = True
+        Me.lblgeesubj.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lblgeesubj.ForeColor = System.Drawing.SystemColors.HotTrack
+        Me.lblgeesubj.Location = New System.Drawing.Point(246, 225)
+        Me.lblgeesubj.Name = "lblgeesubj"
+        Me.lblgeesubj.Size = New System.Drawing.Size(114, 15)
+        Me.lblgeesubj.TabIndex = 372
+        Me.lblgeesubj.Text = "For identify outlier, ID="
+        '
+        'btnaboutme
+        '
+        Me.btnaboutme.BackColor = System.Drawing.Color.Yellow
+        Me.btnaboutme.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnaboutme.Location = New System.Drawing.Point(426, 12)
+        Me.btnaboutme.Name = "btnaboutme"
+        Me.btnaboutme.Size = New System.Drawing.Size(27, 23)
+        Me.btnaboutme.TabIndex = 374
+        Me.btnaboutme.Text = "?"
+        Me.btnaboutme.UseVisualStyleBackColor = False
+        '
+        'ToolTip1
+        '
+        Me.ToolTip1.AutomaticDelay = 200
+        '
+        's5_rbreg
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(481, 435)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.btnaboutme)
+        Me.Controls.Add(Me.cbxgeesubj)
+        Me.Controls.Add(Me.lblgeesubj)
+        Me.Controls.Add(Me.btnrun)
+        Me.Controls.Add(Me.lblbyvar)
+        Me.Controls.Add(Me.cbxbyvar)
+        Me.Controls.Add(Me.cbxyvar)
+        Me.Controls.Add(Me.lblyvar)
+        Me.Controls.Add(Me.txttitle)
+        Me.Controls.Add(Me.lbltitle)
+        Me.Controls.Add(Me.cbxpopslt)
+        Me.Controls.Add(Me.lblpopslt)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lstxvar)
+        Me.Controls.Add(Me.lblxvar)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "s5_rbreg"
+        Me.Text = "s5_gee"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents btnrun As System.Windows.Forms.Button
+    Friend WithEvents lblbyvar As System.Windows.Forms.Label
+    Friend WithEvents cbxbyvar As System.Windows.Forms.ComboBox
+    Friend WithEvents cbxyvar As System.Windows.Forms.ComboBox
+    Friend WithEvents lblyvar As System.Windows.Forms.Label
+    Friend WithEvents txttitle As System.Windows.Forms.TextBox
+    Friend WithEvents lbltitle As System.Windows.Forms.Label
+    Friend WithEvents cbxpopslt As System.Windows.Forms.ComboBox
+    Friend WithEvents lblpopslt As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lstxvar As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lblxvar As System.Windows.Forms.Label
+    Friend WithEvents cbxgeesubj As System.Windows.Forms.ComboBox
+    Friend WithEvents lblgeesubj As System.Windows.Forms.Label
+    Friend WithEvents btnaboutme As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+End Class

@@ -1,0 +1,246 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class s9_mvpfl
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.lblbyvar = New System.Windows.Forms.Label()
+        Me.cbxcolvar = New System.Windows.Forms.ComboBox()
+        Me.txttitle = New System.Windows.Forms.TextBox()
+        Me.lbltitle = New System.Windows.Forms.Label()
+        Me.cbxpopslt = New System.Windows.Forms.ComboBox()
+        Me.lblpopslt = New System.Windows.Forms.Label()
+        Me.lstxvar = New System.Windows.Forms.ListView()
+        Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader2 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader3 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.ColumnHeader6 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.btnrun = New System.Windows.Forms.Button()
+        Me.lblcolvar = New System.Windows.Forms.Label()
+        Me.cbxbyvar = New System.Windows.Forms.ComboBox()
+        Me.lblxvar = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.btnaboutme = New System.Windows.Forms.Button()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.SuspendLayout()
+        '
+        'lblbyvar
+        '
+        Me.lblbyvar.AutoSize = True
+        Me.lblbyvar.Location = New System.Drawing.Point(12, 312)
+        Me.lblbyvar.Name = "lblbyvar"
+        Me.lblbyvar.Size = New System.Drawing.Size(119, 13)
+        Me.lblbyvar.TabIndex = 260
+        Me.lblbyvar.Text = "Select stratified variable"
+        '
+        'cbxcolvar
+        '
+        Me.cbxcolvar.AllowDrop = True
+        Me.cbxcolvar.FormattingEnabled = True
+        Me.cbxcolvar.Items.AddRange(New Object() {"Anderson-Darling test for normality", "Cramer-von Mises test for normality", "Lilliefors (Kolmogorov-Smirnov) test for normality", "Pearson chi-square test for normality", "Shapiro-Francia test for normality"})
+        Me.cbxcolvar.Location = New System.Drawing.Point(12, 288)
+        Me.cbxcolvar.Name = "cbxcolvar"
+        Me.cbxcolvar.Size = New System.Drawing.Size(203, 21)
+        Me.cbxcolvar.TabIndex = 252
+        '
+        'txttitle
+        '
+        Me.txttitle.BackColor = System.Drawing.SystemColors.Control
+        Me.txttitle.Location = New System.Drawing.Point(12, 64)
+        Me.txttitle.Margin = New System.Windows.Forms.Padding(2)
+        Me.txttitle.Name = "txttitle"
+        Me.txttitle.Size = New System.Drawing.Size(353, 20)
+        Me.txttitle.TabIndex = 249
+        Me.txttitle.Text = "Two sample multivariate profile analysis"
+        '
+        'lbltitle
+        '
+        Me.lbltitle.AutoSize = True
+        Me.lbltitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbltitle.Location = New System.Drawing.Point(12, 49)
+        Me.lbltitle.Name = "lbltitle"
+        Me.lbltitle.Size = New System.Drawing.Size(83, 13)
+        Me.lbltitle.TabIndex = 259
+        Me.lbltitle.Text = "Enter table title: "
+        '
+        'cbxpopslt
+        '
+        Me.cbxpopslt.BackColor = System.Drawing.SystemColors.Control
+        Me.cbxpopslt.FormattingEnabled = True
+        Me.cbxpopslt.Location = New System.Drawing.Point(12, 110)
+        Me.cbxpopslt.Margin = New System.Windows.Forms.Padding(2)
+        Me.cbxpopslt.Name = "cbxpopslt"
+        Me.cbxpopslt.Size = New System.Drawing.Size(353, 21)
+        Me.cbxpopslt.TabIndex = 250
+        '
+        'lblpopslt
+        '
+        Me.lblpopslt.AutoSize = True
+        Me.lblpopslt.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblpopslt.ForeColor = System.Drawing.SystemColors.HotTrack
+        Me.lblpopslt.Location = New System.Drawing.Point(12, 95)
+        Me.lblpopslt.Name = "lblpopslt"
+        Me.lblpopslt.Size = New System.Drawing.Size(92, 13)
+        Me.lblpopslt.TabIndex = 258
+        Me.lblpopslt.Text = "Select population:"
+        '
+        'lstxvar
+        '
+        Me.lstxvar.AllowDrop = True
+        Me.lstxvar.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader6})
+        Me.lstxvar.FullRowSelect = True
+        Me.lstxvar.Location = New System.Drawing.Point(12, 156)
+        Me.lstxvar.Name = "lstxvar"
+        Me.lstxvar.Size = New System.Drawing.Size(353, 109)
+        Me.lstxvar.TabIndex = 251
+        Me.lstxvar.TabStop = False
+        Me.lstxvar.UseCompatibleStateImageBehavior = False
+        Me.lstxvar.View = System.Windows.Forms.View.Details
+        '
+        'ColumnHeader1
+        '
+        Me.ColumnHeader1.Text = "varid"
+        Me.ColumnHeader1.Width = 0
+        '
+        'ColumnHeader2
+        '
+        Me.ColumnHeader2.Text = "Varname"
+        Me.ColumnHeader2.Width = 0
+        '
+        'ColumnHeader3
+        '
+        Me.ColumnHeader3.Text = "Variable"
+        Me.ColumnHeader3.Width = 266
+        '
+        'ColumnHeader6
+        '
+        Me.ColumnHeader6.Text = "type"
+        Me.ColumnHeader6.Width = 0
+        '
+        'btnrun
+        '
+        Me.btnrun.Location = New System.Drawing.Point(256, 312)
+        Me.btnrun.Name = "btnrun"
+        Me.btnrun.Size = New System.Drawing.Size(109, 37)
+        Me.btnrun.TabIndex = 254
+        Me.btnrun.Text = "Run"
+        Me.btnrun.UseVisualStyleBackColor = True
+        '
+        'lblcolvar
+        '
+        Me.lblcolvar.AutoSize = True
+        Me.lblcolvar.Location = New System.Drawing.Point(12, 271)
+        Me.lblcolvar.Name = "lblcolvar"
+        Me.lblcolvar.Size = New System.Drawing.Size(107, 13)
+        Me.lblcolvar.TabIndex = 257
+        Me.lblcolvar.Text = "Select group variable"
+        '
+        'cbxbyvar
+        '
+        Me.cbxbyvar.AllowDrop = True
+        Me.cbxbyvar.FormattingEnabled = True
+        Me.cbxbyvar.Items.AddRange(New Object() {"Anderson-Darling test for normality", "Cramer-von Mises test for normality", "Lilliefors (Kolmogorov-Smirnov) test for normality", "Pearson chi-square test for normality", "Shapiro-Francia test for normality"})
+        Me.cbxbyvar.Location = New System.Drawing.Point(12, 328)
+        Me.cbxbyvar.Name = "cbxbyvar"
+        Me.cbxbyvar.Size = New System.Drawing.Size(203, 21)
+        Me.cbxbyvar.TabIndex = 253
+        '
+        'lblxvar
+        '
+        Me.lblxvar.AutoSize = True
+        Me.lblxvar.Location = New System.Drawing.Point(12, 140)
+        Me.lblxvar.Name = "lblxvar"
+        Me.lblxvar.Size = New System.Drawing.Size(101, 13)
+        Me.lblxvar.TabIndex = 256
+        Me.lblxvar.Text = "Selected Variable(s)"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.SystemColors.ActiveCaption
+        Me.Label1.Location = New System.Drawing.Point(12, 19)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(231, 13)
+        Me.Label1.TabIndex = 255
+        Me.Label1.Text = "Two sample multivariate profile analysis"
+        '
+        'btnaboutme
+        '
+        Me.btnaboutme.BackColor = System.Drawing.Color.Yellow
+        Me.btnaboutme.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnaboutme.Location = New System.Drawing.Point(338, 19)
+        Me.btnaboutme.Name = "btnaboutme"
+        Me.btnaboutme.Size = New System.Drawing.Size(27, 23)
+        Me.btnaboutme.TabIndex = 375
+        Me.btnaboutme.Text = "?"
+        Me.btnaboutme.UseVisualStyleBackColor = False
+        '
+        'ToolTip1
+        '
+        Me.ToolTip1.AutomaticDelay = 200
+        '
+        's9_mvpfl
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(405, 386)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.btnaboutme)
+        Me.Controls.Add(Me.lblbyvar)
+        Me.Controls.Add(Me.cbxcolvar)
+        Me.Controls.Add(Me.txttitle)
+        Me.Controls.Add(Me.lbltitle)
+        Me.Controls.Add(Me.cbxpopslt)
+        Me.Controls.Add(Me.lblpopslt)
+        Me.Controls.Add(Me.lstxvar)
+        Me.Controls.Add(Me.btnrun)
+        Me.Controls.Add(Me.lblcolvar)
+        Me.Controls.Add(Me.cbxbyvar)
+        Me.Controls.Add(Me.lblxvar)
+        Me.Controls.Add(Me.Label1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "s9_mvpfl"
+        Me.Text = "s9_mvpfl"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents lblbyvar As System.Windows.Forms.Label
+    Friend WithEvents cbxcolvar As System.Windows.Forms.ComboBox
+    Friend WithEvents txttitle As System.Windows.Forms.TextBox
+    Friend WithEvents lbltitle As System.Windows.Forms.Label
+    Friend WithEvents cbxpopslt As System.Windows.Forms.ComboBox
+    Friend WithEvents lblpopslt As System.Windows.Forms.Label
+    Friend WithEvents lstxvar As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btnrun As System.Windows.Forms.Button
+    Friend WithEvents lblcolvar As System.Windows.Forms.Label
+    Friend WithEvents cbxbyvar As System.Windows.Forms.ComboBox
+    Friend WithEvents lblxvar As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnaboutme As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+End Class
