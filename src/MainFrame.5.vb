@@ -331,7 +331,7 @@ L0:
         Else
 
             Dim sasfname = a0.wkpath & "\" & fnamei & "\" & fnamei & ".sas"
-            Dim logfname = a0.wkpath & "\" & fnamei & "\" & fnamei & ".log"
+            Dim logfname As String = a0.wkpath & "\" & fnamei & "\" & fnamei & ".log"
 
             Dim tti As Integer = runsasfile(sasfname, True)
             Dim strview = txtview.Text

@@ -6,8 +6,8 @@ Public Class aboutme
     End Sub
 
     Private Sub aboutme_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        wb.Navigate(Form1.serverPath & "/info/aboutSAS.htm")
+        wb.Navigate(a0.serverPath & "/info/aboutSAS.htm")
         ' Overwrites the designer placeholder text.
-        lblversion.Text = "This version was built on " & Form1.myVerDate
+        lblversion.Text = "This version was built on " & a0.myVerDate
     End Sub
 End Class

@@ -34,7 +34,7 @@ Partial Module allsubs
     ''' Returns the chosen column's text once per distinct variable name in column 1, in list order.
     ''' A repeated name keeps its first row.
     ''' </summary>
-    Function joinListViewVarName(ByRef theListview As Object, ByVal theSubitemNumber As Integer, ByVal delim As String) As String
+    Function joinListViewVarName(ByRef theListview As Object, ByVal theSubitemNumber As Integer, Optional ByVal delim As String = " ") As String
         Dim lvvar As String = ""
         Dim thelist As String = ""
         Dim thisvars As String = ""

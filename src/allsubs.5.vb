@@ -194,4 +194,82 @@ nextvrb:
         lstxmenu.Show(Cursor.Position, ToolStripDropDownDirection.Default)
     End Sub
 
+    Public Sub showListviewContextMenu(ByRef theListView As Object)
+        On Error Resume Next
+        Dim lstxmenu As New ContextMenuStrip
+        Dim needseparator As Boolean = False
+        If theListView.selecteditems.count = 1 Then
+            lstxmenu.Items.Add("Delete", Nothing, AddressOf removeLstItem)
+            needseparator = True
+        End If
+        addListMenuItems(theListView, lstxmenu, needseparator)
+        lstxmenu.Show(Cursor.Position, ToolStripDropDownDirection.Default)
+    End Sub
+    Public Sub showlstGammXvarContextMenu(ByRef theListView As Object)
+        ' The x list of s5_mixed: column 4 holds "R" for a random effect.
+        On Error Resume Next
+        Dim lstxmenu As New ContextMenuStrip
+        Dim needseparator As Boolean = False
+        If theListView.selecteditems.count = 1 Then
+            lstxmenu.Items.Add("Delete", Nothing, AddressOf removeLstItem)
+            If theListView.SelectedItems(0).SubItems(1).Text.Trim > "" Then
+                If theListView.SelectedItems(0).SubItems(4).Text.Trim = "R" Then
+                    lstxmenu.Items.Add("Set as fixed effect", Nothing, AddressOf changeRandomEffect)
+                Else
+                    lstxmenu.Items.Add("Set as random effect", Nothing, AddressOf changeRandomEffect)
+                End If
+            End If
+            needseparator = True
+        End If
+        addListMenuItems(theListView, lstxmenu, needseparator)
+        lstxmenu.Show(Cursor.Position, ToolStripDropDownDirection.Default)
+    End Sub
+    Private Sub addListMenuItems(ByRef theListView As Object, lstxmenu As ContextMenuStrip, needseparator As Boolean)
+        If theListView.Items.Count > 1 Then
+            If needseparator Then lstxmenu.Items.Add(New ToolStripSeparator)
+            lstxmenu.Items.Add("Delete all", Nothing, AddressOf removeAllLstItem)
+            lstxmenu.Items.Add("Copy the list", Nothing, AddressOf copyAllLstItem)
+        End If
+        If theListView.Items.Count > 0 Then
+            lstxmenu.Items.Add("Show all codes", Nothing, AddressOf ShowTableListViewAllVarCode)
+            lstxmenu.Items.Add("Hide all codes", Nothing, AddressOf hideTableListviewAllVarCode)
+        End If
+        If IsNumeric(Mid(Clipboard.GetText.Trim, 1, 1)) Then
+            lstxmenu.Items.Add(New ToolStripSeparator)
+            lstxmenu.Items.Add("Paste list", Nothing, Sub() pasteAllLstItem1(0))
+        End If
+    End Sub
+    Private Sub changeRandomEffect()
+        Dim theItem As ListViewItem = MainFrame.curLstObj.SelectedItems(0)
+        If theItem.SubItems.Count < 5 Then theItem.SubItems.Add("")
+        theItem.SubItems(4).Text = IIf(theItem.SubItems(4).Text.Trim = "R", "", "R")
+    End Sub
+    Public Sub removeLstItem()
+        ' Removes the selected variable with the code rows (blank column 1) shown below it.
+        If MainFrame.curLstObj.SelectedItems.Count = 0 Then Exit Sub
+        Dim n As Integer = MainFrame.curLstObj.SelectedIndices(0)
+        If MainFrame.curLstObj.Items(n).SubItems(1).Text.Trim = "" Then Exit Sub
+        MainFrame.curLstObj.Items.RemoveAt(n)
+        Do While n < MainFrame.curLstObj.Items.Count
+            If MainFrame.curLstObj.Items(n).SubItems(1).Text.Trim > "" Then Exit Do
+            MainFrame.curLstObj.Items.RemoveAt(n)
+        Loop
+    End Sub
+    Public Sub removeAllLstItem()
+        MainFrame.curLstObj.Items.Clear()
+    End Sub
+    Public Sub copyAllLstItem()
+        ' The variable ids, separated by blanks, as pasteAllLstItem1 reads them.
+        Clipboard.SetText(joinListViewVarName(MainFrame.curLstObj, 0, " "))
+    End Sub
+    Public Sub pasteAllLstItemYvar()
+        pasteAllLstItem1(1)
+    End Sub
+    Public Sub pasteAllLstItemYCox()
+        pasteAllLstItem1(2)
+    End Sub
+    Public Sub pasteAllLstItemXgam()
+        pasteAllLstItem1(3)
+    End Sub
+
 End Module

@@ -1,0 +1,22 @@
+' TEMPORARY: removed once each class below is written for real.
+Public Class cond_missing : Inherits Form : Public txtcond As New TextBox : End Class
+Public Class cond_range : Inherits Form : Public txtcond As New TextBox : End Class
+Public Class cond_compare : Inherits Form : Public txtcond As New TextBox : End Class
+Public Class d8_varoutput : Inherits Form : Public lstnv As New ListView : End Class
+Public Class var_categorize : Inherits Form
+    Function d2var(a As String, b As String, c As String, d As String) As String
+        Return ""
+    End Function
+    Function t3var(a As String, b As String, c As String, d As String) As String
+        Return ""
+    End Function
+    Function q4var(a As String, b As String, c As String, d As String) As String
+        Return ""
+    End Function
+    Function q5var(a As String, b As String, c As String, d As String) As String
+        Return ""
+    End Function
+End Class
+Public Class var_adjusting : Inherits Form : End Class
+Public Class var_derive : Inherits Form : End Class
+Public Class var_bindcovar : Inherits Form : End Class
