@@ -238,6 +238,9 @@ Partial Public Class MainFrame
         SplitContainer2.Dock = DockStyle.Fill
 
         formObj.visible = True
+        ' Load sets MdiParent; Mono adds no MDI child to a Controls collection.
+        formObj.MdiParent = Nothing
+        formObj.TopLevel = False
         Dim fname As String
         fname = formObj.name.tostring().trim()
         SplitContainer2.Panel1.Controls.Add(formObj)

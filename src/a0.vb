@@ -70,11 +70,14 @@ Public Class a0
 
     Private Sub a0_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         headline = "EvsaTra: Simple & Powerful Statistical Data Analyzer"
-        page0 = "http://203.0.113.10/evsaTratats/page0/REN"
-        manualPath = "http://203.0.113.10/en/manuals/evsaTra"
-        tutorialPath = "http://203.0.113.10/en/tutorials/evsaTra"
-        serverPath = "http://203.0.113.10/evsaTratats"
-        website = "http://203.0.113.10/en"
+        ' The server's address is a setting: EVSATRA_SERVER, else the web server on this machine (README).
+        Dim server As String = Environment.GetEnvironmentVariable("EVSATRA_SERVER")
+        If server = "" Then server = "http://127.0.0.1:8765"
+        page0 = server & "/evsaTratats/page0/REN"
+        manualPath = server & "/en/manuals/evsaTra"
+        tutorialPath = server & "/en/tutorials/evsaTra"
+        serverPath = server & "/evsaTratats"
+        website = server & "/en"
         RwrtNrun = 1
         Dim usern As String = Environment.UserName.ToString()
         If Not allsubs.chkDataFileName(usern) Then

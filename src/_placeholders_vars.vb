@@ -1,8 +1,4 @@
-' TEMPORARY: removed once each class below is written for real.
-Public Class cond_missing : Inherits Form : Public txtcond As New TextBox : End Class
-Public Class cond_range : Inherits Form : Public txtcond As New TextBox : End Class
-Public Class cond_compare : Inherits Form : Public txtcond As New TextBox : End Class
-Public Class d8_varoutput : Inherits Form : Public lstnv As New ListView : End Class
+' TEMPORARY: removed once each class below is written for real (issues 3 and 9).
 Public Class var_categorize : Inherits Form
     Function d2var(a As String, b As String, c As String, d As String) As String
         Return ""

@@ -1,0 +1,146 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts EvsaTra once, through its own start (My.MyApplication, main form a0), on a thread of its own,
+''' and runs test code on that thread, where the program's default form instances live.
+''' Modal windows that open meanwhile (message boxes, dialogs) are handed to the answers given, in turn;
+''' a message box with no answer left is closed with its first button and its text kept in Messages.
+''' </summary>
+Public Module App
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Home As String = Path.Combine(Path.GetTempPath(), "evsatra-tests-" & Process.GetCurrentProcess().Id)
+    Private mainForm As Form
+
+    Friend ReadOnly Property Forms As EvsaTra.My.MyProject.MyForms
+        Get
+            Return EvsaTra.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>The program's folder, where the build puts the stand-ins of stubs/.</summary>
+    Public ReadOnly Property ProgramFolder As String
+        Get
+            Return Path.GetDirectoryName(GetType(EvsaTra.a0).Assembly.Location)
+        End Get
+    End Property
+
+    Public Sub Start()
+        If mainForm IsNot Nothing Then Exit Sub
+        Directory.CreateDirectory(Home)
+        ' %APPDATA% of the program is $XDG_CONFIG_HOME under Mono: one fresh folder per test run.
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Home, "config"))
+        Environment.SetEnvironmentVariable("MONO_IOMAP", "all")
+        Dim t As New Thread(Sub() AppDomain.CurrentDomain.ExecuteAssemblyByName("EvsaTra"))
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        For i = 1 To 300
+            If Application.OpenForms.Count > 0 Then mainForm = Application.OpenForms(0) : Exit For
+            Thread.Sleep(100)
+        Next
+        Assert.NotNull(mainForm)
+        Thread.Sleep(500)
+    End Sub
+
+    ''' <summary>Runs the action on the program's thread; modal windows go to the answers in turn.</summary>
+    Public Sub Run(action As Action, ParamArray answers() As Func(Of Form, Boolean))
+        Start()
+        Dim done As Exception = Nothing, finished As Boolean = False
+        mainForm.BeginInvoke(New Action(Sub()
+                                            Try
+                                                action()
+                                            Catch ex As Exception
+                                                done = ex
+                                            End Try
+                                            finished = True
+                                        End Sub))
+        Dim seen As New HashSet(Of Form), nextAnswer As Integer = 0
+        Dim limit As DateTime = Now.AddSeconds(60)
+        Do Until finished
+            Thread.Sleep(50)
+            If Now > limit Then Throw New TimeoutException("the program's thread did not come back")
+            Dim modal As Form = Nothing
+            Try
+                modal = DirectCast(mainForm.Invoke(New Func(Of Form)(Function() FindModal(seen))), Form)
+            Catch
+            End Try
+            If modal Is Nothing Then Continue Do
+            seen.Add(modal)
+            Dim answer As Func(Of Form, Boolean) = Nothing
+            If nextAnswer <= UBound(answers) Then answer = answers(nextAnswer) : nextAnswer += 1
+            mainForm.BeginInvoke(New Action(Sub() HandleModal(modal, answer)))
+        Loop
+        If done IsNot Nothing Then Throw New Exception("on the program's thread: " & done.Message, done)
+    End Sub
+
+    Public Function Run(Of T)(f As Func(Of T), ParamArray answers() As Func(Of Form, Boolean)) As T
+        Dim result As T
+        Run(Sub() result = f(), answers)
+        Return result
+    End Function
+
+    Private Function FindModal(seen As HashSet(Of Form)) As Form
+        For Each f As Form In Application.OpenForms
+            If f.Visible AndAlso f.Modal AndAlso Not seen.Contains(f) Then Return f
+        Next
+        Return Nothing
+    End Function
+
+    Private Sub HandleModal(f As Form, answer As Func(Of Form, Boolean))
+        If answer IsNot Nothing Then
+            answer(f)
+        ElseIf IsMessageBox(f) Then
+            Press(DialogResult.None)(f)
+        Else
+            f.DialogResult = DialogResult.Cancel
+        End If
+    End Sub
+
+    Public Function IsMessageBox(f As Form) As Boolean
+        Return f.GetType().Name = "MessageBoxForm"
+    End Function
+
+    ''' <summary>An answer to a message box: keep its text, close it with the result (None: its first button).</summary>
+    Public Function Press(result As DialogResult) As Func(Of Form, Boolean)
+        Return Function(f As Form)
+                   Assert.True(IsMessageBox(f), "expected a message box, got " & f.Name)
+                   Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                   If result = DialogResult.None Then
+                       Dim buttons = DirectCast(f.GetType().GetField("buttons", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Button())
+                       result = buttons(0).DialogResult
+                   End If
+                   f.DialogResult = result
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>An answer to a dialog: let the test fill it, then close it with the result.</summary>
+    Public Function Fill(Of TForm As Form)(filler As Action(Of TForm), Optional result As DialogResult = DialogResult.OK) As Func(Of Form, Boolean)
+        Return Function(f As Form)
+                   filler(DirectCast(f, TForm))
+                   If f.Visible Then f.DialogResult = result
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>Behind the licence gate, as a0.btnstart_Click leads after a0.chkSAS chose PC SAS with the SAS stand-in.</summary>
+    Public Sub EnterWithPcSas()
+        Run(Sub()
+                Forms.a0.runpcsas = True
+                Forms.a0.rununixsas = False
+                Forms.a0.sasexename = Path.Combine(ProgramFolder, "SAS.exe")
+                Forms.a0.Hide()
+                Forms.MainFrame.Show()
+                Forms.MainFrame.formload(0)
+            End Sub)
+    End Sub
+
+    ''' <summary>A new folder under the test run's home.</summary>
+    Public Function NewFolder(name As String) As String
+        Dim p = Path.Combine(Home, name & "-" & Guid.NewGuid().ToString("N").Substring(0, 6))
+        Directory.CreateDirectory(p)
+        Return p
+    End Function
+End Module
