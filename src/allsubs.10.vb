@@ -27,7 +27,8 @@ Partial Module allsubs
             Dim exAnalysis As String = "", i As Integer, tmpArray As String()
             For i = 1 To a0.ntable
                 tmpArray = Split(a0.strtbtitle(i), vbNullChar)
-                exAnalysis &= "|" & tmpArray(1)
+                ' The table's own slot is left out, so a re-saved table keeps its name and folder.
+                If i <> MainFrame.curFormObj.thisTableNumber Then exAnalysis &= "|" & tmpArray(1)
             Next i
             exAnalysis &= "|"
             ' Pipes on both sides make only whole names match; the comparison ignores case.

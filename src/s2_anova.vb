@@ -133,6 +133,7 @@ Public Class s2_anova
     End Sub
 
     Private Sub cbxcolvar_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         ' The drop reads the MainFrame.varvw row given by dragVarToTable, so it expects the drag
         ' to start from that view rather than from lstxvar, which sets -1.
         Dim varcode As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
@@ -168,6 +169,7 @@ Public Class s2_anova
     End Sub
 
     Private Sub cbxbyvar_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim varcode As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varname As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim datatype As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim

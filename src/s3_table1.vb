@@ -140,6 +140,7 @@ Public Class s3_table1
     End Sub
 
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim vname As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim iscont As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim

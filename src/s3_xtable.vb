@@ -86,6 +86,7 @@ Public Class s3_xtable
     End Sub
 
     Private Sub cbxrowvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxrowvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim dragVname, dragVset, dragVtype As String
 
         ' The variable comes from the main variable list at MainFrame.dragVarToTable, not from the
@@ -123,6 +124,7 @@ Public Class s3_xtable
     End Sub
 
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim dragVname, dragVset, dragVtype As String
 
         dragVname = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
@@ -154,6 +156,7 @@ Public Class s3_xtable
     End Sub
 
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim dragVname, dragVset, dragVtype As String
 
         dragVname = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim

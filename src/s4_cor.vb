@@ -73,7 +73,7 @@ Public Class s4_cor
         allsubs.varname2ListviewItem(strtempset(1), lstyvar)
         allsubs.varname2cbxtext(strtempset(2), cbxbyvar)
 
-        cbxmethod.Text = cbxmethod.Items(CInt(strtempset(3))).ToString
+        cbxmethod.Text = cbxmethod.Items(cbxmethod.FindString(strtempset(3))).ToString
         allsubs.parmset2CbxPopslt(strtempset(4), cbxpopslt)
         If strtempset(6) = "T" Then chkpair.Checked = True Else chkpair.Checked = False
     End Sub
@@ -180,6 +180,7 @@ Public Class s4_cor
     End Sub
 
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim nam, lab, typ As String
         nam = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         lab = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim

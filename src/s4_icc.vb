@@ -168,6 +168,7 @@ Public Class s4_icc
     End Sub
 
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim varname2 As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim strVartype As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -198,6 +199,7 @@ Public Class s4_icc
         e.Effect = DragDropEffects.Move
     End Sub
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim varname2 As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         If varlabel > "" And StrComp(varname2, varlabel, CompareMethod.Text) <> 0 Then varname2 = varname2 & ": " & varlabel

@@ -140,6 +140,7 @@ Public Class s4_polychor
         e.Effect = DragDropEffects.Move
     End Sub
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim vname As String, rname As String, vtype As String
         ' Subitems 2, 3 and 4 of the dragged varvw row hold the name, the label and the type.
         vname = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim

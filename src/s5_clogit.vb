@@ -139,6 +139,7 @@ Public Class s5_clogit
     End Sub
 
     Private Sub cbxyvar_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
 
         ' The dropped variable is found through MainFrame.dragVarToTable as a row index into
         ' MainFrame.varvw. The drag data itself is not read.
@@ -176,6 +177,7 @@ Public Class s5_clogit
     End Sub
 
     Private Sub cbxbyvar_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
 
         Dim v As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim l As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim

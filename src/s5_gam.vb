@@ -114,8 +114,9 @@ Public Class s5_gam
 
         cbxdist.Text = strArrValue(5)
 
-        If strArrValue(5) = "gaussian" And strArrValue(6) = "identity" Then chklinear.Checked = True Else chklinear.Checked = False
-        If strArrValue(5) = "binomial" And strArrValue(6) = "logit" Then chklogistic.Checked = True Else chklogistic.Checked = False
+        ' The link is saved blank (the distribution's default), so the distribution alone decides.
+        If StrComp(strArrValue(5), "gaussian", CompareMethod.Text) = 0 Then chklinear.Checked = True Else chklinear.Checked = False
+        If StrComp(strArrValue(5), "binomial", CompareMethod.Text) = 0 Then chklogistic.Checked = True Else chklogistic.Checked = False
 
         parmset2CbxPopslt(strArrValue(8), cbxpopslt)
     End Sub
@@ -234,6 +235,7 @@ Public Class s5_gam
         e.Effect = DragDropEffects.Move
     End Sub
     Private Sub cbxyvar_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim v As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim vl As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim t As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -264,6 +266,7 @@ Public Class s5_gam
         e.Effect = DragDropEffects.Move
     End Sub
     Private Sub cbxbyvar_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim v As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim vl As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim t As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim

@@ -107,7 +107,7 @@ Public Class s5_glm
         ' These set the raw saved code, e.g. "binomial", not the full list item text.
         cbxdist.Text = tmpstr(3)
         cbxlink.Text = tmpstr(4)
-        If tmpstr(3) = "gaussian" And tmpstr(4) = "identity" Then
+        If tmpstr(3) = "normal" And tmpstr(4) = "identity" Then
             chklinear.Checked = True
         Else
             chklinear.Checked = False
@@ -205,6 +205,7 @@ Public Class s5_glm
         e.Effect = DragDropEffects.Move
     End Sub
     Private Sub cbxyvar_DragDrop(sender As System.Object, e As System.Windows.Forms.DragEventArgs) Handles cbxyvar.DragDrop
+        If mainframe.dragVarToTable < 0 Then Exit Sub
         Dim varnm As String = mainframe.varvw.Items(mainframe.dragVarToTable).SubItems(2).Text.Trim()
         Dim lblnm As String = mainframe.varvw.Items(mainframe.dragVarToTable).SubItems(3).Text.Trim()
         Dim vartype As String = mainframe.varvw.Items(mainframe.dragVarToTable).SubItems(4).Text.Trim()
@@ -238,6 +239,7 @@ Public Class s5_glm
         e.Effect = DragDropEffects.Move
     End Sub
     Private Sub cbxbyvar_DragDrop(sender As System.Object, e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If mainframe.dragVarToTable < 0 Then Exit Sub
         Dim varnm As String = mainframe.varvw.Items(mainframe.dragVarToTable).SubItems(2).Text.Trim()
         Dim lblnm As String = mainframe.varvw.Items(mainframe.dragVarToTable).SubItems(3).Text.Trim()
         Dim vartype As String = mainframe.varvw.Items(mainframe.dragVarToTable).SubItems(4).Text.Trim()
@@ -271,6 +273,7 @@ Public Class s5_glm
     End Sub
 
     Private Sub cbxgeesubj_DragDrop(sender As System.Object, e As System.Windows.Forms.DragEventArgs) Handles cbxgeesubj.DragDrop
+        If mainframe.dragVarToTable < 0 Then Exit Sub
         Dim varnm As String = mainframe.varvw.Items(mainframe.dragVarToTable).SubItems(2).Text.Trim()
         Dim lblnm As String = mainframe.varvw.Items(mainframe.dragVarToTable).SubItems(3).Text.Trim()
 
@@ -363,12 +366,12 @@ Public Class s5_glm
                 chklogistic.Checked = False
             End If
         ElseIf cbxlink.Text.Trim = "" Then
-            ' Takes the link at the same list index as the chosen distribution. For example, index
-            ' 2 "poisson: (log)" gives "log". This uses SelectedIndex, so it depends on the item
-            ' order in both lists.
-            cbxlink.Text = cbxlink.Items.Item(cbxdist.SelectedIndex).ToString()
+            ' Takes the link the chosen distribution names in its item, e.g. "Gamma: inverse
+            ' (power(-1))" gives "power(-1)"; zip and zinb take log.
+            cbxlink.Text = cbxlink.Items.Item(Choose(cbxdist.SelectedIndex + 1, 0, 1, 2, 8, 2, 9, 2, 3, 2, 2)).ToString()
         ElseIf cbxdist.Text.Trim = "" Then
-            cbxdist.Text = cbxdist.Items.Item(cbxlink.SelectedIndex).ToString()
+            ' The distribution whose link that is, e.g. "clogit" gives multinomial.
+            cbxdist.Text = cbxdist.Items.Item(Choose(cbxlink.SelectedIndex + 1, 0, 1, 2, 7, 1, 7, 1, 7, 3, 5, 0)).ToString()
         End If
 
     End Sub

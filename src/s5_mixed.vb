@@ -101,6 +101,7 @@ Public Class s5_mixed
         ' This needs addPopsltCbxItems to have added at least one item.
         If Me.cbxpopslt.Text.Trim = "" Then Me.cbxpopslt.Text = Me.cbxpopslt.Items(0).ToString
         If Me.cbxcorr.Text.Trim = "" Then Me.cbxcorr.Text = Me.cbxcorr.Items(0).ToString
+        If Me.cbxdist.Text.Trim = "" Then Me.cbxdist.Text = Me.cbxdist.Items(0).ToString
     End Sub
 
     Public Sub importTable(ByVal n As Integer)
@@ -160,7 +161,7 @@ Public Class s5_mixed
         End If
     End Sub
 
-    Private Sub lstcovf_dClick(sender As Object, e As MouseEventArgs) Handles lstcovf.DoubleClick
+    Private Sub lstcovf_dClick(sender As Object, e As EventArgs) Handles lstcovf.DoubleClick
         Call allsubs.showTableListViewTheVarCode()
     End Sub
 
@@ -206,6 +207,7 @@ Public Class s5_mixed
         e.Effect = DragDropEffects.Move
     End Sub
     Private Sub cbxyvar_DragDrop(sender As Object, e As DragEventArgs) Handles cbxyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim varlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varVlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim vartype As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -232,6 +234,7 @@ Public Class s5_mixed
         e.Effect = DragDropEffects.Move
     End Sub
     Private Sub cbxbyvar_DragDrop(sender As Object, e As DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim varlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varVlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim vartype As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -260,6 +263,7 @@ Public Class s5_mixed
         e.Effect = DragDropEffects.Move
     End Sub
     Private Sub cbxsubj_DragDrop(sender As Object, e As DragEventArgs) Handles cbxsubj.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim varlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varVlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         If varVlabel > "" And StrComp(varlabel, varVlabel, CompareMethod.Text) <> 0 Then varlabel = varlabel + ": " + varVlabel
@@ -300,7 +304,7 @@ Public Class s5_mixed
         strat = "*" + Split(Me.cbxbyvar.Text.Trim, ":")(0) + "*"
 
         ' Only a dependent variable of type 0 gets past this check.
-        If allsubs.varname2vartype(dv) <> 0 Then
+        If allsubs.varname2vartype(Split(Me.cbxyvar.Text.Trim, ":")(0)) <> 0 Then
             MsgBox("Dependent variable should be continuous and fit a Gaussian distribution!")
             Return
         End If

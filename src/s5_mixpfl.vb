@@ -135,6 +135,7 @@ Public Class s5_mixpfl
     End Sub
 
     Private Sub cbxyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         ' Browser columns 2, 3 and 4 hold the name, label and type of the dragged variable.
         Dim tmp As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim strname As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
@@ -173,6 +174,7 @@ Public Class s5_mixpfl
     End Sub
 
     Private Sub cbxxvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxxvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim tmp As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim strname As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim strtype As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -207,6 +209,7 @@ Public Class s5_mixpfl
     End Sub
 
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim tmp As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim strname As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim strtype As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -245,6 +248,7 @@ Public Class s5_mixpfl
     End Sub
 
     Private Sub cbxsubj_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxsubj.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim tmp As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim strname As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
 
@@ -316,6 +320,7 @@ Public Class s5_mixpfl
     End Sub
 
     Private Sub cbxtimevar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxtimevar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim tmp As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim strname As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
 

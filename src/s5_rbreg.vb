@@ -134,6 +134,7 @@ Public Class s5_rbreg
     End Sub
 
     Private Sub cbxyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim dependvar As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varnamehere As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim typehere As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -168,6 +169,7 @@ Public Class s5_rbreg
     End Sub
 
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim byvar As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varnamehere As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim typehere As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -198,6 +200,7 @@ Public Class s5_rbreg
     End Sub
 
     Private Sub cbxgeesubj_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxgeesubj.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim repvar As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varnamehere As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         If varnamehere > "" And StrComp(repvar, varnamehere, CompareMethod.Text) <> 0 Then repvar = repvar & ": " & varnamehere
