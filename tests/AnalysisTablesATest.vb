@@ -6,6 +6,8 @@ Imports System.Reflection
 ''' </summary>
 Public Class AnalysisTablesATest
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    ''' <summary>Answers for the message boxes a Run may show (each closed with Yes, or OK).</summary>
+    Private Shared ReadOnly Yes As Func(Of Form, Boolean)() = Enumerable.Repeat(App.Press(DialogResult.Yes), 4).ToArray()
 
     ''' <summary>The demo project, with the SAS stand-in taken from the test's own folder (not a shadow copy).</summary>
     Private Shared Function OpenDemo() As String
@@ -121,7 +123,7 @@ Public Class AnalysisTablesATest
                                 FillForm(f, fill)
                                 Assert.Equal("", Run(f))
                                 Return f.GetType().GetField("strtbvset").GetValue(f) & "/" & Checks(f)
-                            End Function)
+                            End Function, Yes)
         Dim text = File.ReadAllText(sas)
         For Each s In expected.Split("|"c)
             Assert.Contains(s, text)
@@ -141,7 +143,7 @@ Public Class AnalysisTablesATest
                     Assert.Equal("", Run(f))
                     Assert.Equal(name, Split(App.Forms.a0.strtbtitle(1), vbNullChar)(1))
                     mf.act2menuItemName("U0_saveProject")
-                End Sub)
+                End Sub, Yes)
         Assert.Equal({Path.Combine(dir, name)}, Directory.GetDirectories(dir))
         ' The project reopens with the table.
         App.Run(Sub()
@@ -150,7 +152,7 @@ Public Class AnalysisTablesATest
                     Assert.Equal(1, App.Forms.a0.ntable)
                     Assert.Equal(Split(saved, "/")(0), App.Forms.a0.strtbvset(1))
                     Assert.Equal(Split(App.Forms.a0.strtbtitle(1), vbNullChar)(0), App.Forms.MainFrame.trvw.Nodes(2).Text)
-                End Sub)
+                End Sub, Yes)
     End Sub
 
     <Fact>
@@ -186,7 +188,7 @@ Public Class AnalysisTablesATest
                     Assert.Equal(3, f.lstcovf.Items.Count)
                     Assert.Equal("Dependent variable should be continuous and fit a Gaussian distribution!", Run(f))
                     Assert.Equal(0, App.Forms.a0.ntable)
-                End Sub)
+                End Sub, Yes)
     End Sub
 
     ''' <summary>The demo project with two tables run: 1 two sample t test, 2 normality test.</summary>
