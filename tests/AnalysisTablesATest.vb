@@ -183,7 +183,8 @@ Public Class AnalysisTablesATest
                     App.Forms.MainFrame.act2menuItemName("S_143_s5_mixed")
                     Dim f As EvsaTra.s5_mixed = App.Forms.MainFrame.curFormObj
                     FillForm(f, "cbxyvar=SEX;lstcovf=GROUP;cbxsubj=ID")
-                    ' Mono raises DoubleClick with a plain EventArgs: GROUP's codes are shown under it.
+                    ' A double-click on GROUP (Mono raises DoubleClick with a plain EventArgs) shows its codes under it.
+                    GetType(Control).GetMethod("OnMouseUp", Flags).Invoke(f.lstcovf, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
                     GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(f.lstcovf, {EventArgs.Empty})
                     Assert.Equal(3, f.lstcovf.Items.Count)
                     Assert.Equal("Dependent variable should be continuous and fit a Gaussian distribution!", Run(f))
