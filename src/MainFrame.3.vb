@@ -365,11 +365,14 @@ Partial Public Class MainFrame
         ' A non-numeric code leaves the form unopened without any message.
         If Not IsNumeric(mcode) Then Exit Sub
         Dim n As Integer = 0
-        ' Codes above 500 share module 500 and carry a sub-number. For example, 503 opens module
-        ' 500 with n = 3.
+        ' Codes above 500 share module 500 and carry a sub-number, as in openTableByIndex; so do
+        ' codes 401-499 with module 400. For example, 503 opens module 500 with n = 3.
         If CDbl(mcode) > 500 Then
             n = CInt(CDbl(mcode) - 500)
             mcode = CStr(500)
+        ElseIf CDbl(mcode) > 400 And CDbl(mcode) < 500 Then
+            n = CInt(CDbl(mcode) - 400)
+            mcode = CStr(400)
         End If
         Dim theform As Object = ObjectFinder.CreateForm(Split(Trim(tn(3)), " ")(0))
         Call openTableForm(theTableNumber, CInt(mcode), n, theform)

@@ -18,8 +18,8 @@ Partial Module allsubs
 
         Dim newAnalysis As String = ""
         If InStr(MainFrame.curFormObj.sasmacLsbName, "_") > 0 Then
-            ' Takes the text between the first and second underscore, so "mac_reg_x" gives "reg".
-            newAnalysis = Trim(a0.projname & "_" & MainFrame.curFormObj.thisTableNumber & "_" & Split(MainFrame.curFormObj.sasmacLsbName, "_")(1))
+            ' Takes the text between the first and second underscore of the first macro name: "t4_mreg t4_mxx1" gives "mreg".
+            newAnalysis = Trim(a0.projname & "_" & MainFrame.curFormObj.thisTableNumber & "_" & Split(Split(MainFrame.curFormObj.sasmacLsbName, " ")(0), "_")(1))
         Else
             newAnalysis = Trim(a0.projname & "_" & MainFrame.curFormObj.thisTableNumber & "_anal")
         End If

@@ -119,13 +119,13 @@ Public Class t3_sreg
         inputvarStr2Listview(a0.yvar, Me.lstyvar, True, 2)
         inputvarStr2Listview(a0.xvar, Me.lstxvar, False, 2)
         inputvarStr2Listview(a0.covf, Me.lstcovf, False, 2)
-        varname2ListviewItem(Split(a0.byvar, ":")(0), Me.lstcovp)
         inputvarStr2Listview(a0.covp, Me.lstcovp, False, 1)
+        ' varname2ListviewItem clears the list first, so the names already listed are passed again.
         If a0.byvar > "" Then
-            varname2ListviewItem(Split(a0.byvar, ":")(0), Me.lstcovp)
+            varname2ListviewItem(joinListViewVarName(Me.lstcovp, 1, " ") & " " & Split(a0.byvar, ":")(0), Me.lstcovp)
         End If
         If a0.colvar > "" Then
-            varname2ListviewItem(Split(a0.colvar, ":")(0), Me.lstcovp)
+            varname2ListviewItem(joinListViewVarName(Me.lstcovp, 1, " ") & " " & Split(a0.colvar, ":")(0), Me.lstcovp)
         End If
     End Sub
     '

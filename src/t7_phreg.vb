@@ -114,7 +114,9 @@ Public Class t7_phreg
         ' With neither outcomes nor risk factors, no lists are seeded and the column and row
         ' options are left untouched.
         If Trim(a0.yvar) = "" And Trim(a0.xvar) = "" Then Exit Sub
-        allsubs.inputvarStr2Listview(a0.yvar, lstyvar, True, 2)
+        ' Column 4 of the outcome list is Ties, so outcomes come in without distribution and link.
+        allsubs.inputvarStr2Listview(a0.yvar, lstyvar, False, 2)
+        For Each itm As ListViewItem In lstyvar.Items : itm.SubItems.Add("Breslow") : Next
         allsubs.inputvarStr2Listview(a0.xvar, lstxvar, False, 2)
         allsubs.inputvarStr2Listview(a0.covf, lstadj1, False, 2)
         ' Model 2 gets the model-1 adjusters plus a0.covp, so it nests model 1.
@@ -263,7 +265,7 @@ Public Class t7_phreg
             unboldlabel()
             lblyvar.Font = New System.Drawing.Font(lblyvar.Font, FontStyle.Bold)
         End If
-        If e.Button = System.Windows.Forms.MouseButtons.Right Then allsubs.showlstYvarContextMenu(lstyvar, 2, 0)
+        If e.Button = System.Windows.Forms.MouseButtons.Right Then allsubs.showlstYvarContextMenu(lstyvar, 2, 1)
     End Sub
     Private Sub lstyvar_drag(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstyvar.ItemDrag
         ' Marks the drag as this list's own items rather than a MainFrame.varvw row.

@@ -37,18 +37,18 @@ Public Class t8_pwreg
         Call unboldlabel()
         lblyvar.Font = New Font(lblyvar.Font, FontStyle.Bold)
         MainFrame.curLstObj = lstyvar
-        txttitle.Text = "Threshold effect analysis using piece-wise linear regression"
-
-        ' These defaults are set before InitialInput or import, so a saved or entered value
-        ' overrides them.
-        cbxpopslt.SelectedIndex = 0
-        cbxcolprn.SelectedIndex = 1
-        cbxdec.SelectedIndex = 0
-
         thisTableNumber = importTableNumber
         If importTableNumber = 0 Then
             InitialInput()
         End If
+        txttitle.Text = "Threshold effect analysis using piece-wise linear regression"
+
+        ' These defaults are set after InitialInput, which clears the form, and before import, so
+        ' a saved value overrides them.
+        cbxpopslt.Text = cbxpopslt.Items(0).ToString
+        cbxcolprn.SelectedIndex = 1
+        cbxdec.SelectedIndex = 0
+
         If importTableNumber > 0 Then
             import(importTableNumber)
         End If

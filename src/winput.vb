@@ -292,8 +292,8 @@ Public Class winput
         Dim tbset() As String
         ' Fields are positional and match getStrTbVset: 0-2 outcome, distribution, link; 3 risk
         ' factors; 4 adjusting; 5 stratifier; 6-8 par1, par2, output format; 9-10 GEE; 11
-        ' decimals; 12 population; 15 time; 16 check box; 17 column variable. Fields 6-8 are read
-        ' as 1-based item positions, so "3" selects Items(2). The test > "0" is a string
+        ' decimals; 12 population; 15 time; 16 check box; 17 column variable. Field 8 is read
+        ' as a 1-based item position, so "3" selects Items(2). The test > "0" is a string
         ' comparison, so "" and "0" leave the combo alone.
         tbset = Split(a0.strtbvset(n), vbNullChar)
         If tbset(0) > "" Then
@@ -315,10 +315,13 @@ Public Class winput
             Dim bvar As String = tbset(5)
             allsubs.varname2cbxtext(bvar, cbxbyvar)
         End If
-        '' tbset(6) par1
-        If tbset(6) > "0" Then cbxpar1.Text = cbxpar1.Items(CDbl(tbset(6)) - 1).ToString
-        '' tbset(7) par2
-        If tbset(7) > "0" Then cbxpar2.Text = cbxpar2.Items(CDbl(tbset(7)) - 1).ToString
+        '' tbset(6) par1, tbset(7) par2: saved as the item text before ":", so the item is found by it
+        For Each itm As String In cbxpar1.Items
+            If Trim(Split(itm, ":")(0)) = tbset(6) Then cbxpar1.Text = itm
+        Next
+        For Each itm As String In cbxpar2.Items
+            If Trim(Split(itm, ":")(0)) = tbset(7) Then cbxpar2.Text = itm
+        Next
         '' tbset(8) colprn
         If tbset(8) > "0" Then cbxcolprn.Text = cbxcolprn.Items(CDbl(tbset(8)) - 1).ToString
         If tbset(9) > "" Then
