@@ -23,6 +23,7 @@ Partial Class matchsetting
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.OK_Button = New System.Windows.Forms.Button
+        Me.Cancel_Button = New System.Windows.Forms.Button
         Me.chkdup2 = New System.Windows.Forms.CheckBox
         Me.Label2 = New System.Windows.Forms.Label
         Me.chkdup1 = New System.Windows.Forms.CheckBox
@@ -37,6 +38,15 @@ Partial Class matchsetting
         Me.OK_Button.Size = New System.Drawing.Size(79, 32)
         Me.OK_Button.TabIndex = 0
         Me.OK_Button.Text = "OK"
+        '
+        'Cancel_Button
+        '
+        Me.Cancel_Button.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.Cancel_Button.Location = New System.Drawing.Point(456, 101)
+        Me.Cancel_Button.Name = "Cancel_Button"
+        Me.Cancel_Button.Size = New System.Drawing.Size(79, 32)
+        Me.Cancel_Button.TabIndex = 1
+        Me.Cancel_Button.Text = "Cancel"
         '
         'chkdup2
         '
@@ -80,11 +90,13 @@ Partial Class matchsetting
         'matchsetting
         '
         Me.AcceptButton = Me.OK_Button
+        Me.CancelButton = Me.Cancel_Button
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(558, 253)
         Me.ControlBox = False
         Me.Controls.Add(Me.OK_Button)
+        Me.Controls.Add(Me.Cancel_Button)
         Me.Controls.Add(Me.txtdupid)
         Me.Controls.Add(Me.chkdup2)
         Me.Controls.Add(Me.Label2)
@@ -101,6 +113,7 @@ Partial Class matchsetting
 
     End Sub
     Friend WithEvents OK_Button As System.Windows.Forms.Button
+    Friend WithEvents Cancel_Button As System.Windows.Forms.Button
     Friend WithEvents chkdup2 As System.Windows.Forms.CheckBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents chkdup1 As System.Windows.Forms.CheckBox

@@ -243,6 +243,7 @@ Public Class s6_lifett
         lstdata.Columns.Clear()
         lifett.Items.Clear()
         mortalityfile.Text = ""
+        c = -1
     End Sub
 
     Public Sub clearLifett()
@@ -278,8 +279,7 @@ Public Class s6_lifett
         If pastetext = "" Then Exit Sub
         ' firstly clear lstdata
         clearData()
-        ' Lines are split on CR LF only.
-        Dim eachLine() As String = Split(pastetext, vbCrLf)
+        Dim eachLine() As String = Split(pastetext.Replace(vbCr, ""), vbLf)
         Dim dlmTxt = getDelim(eachLine(0))
         Dim numField As Integer = getlvwColumn(allsubs.StrmultipleSpace2oneSpace(eachLine(0)), dlmTxt, False)
         For i As Integer = 1 To UBound(eachLine)
@@ -291,7 +291,7 @@ Public Class s6_lifett
     Public Sub pasteData()
         Dim pastetext As String = Windows.Forms.Clipboard.GetText().ToString.Trim
         If pastetext = "" Then Exit Sub
-        Dim eachLine() As String = Split(pastetext, vbCrLf)
+        Dim eachLine() As String = Split(pastetext.Replace(vbCr, ""), vbLf)
         Dim dlmTxt = getDelim(eachLine(0))
         Dim numField As Integer = 0
         If lstdata.Columns.Count > 0 Then
@@ -367,6 +367,8 @@ Public Class s6_lifett
         For i As Integer = 0 To lstdata.Items.Count - 1
             lstdata.Items.Item(i).SubItems.RemoveAt(sltcolumn)
         Next
+        ' The mortality column goes with it, or moves left with the columns after it.
+        If c = sltcolumn Then c = -1 Else If c > sltcolumn Then c = c - 1
         lifett.Items.Clear()
     End Sub
 

@@ -446,7 +446,7 @@ Public Class textMatch
         Dim i, j As Integer
         Dim blank0 As Boolean
         blank0 = False
-        If id.ToUpper() <> id2.ToUpper() Then blank0 = True
+        If id.ToUpper() <> id2.ToUpper() Or id2 = "" Then blank0 = True
         For j = 0 To lvw2.Columns.Count - 1
             If blank0 Or idcol2 <> cOrder2(j) Then lvw.Columns.Add(lvw2.Columns(cOrder2(j)).Text)
         Next
@@ -682,9 +682,9 @@ Public Class textMatch
 
         insidetxt = Clipboard.GetText().ToString().Trim
         If insidetxt = "" Then Return
-        ' Lines are split on CR LF only, and the earlier Trim drops leading and trailing blank
-        ' lines.
-        insidedata = Split(insidetxt, vbCrLf)
+        ' Lines are split on LF, with or without CR, and the earlier Trim drops leading and
+        ' trailing blank lines.
+        insidedata = Split(insidetxt.Replace(vbCr, ""), vbLf)
         ' If no delimiter is found, Split with "" returns the whole line as one field, so each
         ' line becomes a single column.
         datadlm = getDelim(insidedata(0))
@@ -718,7 +718,7 @@ Public Class textMatch
 
         insidetxt = Clipboard.GetText().ToString().Trim
         If insidetxt = "" Then Exit Sub
-        insidedata = Split(insidetxt, vbCrLf)
+        insidedata = Split(insidetxt.Replace(vbCr, ""), vbLf)
         datadlm = getDelim(insidedata(0))
         If pastIdx = 1 Then
             If lvw.Columns.Count = 0 Then ncol = getlvwColumn(insidedata(0), datadlm, 1, True)
@@ -938,10 +938,8 @@ Public Class textMatch
         Return
     End Sub
     Private Sub matchcombine1_Click(sender As System.Object, e As System.EventArgs) Handles matchcombine1.Click
-        ' The dialog is modal; matchCombine runs after it closes, whatever its result, and reads
-        ' chkdup2 from it.
-        matchsetting.ShowDialog()
-        matchCombine()
+        ' The dialog is modal; matchCombine runs after it closes with OK, and reads chkdup2 from it.
+        If matchsetting.ShowDialog() = DialogResult.OK Then matchCombine()
         Return
     End Sub
     Private Sub menuSaveFile1_Click(sender As System.Object, e As System.EventArgs) Handles menuSaveFile1.Click
@@ -968,9 +966,9 @@ Public Class textMatch
         setColOrder(1)
         tmp = ""
         sw = New StreamWriter(outxlsname)
-        oneline = lvw.Columns(cOrder(0)).Text
+        oneline = lvw.Columns(cOrder(0)).Text.TrimStart("*"c)
         For i = 1 To lvw.Columns.Count - 1
-            oneline = oneline & vbTab & lvw.Columns(cOrder(i)).Text
+            oneline = oneline & vbTab & lvw.Columns(cOrder(i)).Text.TrimStart("*"c)
         Next
         sw.WriteLine(oneline)
         For i = 0 To lvw.Items.Count - 1

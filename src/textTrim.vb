@@ -117,8 +117,8 @@ Public Class textTrim
         End If
 
 
-        ' Splits on CRLF only. Blank pasted lines are skipped below.
-        thetxtline = Split(thetxt, vbCrLf, -1, CompareMethod.Binary)
+        ' Splits on LF, with or without CR. Blank pasted lines are skipped below.
+        thetxtline = Split(thetxt.Replace(vbCr, ""), vbLf, -1, CompareMethod.Binary)
         ReDim Preserve txtline(maxlines + UBound(thetxtline) + 1)
 
         ' A maxlines of 0 is taken as empty, so the first pasted line gets index 0.
@@ -1201,7 +1201,7 @@ Public Class textTrim
 
                 End If
                 If lastline > 0 Then
-                    If ncase >= lastline Then Exit Do
+                    If ncase > lastline - obs1line Then Exit Do
                 End If
 
             Loop

@@ -60,7 +60,7 @@ Public Module App
         Dim limit As DateTime = Now.AddSeconds(60)
         Do Until finished
             Thread.Sleep(50)
-            If Now > limit Then Throw New TimeoutException("the program's thread did not come back")
+            If Now > limit Then Throw New TimeoutException("the program's thread did not come back; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name & If(f.Modal, "(modal)", "") & If(f.Visible, "", "(hidden)") & f.Text)))
             Dim modal As Form = Nothing
             Try
                 modal = DirectCast(mainForm.Invoke(New Func(Of Form)(Function() FindModal(seen))), Form)
@@ -82,6 +82,8 @@ Public Module App
     End Function
 
     Private Function FindModal(seen As HashSet(Of Form)) As Form
+        ' A dialog shown again (Mono reuses a file dialog's form) counts as new once it was closed.
+        seen.RemoveWhere(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms
             If f.Visible AndAlso f.Modal AndAlso Not seen.Contains(f) Then Return f
         Next
@@ -108,8 +110,12 @@ Public Module App
                    Assert.True(IsMessageBox(f), "expected a message box, got " & f.Name)
                    Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                    If result = DialogResult.None Then
-                       Dim buttons = DirectCast(f.GetType().GetField("buttons", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Button())
-                       result = buttons(0).DialogResult
+                       Select Case CType(f.GetType().GetField("msgbox_buttons", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), MessageBoxButtons)
+                           Case MessageBoxButtons.YesNo, MessageBoxButtons.YesNoCancel : result = DialogResult.Yes
+                           Case MessageBoxButtons.AbortRetryIgnore : result = DialogResult.Abort
+                           Case MessageBoxButtons.RetryCancel : result = DialogResult.Retry
+                           Case Else : result = DialogResult.OK
+                       End Select
                    End If
                    f.DialogResult = result
                    Return True

@@ -1,0 +1,105 @@
+''' <summary>The text tools and the life table: their work is done in the program, with no SAS.</summary>
+Public Class TextToolsTest
+    ''' <summary>Answers a file dialog: the dialog's file name becomes the path, then OK.</summary>
+    Private Shared Function ChooseFile(dialog As Func(Of FileDialog), path As String) As Func(Of Form, Boolean)
+        Return Function(f As Form)
+                   dialog().FileName = path
+                   f.DialogResult = DialogResult.OK
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>A column header click: the form keeps the clicked column in its field sltcolumn.</summary>
+    Private Shared Sub ClickColumn(form As Form, column As Integer)
+        form.GetType().GetField("sltcolumn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, column)
+    End Sub
+
+    Private Shared Function WriteFile(name As String, ParamArray lines() As String) As String
+        Dim p = Path.Combine(App.NewFolder("text"), name)
+        File.WriteAllText(p, String.Join(vbLf, lines) & vbLf)
+        Return p
+    End Function
+
+    <Fact>
+    Public Sub TextTrimKeepsTheChosenRowsAndColumns()
+        Dim src = WriteFile("in.csv", "id,age,sbp", "1,34,120", "2,51,135", "3,47,128", "4,62,141", "5,29,117", "6,55,139")
+        Dim out = Path.Combine(Path.GetDirectoryName(src), "out.xls")
+        App.EnterWithPcSas()
+        App.Run(Sub()
+                    App.Forms.MainFrame.act2menuItemName("U5_textTools")
+                    Application.OpenForms.OfType(Of EvsaTra.textTools).Last().btntrim.PerformClick()
+                    App.Forms.textTrim.menuOpen.PerformClick()
+                End Sub, ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, src))
+        App.Run(Sub()
+                    Dim t = App.Forms.textTrim
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 2 : t.setobs1()
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 4 : t.setobsn()
+                    ClickColumn(t, 2) : t.deleteColumn()
+                    t.menuOfname.PerformClick()
+                End Sub, App.Press(DialogResult.Yes), ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
+        Assert.Equal({"id" & vbTab & "sbp", "2" & vbTab & "135", "3" & vbTab & "128", "4" & vbTab & "141"}, File.ReadAllLines(out))
+    End Sub
+
+    ''' <summary>Opens File I and File II in textMatch through its Open buttons.</summary>
+    Private Shared Sub OpenInTextMatch(file1 As String, file2 As String)
+        App.EnterWithPcSas()
+        App.Run(Sub()
+                    App.Forms.MainFrame.act2menuItemName("U5_textTools")
+                    Application.OpenForms.OfType(Of EvsaTra.textTools).Last().btnmatch.PerformClick()
+                    App.Forms.textMatch.refreshme()
+                    App.Forms.textMatch.btnopen1.PerformClick()
+                End Sub, ChooseFile(Function() App.Forms.textMatch.OpenFileDialog1, file1))
+        App.Run(Sub() App.Forms.textMatch.btnopen2.PerformClick(), ChooseFile(Function() App.Forms.textMatch.OpenFileDialog1, file2))
+    End Sub
+
+    ''' <summary>A header click on table 1 or 2, then "Set as primary ID".</summary>
+    Private Shared Sub SetId(table As Integer, column As Integer)
+        Dim t = App.Forms.textMatch
+        t.GetType().GetField("curlvw", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(t, table)
+        ClickColumn(t, column)
+        If table = 2 Then t.GetType().GetField("sltcolumn2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(t, column)
+        t.setColumn2ID()
+    End Sub
+
+    <Fact>
+    Public Sub TextMatchMergesTwoFilesByTheirIdAndSavesFileI()
+        Dim f1 = WriteFile("visits.txt", "ID" & vbTab & "AGE", "3" & vbTab & "47", "1" & vbTab & "34", "2" & vbTab & "51", "4" & vbTab & "62", "5" & vbTab & "29")
+        Dim f2 = WriteFile("lab.csv", "SBP,ID", "135,2", "120,1", "141,4", "117,5", "128,3")
+        OpenInTextMatch(f1, f2)
+        App.Run(Sub()
+                    SetId(1, 0) : SetId(2, 1)
+                    App.Forms.textMatch.menuFile1.ShowDropDown() : App.Forms.textMatch.matchcombine1.PerformClick()
+                    App.Forms.textMatch.btnsave.PerformClick()
+                End Sub, App.Fill(Of EvsaTra.matchsetting)(Sub(d) d.OK_Button.PerformClick()))
+        Dim lines = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(f1), "visits_new.xls"))
+        Assert.Equal({"ID" & vbTab & "AGE" & vbTab & "SBP", "1" & vbTab & "34" & vbTab & "120", "2" & vbTab & "51" & vbTab & "135", "3" & vbTab & "47" & vbTab & "128"}, lines.Take(4).ToArray())
+        Assert.Equal(6, lines.Length)
+    End Sub
+
+    <Fact>
+    Public Sub TextMatchAddsAllOfFileIIColumnsWhenNoIdIsSet()
+        Dim f1 = WriteFile("a.txt", "ID" & vbTab & "AGE", "1" & vbTab & "34", "2" & vbTab & "51")
+        Dim f2 = WriteFile("b.txt", "SBP" & vbTab & "DBP", "120" & vbTab & "80", "135" & vbTab & "85")
+        OpenInTextMatch(f1, f2)
+        App.Run(Sub()
+                    App.Forms.textMatch.menuFile1.ShowDropDown() : App.Forms.textMatch.addcolumn1.PerformClick()
+                    App.Forms.textMatch.btnsave.PerformClick()
+                End Sub)
+        Assert.Equal({"ID" & vbTab & "AGE" & vbTab & "SBP" & vbTab & "DBP", "1" & vbTab & "34" & vbTab & "120" & vbTab & "80", "2" & vbTab & "51" & vbTab & "135" & vbTab & "85"},
+                     File.ReadAllLines(Path.Combine(Path.GetDirectoryName(f1), "a_new.xls")))
+    End Sub
+
+    <Fact>
+    Public Sub MatchSettingCancelLeavesFileIAsItWas()
+        Dim f1 = WriteFile("c.txt", "ID" & vbTab & "AGE", "1" & vbTab & "34")
+        Dim f2 = WriteFile("d.txt", "ID" & vbTab & "SBP", "1" & vbTab & "120")
+        OpenInTextMatch(f1, f2)
+        Dim columns = App.Run(Function()
+                                  SetId(1, 0) : SetId(2, 0)
+                                  App.Forms.textMatch.menuFile1.ShowDropDown() : App.Forms.textMatch.matchcombine1.PerformClick()
+                                  Return App.Forms.textMatch.lvw.Columns.Count
+                              End Function, App.Fill(Of EvsaTra.matchsetting)(Sub(d) d.Cancel_Button.PerformClick()))
+        Assert.Equal(2, columns)
+    End Sub
+End Class
