@@ -6,15 +6,15 @@ Public Class var_edit
         Dim arrV() As String = Split(a0.vtxt(a0.vidx), Chr(0))
         lbloldname.Text = arrV(0)
 
-        Dim basename As String = lbloldname.Text.Trim + ".NEW"
+        Dim basename As String = lbloldname.Text.Trim + "_NEW"
 
         Dim i As Integer = 0
 
-        ' Each clash appends the counter to the current name. If AGE.NEW and AGE.NEW.1 both exist,
-        ' the result is AGE.NEW.1.2.
+        ' Each clash appends the counter to the current name. If AGE_NEW and AGE_NEW_1 both exist,
+        ' the result is AGE_NEW_1_2.
         Do While IsVNameExist(basename) = True
             i = i + 1
-            basename = basename + "." + CStr(i)
+            basename = basename + "_" + CStr(i)
         Loop
         lblnewname.Text = basename
 
@@ -32,8 +32,8 @@ Public Class var_edit
         newname = newname.ToUpper.Trim
         ' An empty answer, including Cancel, keeps the current name.
         If newname = "" Then Exit Sub
-        ' Underscores are turned into dots before the name is checked.
-        newname = Replace(newname, "_", ".")
+        ' Dots are turned into underscores before the name is checked: a SAS name has no dot.
+        newname = Replace(newname, ".", "_")
         If IsVNameExist(newname) = False Then
             lblnewname.Text = newname
         Else
@@ -172,7 +172,7 @@ ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles 
         If cond1 = "" And cond2 = "" And cond3 = "" Then Exit Sub
 
         ' The new variable starts as a copy of the original. Each kept condition then overwrites
-        ' it with its value. Example: "AGE.NEW= AGE; if (AGE>100 & (AGE^=.)) then AGE.NEW=99;"
+        ' it with its value. Example: "AGE_NEW= AGE; if (AGE>100 & (AGE^=.)) then AGE_NEW=99;"
         Dim expr As String = newname & "= " & arrV(0)
         If cond1 > "" Then expr = expr & "; if (" & cond1 & ") then " & newname & "=" & nv1 & ";"
         If cond2 > "" Then expr = expr & "; if (" & cond2 & ") then " & newname & "=" & nv2 & ";"

@@ -45,7 +45,7 @@ Public Class view_inputlabel
         sltvidx = vidx
         vtxt = a0.vtxt(CInt(varid.Trim))
 
-        If curcodeidx = 0 Then curcodeidx = codeidx
+        curcodeidx = codeidx
         labelVarCode(vtxt, codeidx)
     End Sub
     Public Sub labelVarCode(vv As String, cidx As Integer)
