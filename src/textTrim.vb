@@ -687,7 +687,8 @@ Public Class textTrim
         showdata()
 
     End Sub
-    Private Sub sl_MyScroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles sl.MyScroll
+    Private Sub sl_MyScroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles sl.MyScroll, lsttxtline.MouseWheel, lsttxtline.MouseMove, lsttxtline.KeyUp
+        ' Mono's list box scrolls without WM_VSCROLL, so its wheel, keys and pointer are watched too.
 
         ' Loads the next 500 lines once the top visible entry is within 200 of the last loaded
         ' line.

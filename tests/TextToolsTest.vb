@@ -102,4 +102,49 @@ Public Class TextToolsTest
                               End Function, App.Fill(Of EvsaTra.matchsetting)(Sub(d) d.Cancel_Button.PerformClick()))
         Assert.Equal(2, columns)
     End Sub
+
+    <Fact>
+    Public Sub LifeTableIsComputedFromTheMortalityColumnAndSaved()
+        Dim src = WriteFile("mort.txt", "AREA" & vbTab & "Q", "north" & vbTab & "0.01", "north" & vbTab & "0.002", "north" & vbTab & "0.5", "north" & vbTab & "1")
+        Dim out = Path.Combine(Path.GetDirectoryName(src), "lifett.txt")
+        App.EnterWithPcSas()
+        App.Run(Sub()
+                    App.Forms.MainFrame.act2menuItemName("U5_s6_lifett")
+                    Application.OpenForms.OfType(Of EvsaTra.s6_lifett).Last().btnbrowsefile.PerformClick()
+                End Sub, ChooseFile(Function() App.Forms.a1_newproject.OpenFileDialog1, src))
+        App.Run(Sub()
+                    Dim t = Application.OpenForms.OfType(Of EvsaTra.s6_lifett).Last()
+                    ClickColumn(t, 1) : t.GetType().GetMethod("setColumnMortality", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t, Nothing)
+                    ' The mortality column moves left when a column before it is deleted.
+                    ClickColumn(t, 0) : t.deleteColumn()
+                    t.btnrun.PerformClick()
+                    t.btnsave.PerformClick()
+                End Sub, App.Press(DialogResult.Yes), ChooseFile(Function() App.Forms.a1_newproject.OpenFileDialog1, out))
+        Dim lines = File.ReadAllLines(out)
+        Assert.Equal(5, lines.Length)
+        ' Age 0: 100000 start, 1000 deaths (q 0.01); age 1: 99000 start, 198 deaths.
+        Assert.StartsWith("0" & vbTab & "100000" & vbTab & "1000" & vbTab, lines(1))
+        Assert.StartsWith("1" & vbTab & "99000" & vbTab & "198" & vbTab, lines(2))
+    End Sub
+
+    <Fact>
+    Public Sub TextTrimStopsAtTheLastLineOfAPartlyReadFile()
+        Dim rows = Enumerable.Range(1, 1100).Select(Function(i) i & "," & (i * 2)).ToList()
+        rows.Insert(0, "id,dose")
+        Dim src = WriteFile("big.csv", rows.ToArray())
+        Dim out = Path.Combine(Path.GetDirectoryName(src), "big.xls")
+        App.EnterWithPcSas()
+        App.Run(Sub()
+                    App.Forms.textTrim.initialRead() : App.Forms.textTrim.initialSave()
+                    App.Forms.textTrim.menuOpen.PerformClick()
+                End Sub, ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, src), App.Press(DialogResult.No))
+        App.Run(Sub()
+                    Dim t = App.Forms.textTrim
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 2 : t.setobs1()
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 4 : t.setobsn()
+                    t.menuOfname.PerformClick()
+                End Sub, App.Press(DialogResult.Yes), ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
+        Assert.Equal({"id" & vbTab & "dose", "2" & vbTab & "4", "3" & vbTab & "6", "4" & vbTab & "8"}, File.ReadAllLines(out))
+    End Sub
 End Class
