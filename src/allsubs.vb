@@ -40,8 +40,9 @@ Partial Module allsubs
         Dim dirname() As String
 
         Token = "\"
-        ' If any "/" is present, only "/" is used to split, so "C:\x/y.csv" gives "C:\x".
-        If InStr(fname, "/") > 0 Then
+        ' The separator that comes last is used to split, so "C:\x/y.csv" gives "C:\x" and
+        ' "/home/x\y.csv" (a Windows-style path under Mono) gives "/home/x".
+        If InStrRev(fname, "/") > InStrRev(fname, "\") Then
             Token = "/"
         End If
         dirname = Split(fname, Token)
@@ -62,7 +63,7 @@ Partial Module allsubs
         Dim dirname() As String
 
         Token = "\"
-        If InStr(fname, "/") > 0 Then
+        If InStrRev(fname, "/") > InStrRev(fname, "\") Then
             Token = "/"
         End If
         dirname = Split(fname, Token)
@@ -75,7 +76,7 @@ Partial Module allsubs
         Dim basename() As String
 
         Token = "\"
-        If InStr(fname, "/") > 0 Then
+        If InStrRev(fname, "/") > InStrRev(fname, "\") Then
             Token = "/"
         End If
         dirname = Split(fname, Token)
@@ -112,7 +113,7 @@ Partial Module allsubs
         Dim basename() As String
 
         Token = "\"
-        If InStr(fname, "/") > 0 Then
+        If InStrRev(fname, "/") > InStrRev(fname, "\") Then
             Token = "/"
         End If
         dirname = Split(fname, Token)
