@@ -97,6 +97,7 @@ Public Class a0
         If Len(userid) < 12 Then MsgBox("Undetermined error!") : Close()
         msdpath = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\EvsaTra"
         msdFName = msdpath + "\EvsaTra.msd"
+        allsubs.initialEvsaTratats()
         myVerDate = getverdate()
         computerName = (Environment.MachineName + "-" + Environment.UserName).Replace(">", "")
         sasexename = ""

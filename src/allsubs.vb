@@ -267,6 +267,15 @@ Partial Module allsubs
             End If
         End If
 
+        If Not File.Exists(a0.msdpath & "\zip.exe") Then
+            If Not File.Exists(filedir & "\zip.exe") Then
+                MsgBox("Missing files, please re-install EvsaTra")
+                Return False
+            Else
+                File.Copy(filedir & "\zip.exe", a0.msdpath & "\zip.exe")
+            End If
+        End If
+
         Return True
     End Function
 
