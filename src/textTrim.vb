@@ -117,8 +117,8 @@ Public Class textTrim
         End If
 
 
-        ' Splits on CRLF only. Blank pasted lines are skipped below.
-        thetxtline = Split(thetxt, vbCrLf, -1, CompareMethod.Binary)
+        ' Splits on LF, with or without CR. Blank pasted lines are skipped below.
+        thetxtline = Split(thetxt.Replace(vbCr, ""), vbLf, -1, CompareMethod.Binary)
         ReDim Preserve txtline(maxlines + UBound(thetxtline) + 1)
 
         ' A maxlines of 0 is taken as empty, so the first pasted line gets index 0.
@@ -687,7 +687,8 @@ Public Class textTrim
         showdata()
 
     End Sub
-    Private Sub sl_MyScroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles sl.MyScroll
+    Private Sub sl_MyScroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles sl.MyScroll, lsttxtline.MouseWheel, lsttxtline.MouseMove, lsttxtline.KeyUp
+        ' Mono's list box scrolls without WM_VSCROLL, so its wheel, keys and pointer are watched too.
 
         ' Loads the next 500 lines once the top visible entry is within 200 of the last loaded
         ' line.
@@ -1201,7 +1202,7 @@ Public Class textTrim
 
                 End If
                 If lastline > 0 Then
-                    If ncase >= lastline Then Exit Do
+                    If ncase > lastline - obs1line Then Exit Do
                 End If
 
             Loop
