@@ -69,6 +69,8 @@ Public Class ModelTablesTest
         Dim boxes = Split(drops).Select(Function(d) Split(d, "=")(0)).ToList()
         App.Messages.Clear()
         Dim shown = App.Run(Function()
+                                 ' The SAS stand-in beside the tests (App.ProgramFolder is xunit's shadow copy, without it).
+                                 App.Forms.a0.sasexename = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SAS.exe")
                                  App.Forms.MainFrame.act2menuItemName(key)
                                  Dim f As Form = App.Forms.MainFrame.curFormObj
                                  DirectCast(Find(f, "btnrun"), Button).PerformClick()
@@ -90,6 +92,7 @@ Public Class ModelTablesTest
         Next
         Assert.Matches("^[A-Za-z_][A-Za-z0-9_]*$", fname)
         Assert.Contains("outfile=" & fname & ");", sas)
+        Assert.StartsWith("NOTE: SAS stand-in", File.ReadAllText(Path.Combine(dir, fname, fname & ".log")))
 
         ' Reopened from the tree, the form is filled the same; the project's .ini keeps the table.
         Dim again = App.Run(Function()
@@ -99,8 +102,6 @@ Public Class ModelTablesTest
                                 Return mf.curFormObj.Name & ": " & Filled(mf.curFormObj, boxes)
                             End Function)
         Assert.Equal(form & ": " & shown, again)
-        ' The program's own folder under %APPDATA%, which the installer makes, holds the tmp.ini the save goes through.
-        Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "EvsaTra"))
         App.Run(Sub() App.Forms.MainFrame.act2menuItemName("U0_saveProject"), App.Press(DialogResult.OK))
         Dim ini = File.ReadAllLines(Path.Combine(dir, "DEMO.ini"))
         Assert.Contains(App.Run(Function() App.Forms.a0.strtbtitle(1)), ini)
