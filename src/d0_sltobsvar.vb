@@ -309,7 +309,7 @@ Public Sub rundtmgsas(ByVal theDtmgNumber As Integer)
     MainFrame.trvw.SelectedNode = Nothing
 
     If a0.runpcsas Then
-        Dim Exit_status = MainFrame.runsasfile(thissas, False, "")
+        Dim Exit_status = MainFrame.runsasfile(thissas, False, a0.wkpath + "\datastep")
         ' A true or nonzero status means failure, matching the zero test in viewAllData.
         If Exit_status Then
             Dim sastemplog, day0log As String

@@ -67,7 +67,6 @@ Public Class d1_sortsltobs
     Private Sub d1_sortsltobs_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Places the form in the top-right corner of the primary screen's working area.
         Me.SetDesktopLocation(Screen.PrimaryScreen.WorkingArea.Width - Me.Width, 0)
-        MainFrame.curFormObj = Me
     End Sub
     Private Sub btn2sort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn2sort.Click
         If lstvar.SelectedItems.Count = 0 Then Exit Sub
@@ -111,14 +110,15 @@ Public Class d1_sortsltobs
         ' Only the text before the first colon counts as the condition. Split always yields at
         ' least one element, so (0) exists even for empty text.
         If Split(cbxpopslt.Text, ":")(0).Trim() = "" And chksltall.Checked = True Then
-            d0_sltobsvar.chkallobs.Checked = True
-            d0_sltobsvar.chksltobs.Checked = False
+            CType(MainFrame.curFormObj, d0_sltobsvar).chkallobs.Checked = True
+            CType(MainFrame.curFormObj, d0_sltobsvar).chksltobs.Checked = False
         Else
-            d0_sltobsvar.chkallobs.Checked = False
-            d0_sltobsvar.chksltobs.Checked = True
+            CType(MainFrame.curFormObj, d0_sltobsvar).chkallobs.Checked = False
+            CType(MainFrame.curFormObj, d0_sltobsvar).chksltobs.Checked = True
         End If
-        ' Hide, not Close, keeps the controls and their values.
-        Me.Hide()
+        ' Ending the dialog keeps the controls and their values; Hide would leave the main window
+        ' disabled under Mono.
+        Me.DialogResult = DialogResult.OK
         MainFrame.Show() : MainFrame.Focus()
     End Sub
     Private Sub btncancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncancel.Click
@@ -126,8 +126,8 @@ Public Class d1_sortsltobs
             If MsgBox("Do you want to cancel the selection?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
         End If
         ' Cancel always falls back to all records.
-        d0_sltobsvar.chkallobs.Checked = True
-        d0_sltobsvar.chksltobs.Checked = False
+        CType(MainFrame.curFormObj, d0_sltobsvar).chkallobs.Checked = True
+        CType(MainFrame.curFormObj, d0_sltobsvar).chksltobs.Checked = False
         Me.Close()
         MainFrame.Show() : MainFrame.Focus()
     End Sub

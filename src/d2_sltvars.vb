@@ -90,7 +90,6 @@ Public Class d2_sltvars
         lstdrop.Height = h1
         ' Places the form at the top-right of the primary screen's working area.
         Me.SetDesktopLocation(Screen.PrimaryScreen.WorkingArea.Width - Me.Width, 0)
-        MainFrame.curFormObj = Me
 
     End Sub
     Private Sub btndrop_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btndrop.Click
@@ -147,13 +146,13 @@ Public Class d2_sltvars
         ' Counts as a restricted selection only when variables are split across both lists or the
         ' keep order matters. Otherwise all variables are used.
         If (lstdrop.Items.Count > 0 And lstkeep.Items.Count > 0) Or chkvarorder.Checked Then
-            d0_sltobsvar.chksltvar.Checked = True
-            d0_sltobsvar.chkallvar.Checked = False
+            CType(MainFrame.curFormObj, d0_sltobsvar).chksltvar.Checked = True
+            CType(MainFrame.curFormObj, d0_sltobsvar).chkallvar.Checked = False
         Else
-            d0_sltobsvar.chksltvar.Checked = False
-            d0_sltobsvar.chkallvar.Checked = True
+            CType(MainFrame.curFormObj, d0_sltobsvar).chksltvar.Checked = False
+            CType(MainFrame.curFormObj, d0_sltobsvar).chkallvar.Checked = True
         End If
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
         MainFrame.Show()
         MainFrame.Focus()
     End Sub
@@ -165,9 +164,9 @@ Public Class d2_sltvars
             If MsgBox("Do you want to cancel the selection?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
 
         End If
-        d0_sltobsvar.chkallvar.Checked = True
-        d0_sltobsvar.chksltvar.Checked = False
-        Me.Hide()
+        CType(MainFrame.curFormObj, d0_sltobsvar).chkallvar.Checked = True
+        CType(MainFrame.curFormObj, d0_sltobsvar).chksltvar.Checked = False
+        Me.DialogResult = DialogResult.Cancel
         MainFrame.Show()
         MainFrame.Focus()
     End Sub
