@@ -30,7 +30,8 @@ Public Class d0_sltobsvar
 
     Public Sub loadform(ByVal importDtmgNumber As Integer, ByVal idx As Integer, ByVal tbidx As Integer, ByVal tbname As String)
         thisTableIndex = tbidx
-        sasmacLsbName = tbname
+        ' The form name, then the macro it runs (the aa_macros box d1_sltobsvar).
+        sasmacLsbName = tbname + " d1_sltobsvar"
         MainFrame.curFormObj = Me
         addPopsltCbxItems(d1_sortsltobs.cbxpopslt)
         addVar2Cbx(cbxid, 0, True)
@@ -40,7 +41,6 @@ Public Class d0_sltobsvar
             ' A stored record with fewer fields makes the index lookups below fail. Each failing
             ' line is skipped and the current control state stays.
             On Error Resume Next
-            sasmacLsbName = "d1_sltobsvar"
             ' Title fields are action code, output name, table index, macro name and start time,
             ' in the order btnOK_Click writes them.
             Dim strttitle() As String = Split(a0.strtdtitle(importDtmgNumber), Chr(0))
@@ -70,7 +70,8 @@ Public Class d0_sltobsvar
                 rbntxt.Checked = True
                 lbloutputext.Text = ".xls"
             End If
-            If stvset(9) = 2 Then
+            If stvset(9) = 2 Then rbnssd.Checked = True
+            If stvset(9) = 4 Then
                 rbnepd.Checked = True
                 lbloutputext.Text = ".epd"
             End If
@@ -81,7 +82,7 @@ Public Class d0_sltobsvar
             nodeTxt = ""
             chkallobs.Checked = True : chkallvar.Checked = True : chksltobs.Checked = False : chksltvar.Checked = False
             d2_sltvars.chkvarorder.Checked = False
-            d2_sltvars.lstkeep.Items.Clear() : d2_sltvars.lstdrop.Items.Clear()
+            d2_sltvars.lstkeep.Items.Clear() : d2_sltvars.lstdrop.Items.Clear() : d1_sortsltobs.lstvar.Items.Clear()
             ' Blank variable slots are skipped. Each variable enters the sort list as "ascending"
             ' and the keep list under its 1-based position.
             For i As Integer = 1 To a0.nnv
@@ -284,8 +285,9 @@ Public Sub rundtmgsas(ByVal theDtmgNumber As Integer)
     fs1.WriteLine(wrtDataStepsCodes)
     If a0.runpcsas Then fs1.WriteLine(sascodemsg + "creating output file " + ssdname + ".htm, mod=mod);")
 
-    ' The macro name is the first word of title field 3, e.g. "d1_sltobsvar".
-    Dim theMacroName As String = (Split(arrtitle(3), " "))(0)
+    ' Title field 3 is the form name, then the step's macro if it has another name, e.g.
+    ' "d0_sltobsvar d1_sltobsvar"; the macro is its last word.
+    Dim theMacroName As String = Mid(Trim(arrtitle(3)), InStrRev(Trim(arrtitle(3)), " ") + 1)
     fs1.WriteLine("%" + theMacroName + "(EvsaTratats")
     For i As Integer = 0 To UBound(arrparm, 1)
         ' Blank key names, such as the trailing slot, are skipped. Blank values are still written

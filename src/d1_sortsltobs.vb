@@ -36,9 +36,10 @@ Public Class d1_sortsltobs
                 ' columns so they can move between lists; each list hides one column by zero
                 ' width.
                 itemx.SubItems.Add(str4i(4))
-                If str(1) > "" Then
+                If InStr(str4insert, " " & str4i(0) & " ") > 0 Then
                     ' Each known name becomes its variable index, e.g. "descending age ascending
-                    ' id" with age at 3 and id at 1 gives "descending 3 ascending 1".
+                    ' id" with age at 3 and id at 1 gives "descending 3 ascending 1". The other
+                    ' variables stay available for sorting.
                     str4insert = str4insert.Replace(" " & str4i(0) & " ", " " & Li & " ")
                 Else
                     lstvar.Items.Add(itemx)

@@ -54,15 +54,15 @@ Public Class d3_dtadd
         End If
 
         If app = 1 Then
-            ' The macro name depends on the mode, so the tbname passed in is replaced here.
-            sasmacLsbName = "d3_dtappend"
+            ' The macro depends on the mode, so it follows the form name tbname.
+            sasmacLsbName = tbname + " d3_dtappend"
             lbltitle.Text = "Append datasets (combine records)"
             lstdata.Columns(1).Text = " "
             txtoutputnotes.Visible = False
             btnchgoutput.Visible = False
             chkcommonvar.Visible = True
         Else
-            sasmacLsbName = "d3_dtupdate"
+            sasmacLsbName = tbname + " d3_dtupdate"
             lbltitle.Text = "Merge/update datasets (combine variables)"
             lstdata.Columns(1).Text = "Output ID"
             txtoutputnotes.Visible = True
@@ -135,7 +135,7 @@ Public Class d3_dtadd
 
                 Dim aa = ""
                 If app = 2 Then
-                    aa = Mid(vset(4), di + 1, 1)
+                    aa = Mid(vset(4), di + 2, 1)
                 Else
                     aa = " "
                 End If

@@ -56,8 +56,8 @@ Public Class d4_mvar2mobs
         'get the outdataname and idxvar from existing dt file
         txtoutdata.Text = a0.ssdname & "_tp"
         ' The default index name is offered only when no variable already has that name.
-        If Not InStr(1, allvarStr, "*NEW.VIDX*") > 0 Then
-            txtnewvidx.Text = "NEW.VIDX"
+        If Not InStr(1, allvarStr, "*NEW_VIDX*") > 0 Then
+            txtnewvidx.Text = "NEW_VIDX"
         End If
 
         nodeTxt = ""

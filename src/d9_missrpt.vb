@@ -243,7 +243,7 @@ Public Class d9_missrpt
 
     Private Sub lstsltvar_drag(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstsltvar.ItemDrag
         MainFrame.dragVarToTable = -1
-        DoDragDrop(lstallvar.SelectedItems, DragDropEffects.Move)
+        DoDragDrop(lstsltvar.SelectedItems, DragDropEffects.Move)
     End Sub
 
     Private Sub lstsltvar_dragenter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lstsltvar.DragEnter
@@ -254,10 +254,10 @@ Public Class d9_missrpt
         Dim p As Point
         Dim item As ListViewItem
 
-        p = lstallvar.PointToClient(New Point(e.X, e.Y))
-        item = lstallvar.GetItemAt(p.X, p.Y)
+        p = lstsltvar.PointToClient(New Point(e.X, e.Y))
+        item = lstsltvar.GetItemAt(p.X, p.Y)
 
-        allsubs.dragDropTableListView(lstallvar, item)
+        allsubs.dragDropTableListView(lstsltvar, item)
 
     End Sub
     Private Sub lstallvar_dclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstallvar.DoubleClick

@@ -68,8 +68,8 @@ Public Class dataview
             maxNum = m - 1
         Else
             readAll = True
-            ' Only CRLF breaks split lines here.
-            t = Split(fr.ReadToEnd(), vbCrLf)
+            ' CRLF and LF both end a line.
+            t = Split(Replace(fr.ReadToEnd(), vbCrLf, vbLf), vbLf)
             maxNum = UBound(t)
         End If
         fr.Close()
