@@ -545,7 +545,7 @@ Partial Public Class aa_macros
         oFile.WriteLine("%s6_km(data=" & a0.ssdname & ",outcome=" & vset(0) & ",time=" & vset(1) & ",")
         oFile.WriteLine(" strata=" & bvar & ",stlbl=""" & bvlbl & """,")
         ' Subgroup labels go out as t1, t2 and so on, numbered from 1, in the order of bglbl.
-        For i = 0 To nbg - 1
+        For i = 0 To If(bvar = "", 0, nbg) - 1 ' no labels without a strata variable
             oFile.WriteLine(" t" & i + 1 & "=""" & bglbl(i) & """,")
         Next i
         oFile.WriteLine(" xlabel=""" & xb(0) & """,")

@@ -228,9 +228,10 @@ Public Class s8_factanal
         End If
         ncomp = cbxfactors.Text.Trim
 
-        ' Caps factors at the number of listed variables, e.g. 5 with 3 variables becomes 3.
+        ' Caps factors at the number of listed variables, e.g. 5 with 3 variables becomes 3; an
+        ' empty list (a new table) keeps the default.
         ' Setting Text raises this handler again, and the second pass passes unchanged.
-        If (ncomp > lstxvar.Items.Count) Then
+        If (ncomp > lstxvar.Items.Count) And lstxvar.Items.Count > 0 Then
             cbxfactors.Text = lstxvar.Items.Count
         End If
     End Sub

@@ -8,9 +8,9 @@ Public Class s8_pca
         If a0.rununixsas And (Not a0.readServerSettingPassed) Then btnrun.Text = "Save"
         MainFrame.curFormObj = Me
         Me.MdiParent = MainFrame
-        ' Load fires on first Show, so loadform must run before it for the table number to appear,
-        ' as in "proj_3_pca".
-        txtoutdata.Text = Trim(a0.projname & "_" & thisTableNumber & "_pca")
+        ' Load fires on first Show, before loadform, so the default names the number saveTable
+        ' gives a new table, as in "proj_3_pca"; a saved table's own name is imported after this.
+        txtoutdata.Text = Trim(a0.projname & "_" & (a0.ntable + 1) & "_pca")
     End Sub
     Public Sub getStrTbVset()
         ' Slots 5 to 7 stay Nothing and join as empty fields. Field order must match the vset

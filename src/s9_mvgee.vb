@@ -282,13 +282,12 @@ Public Class s9_mvgee
                 chklogistic.Checked = False
             End If
         ElseIf cbxlink.Text.Trim = "" Then
-            ' The link is taken from the same list position as the chosen distribution, so
-            ' reordering either item list changes which link gets filled in.
-            cbxlink.Text = cbxlink.Items(cbxdist.SelectedIndex).ToString
+            ' The link is the one the chosen distribution names, looked up by its list position,
+            ' so reordering either item list needs this map changed too.
+            cbxlink.Text = cbxlink.Items(Split("0 1 2 8 2 9 2 3 2 2")(cbxdist.SelectedIndex)).ToString
         ElseIf cbxdist.Text.Trim = "" Then
-            ' The reverse case works the same way: the distribution is chosen by the position of
-            ' the selected link.
-            cbxdist.Text = cbxdist.Items(cbxlink.SelectedIndex).ToString
+            ' The reverse case: the distribution that goes with the selected link.
+            cbxdist.Text = cbxdist.Items(Split("0 1 2 7 1 7 1 7 3 5 0")(cbxlink.SelectedIndex)).ToString
         End If
     End Sub
     Private Sub btnrun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnrun.Click
