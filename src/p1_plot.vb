@@ -370,6 +370,8 @@ Public Class p1_plot
 
         ' This runs before getStrTbVset, so the default title is what gets saved.
         If txttitle.Text.Trim = "" Then txttitle.Text = "Quick plots"
+        ' Every plot is drawn for a Y variable; without one wrt191 fails on the empty list.
+        If lstyvar.Items.Count < 1 Then MsgBox("Missing Y variables!") : Return False
 
 
         ' Wrapping the joined names in "*" makes InStr match whole names only, compared

@@ -24,7 +24,7 @@ Public Class AnalysisTablesBTest
         Dim c = form.Controls.Find(ctlName, True)(0)
         If row IsNot Nothing Then
             For Each it As ListViewItem In DirectCast(c, ListView).Items
-                it.Selected = (it.SubItems(2).Text = row)
+                it.Selected = (it.SubItems(1).Text = row)
             Next
         End If
         GetType(Control).GetMethod("OnMouseUp", Hidden).Invoke(c, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
@@ -40,13 +40,13 @@ Public Class AnalysisTablesBTest
         Throw New Exception("no menu item " & item)
     End Sub
 
-    ' The population condition dialog (cond_range), answered with a condition.
-    Private Shared Function Condition(cond As String) As Func(Of Form, Boolean)
-        Return App.Fill(Of Form)(Sub(f)
-                                     Dim m = f.GetType().GetMember("txtcond", BindingFlags.Public Or Hidden)(0)
-                                     Dim tb = If(TypeOf m Is FieldInfo, DirectCast(m, FieldInfo).GetValue(f), DirectCast(m, PropertyInfo).GetValue(f))
-                                     DirectCast(tb, TextBox).Text = cond
-                                 End Sub)
+    ' The population condition dialog, answered with AGE 40 and up.
+    Private Shared Function AgeFrom40() As Func(Of Form, Boolean)
+        Return App.Fill(Of EvsaTra.cond_range)(Sub(c)
+                                                   c.cbxvar.SelectedIndex = c.cbxvar.FindString("AGE:")
+                                                   c.txtmin.Text = "40"
+                                                   c.OK_Button.PerformClick()
+                                               End Sub)
     End Function
 
     ' how: "ctl=VAR VAR" drops; "ctl-VAR" deletes a row through the list's right-click menu; "ctl#n" picks item n.
@@ -81,7 +81,7 @@ Public Class AnalysisTablesBTest
     <InlineData("S_184_s9_manova", "lstxvar=AGE SBP;cbxcolvar=SEX", "%s9_manova(demo,| var=AGE SBP,| class=SEX);", "")>
     <InlineData("S_185_s9_mvpfl", "lstxvar=AGE SBP;cbxcolvar=SEX", "%s9_mvpfl(demo,| var=AGE SBP,| class=SEX);", "")>
     <InlineData("S_186_s9_mvgee", "lstyvar=AGE SBP;cbxxvar=SEX;cbxdist#3", "_depvar_=AGE;|_depvar_=SBP;|MODEL _depvar_=_depvidx_ _depvidx_*SEX|/dist=Gamma link=power(-1);", "Number of dependent variables should >=2")>
-    <InlineData("S_191_p1_plot", "lstyvar=AGE;lstxvar=SBP", "PLOT AGE*SBP=1", "")>
+    <InlineData("S_191_p1_plot", "lstyvar=AGE;lstxvar=SBP", "PLOT AGE*SBP=1", "Missing Y variables!")>
     Public Sub FormRunsWritesItsSasAndReopens(key As String, how As String, expected As String, emptyMessage As String)
         Console.WriteLine("start " & key)
         Dim dir = Demo.OpenProject()
@@ -90,6 +90,8 @@ Public Class AnalysisTablesBTest
         Dim sasBefore = SasFiles(dir)
         ' Run with nothing chosen: the form's own message (or none), no table, no program.
         Dim docked = App.Run(Function()
+                                 ' As StubsTest: App.ProgramFolder is xunit's shadow copy, without the SAS stand-in.
+                                 App.Forms.a0.sasexename = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SAS.exe")
                                  App.Forms.MainFrame.act2menuItemName(key)
                                  Dim f As Control = App.Forms.MainFrame.curFormObj
                                  ClickRun(f)
@@ -107,14 +109,15 @@ Public Class AnalysisTablesBTest
                     FillForm(f, how)
                     MenuClick(f, "cbxpopslt", "variable(s) range")
                     ClickRun(f)
-                End Sub, Condition("AGE>40"))
+                End Sub, AgeFrom40())
         Dim name = App.Run(Function() Split(App.Forms.a0.strtbtitle(1), vbNullChar)(1))
         Assert.Equal(3, App.Run(Function() App.Forms.MainFrame.trvw.Nodes.Count))
         Dim sas = File.ReadAllText(Path.Combine(dir, name, name & ".sas"))
         For Each s In Split(expected, "|")
             Assert.Contains(s, sas)
         Next
-        Assert.Contains("if AGE>40;", sas)
+        Assert.Contains("if (AGE>=40);", sas)
+        Assert.Contains("SAS stand-in", App.Run(Function() App.Forms.MainFrame.txtview.Text))
 
         ' Another node and back: a new form, filled the same; then the project's .ini keeps the table.
         Dim again = App.Run(Function()
@@ -128,11 +131,7 @@ Public Class AnalysisTablesBTest
                                 Return f.strtbvset
                             End Function)
         Assert.Equal(App.Run(Function() App.Forms.a0.strtbvset(1)), again)
-        ' The program's folder under %APPDATA%, made at a real first start (allsubs.initialEvsaTratats), holds tmp.ini.
-        App.Run(Sub()
-                    Directory.CreateDirectory(App.Forms.a0.msdpath)
-                    App.Forms.MainFrame.act2menuItemName("U0_saveProject")
-                End Sub)
+        App.Run(Sub() App.Forms.MainFrame.act2menuItemName("U0_saveProject"))
         Assert.Contains(again, File.ReadAllText(Path.Combine(dir, "DEMO.ini")))
     End Sub
 End Class
