@@ -223,6 +223,8 @@ Partial Module allsubs
 		Dim vnomi As String = ""
 		Dim ct As Object
 		For ct = theListView.items.count - 1 To 0 Step -1
+			' Code rows shown under a variable (blank column 1) are folded away, as hideTableListviewAllVarCode does.
+			If theListView.items(ct).subitems(1).text.trim = "" Then theListView.Items.RemoveAt(ct) : Continue For
 			leftnumb = theListView.items(ct).subitems(3).text
 			vnomi = theListView.items(ct).subitems(2).text
 			If removeType = 0 Then

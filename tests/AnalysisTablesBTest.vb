@@ -49,13 +49,16 @@ Public Class AnalysisTablesBTest
                                                End Sub)
     End Function
 
-    ' how: "ctl=VAR VAR" drops; "ctl-VAR" deletes a row through the list's right-click menu; "ctl#n" picks item n.
+    ' how: "ctl=VAR VAR" drops; "ctl-VAR" deletes a row through the list's right-click menu, "ctl>item" clicks
+    ' another item of it; "ctl#n" picks item n.
     Private Shared Sub FillForm(form As Control, how As String)
         For Each part In Split(how, ";")
             If InStr(part, "=") > 0 Then
                 Drop(form, Split(part, "=")(0), Split(Split(part, "=")(1), " "))
             ElseIf InStr(part, "-") > 0 Then
                 MenuClick(form, Split(part, "-")(0), "Delete", Split(part, "-")(1))
+            ElseIf InStr(part, ">") > 0 Then
+                MenuClick(form, Split(part, ">")(0), Split(part, ">")(1))
             Else
                 DirectCast(form.Controls.Find(Split(part, "#")(0), True)(0), ComboBox).SelectedIndex = CInt(Split(part, "#")(1))
             End If
@@ -73,7 +76,7 @@ Public Class AnalysisTablesBTest
     <Theory>
     <InlineData("S_152_s6_km", "cbxyvar=SEX;cbxcolvar=AGE", "%s6_km(data=demo,outcome=SEX,time=AGE,| strata=,stlbl="""",| xlabel=""Age in years"",", "Missing dependent variables!")>
     <InlineData("S_153_s6_cox", "cbxyvar=SEX;cbxcolvar=AGE;lstxvar=SBP GROUP", "PROC PHREG DATA=demo;|  MODEL AGE*SEX(0)=SBP GROUP|/ties=efron", "Missing independent variables!")>
-    <InlineData("S_161_s7_np1", "lstxvar=AGE SBP ID;lstxvar-ID;cbxcolvar=SEX", "PROC NPAR1WAY DATA=demo WILCOXON;|  CLASS SEX;|  VAR AGE SBP;", "")>
+    <InlineData("S_161_s7_np1", "lstxvar=AGE SBP ID SEX;lstxvar-ID;lstxvar>Show all codes;cbxcolvar=GROUP", "PROC NPAR1WAY DATA=demo WILCOXON;|  CLASS GROUP;|  VAR AGE SBP;", "")>
     <InlineData("S_172_s8_factanal", "lstxvar=AGE SBP ID", "PROC FACTOR DATA=demo nfactors=2|OUT=p.DEMO_factor| VAR AGE SBP ID;", "")>
     <InlineData("S_173_s8_pca", "lstxvar=AGE SBP", "PROC PRINCOMP DATA=demo|  OUT=p.DEMO_1_pca| VAR AGE SBP;", "")>
     <InlineData("S_182_s9_mahalanobis", "lstxvar=AGE SBP;cbxgeesubj=ID", "%s9_mahalanobis(data=demo,| var=AGE SBP,| id=ID,outdata=DEMO_1_mahalanobis);", "")>
