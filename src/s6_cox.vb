@@ -235,10 +235,10 @@ Public Class s6_cox
         Call addVar2Cbx(cbxbyvar, 1, True)
 
     End Sub
-    Private Sub cbxcolvar_dragenter(ByVal sender As Object, ByVal e As DragEventArgs) Handles cbxcolvar.DragEnter
+    Private Sub cbxcolvar_dragenter(ByVal sender As Object, ByVal e As DragEventArgs) Handles cbxcolvar.DragEnter, cbxstart.DragEnter, cbxstop.DragEnter
         e.Effect = DragDropEffects.Move
     End Sub
-    Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles cbxcolvar.DragDrop
+    Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles cbxcolvar.DragDrop, cbxstart.DragDrop, cbxstop.DragDrop
         Dim varlb, vartt, vartp As String
 
         varlb = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
@@ -251,8 +251,9 @@ Public Class s6_cox
                 varlb = varlb & ": " & vartt
             End If
         End If
-        cbxcolvar.Text = varlb
-        MainFrame.curLstObj = cbxcolvar
+        ' The time box and the start and stop boxes take their variable alike.
+        sender.Text = varlb
+        MainFrame.curLstObj = sender
     End Sub
     Private Sub cbxcolvar_gotfocus(ByVal sender As Object, ByVal e As EventArgs) Handles cbxcolvar.GotFocus
         Call unboldlabel()

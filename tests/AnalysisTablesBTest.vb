@@ -75,7 +75,7 @@ Public Class AnalysisTablesBTest
 
     <Theory>
     <InlineData("S_152_s6_km", "cbxyvar=SEX;cbxcolvar=AGE", "%s6_km(data=demo,outcome=SEX,time=AGE,| strata=,stlbl="""",| xlabel=""Age in years"",", "Missing dependent variables!")>
-    <InlineData("S_153_s6_cox", "cbxyvar=SEX;cbxcolvar=AGE;lstxvar=SBP GROUP", "PROC PHREG DATA=demo;|  MODEL AGE*SEX(0)=SBP GROUP|/ties=efron", "Missing independent variables!")>
+    <InlineData("S_153_s6_cox", "cbxyvar=SEX;cbxstart=AGE;cbxstop=SBP;lstxvar=GROUP ID", "PROC PHREG DATA=demo;|  MODEL (AGE,SBP)*SEX(0)=GROUP ID|/ties=efron", "Missing independent variables!")>
     <InlineData("S_161_s7_np1", "lstxvar=AGE SBP ID SEX;lstxvar-ID;lstxvar>Show all codes;cbxcolvar=GROUP", "PROC NPAR1WAY DATA=demo WILCOXON;|  CLASS GROUP;|  VAR AGE SBP;", "")>
     <InlineData("S_172_s8_factanal", "lstxvar=AGE SBP ID", "PROC FACTOR DATA=demo nfactors=2|OUT=p.DEMO_factor| VAR AGE SBP ID;", "")>
     <InlineData("S_173_s8_pca", "lstxvar=AGE SBP", "PROC PRINCOMP DATA=demo|  OUT=p.DEMO_1_pca| VAR AGE SBP;", "")>
