@@ -86,9 +86,7 @@ Public Class AnalysisTablesBTest
     <InlineData("S_186_s9_mvgee", "lstyvar=AGE SBP;cbxxvar=SEX;cbxdist#3", "_depvar_=AGE;|_depvar_=SBP;|MODEL _depvar_=_depvidx_ _depvidx_*SEX|/dist=Gamma link=power(-1);", "Number of dependent variables should >=2")>
     <InlineData("S_191_p1_plot", "lstyvar=AGE;lstxvar=SBP", "PLOT AGE*SBP=1", "Missing Y variables!")>
     Public Sub FormRunsWritesItsSasAndReopens(key As String, how As String, expected As String, emptyMessage As String)
-        Console.WriteLine("start " & key)
         Dim dir = Demo.OpenProject()
-        Console.WriteLine("opened " & key)
         App.Messages.Clear()
         Dim sasBefore = SasFiles(dir)
         ' Run with nothing chosen: the form's own message (or none), no table, no program.
@@ -136,5 +134,19 @@ Public Class AnalysisTablesBTest
         Assert.Equal(App.Run(Function() App.Forms.a0.strtbvset(1)), again)
         App.Run(Sub() App.Forms.MainFrame.act2menuItemName("U0_saveProject"))
         Assert.Contains(again, File.ReadAllText(Path.Combine(dir, "DEMO.ini")))
+    End Sub
+
+    ' A link chosen with no distribution gets the distribution that goes with it (here Gamma for power(-1));
+    ' the other way round is in the table above.
+    <Fact>
+    Public Sub MvgeeTakesTheDistributionOfTheChosenLink()
+        Dim dir = Demo.OpenProject()
+        App.Run(Sub()
+                    App.Forms.MainFrame.act2menuItemName("S_186_s9_mvgee")
+                    Dim f As Control = App.Forms.MainFrame.curFormObj
+                    FillForm(f, "lstyvar=AGE SBP;cbxxvar=SEX;cbxlink#8")
+                    ClickRun(f)
+                End Sub)
+        Assert.Contains("/dist=Gamma link=power(-1);", File.ReadAllText(Path.Combine(dir, "DEMO_1_mvgee", "DEMO_1_mvgee.sas")))
     End Sub
 End Class
