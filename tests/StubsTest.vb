@@ -9,7 +9,6 @@ Public Class StubsTest
     Private Function RunTtestTable() As String
         Dim dir = Demo.OpenProject()
         App.Run(Sub()
-                    App.Forms.a0.sasexename = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SAS.exe")
                     App.Forms.MainFrame.act2menuItemName("S_111_s2_ttest1")
                     Dim f = DirectCast(App.Forms.MainFrame.curFormObj, EvsaTra.s2_ttest1)
                     EvsaTra.allsubs.varname2ListviewItem("AGE", f.lstxvar)
