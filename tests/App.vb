@@ -12,6 +12,8 @@ Public Module App
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Home As String = Path.Combine(Path.GetTempPath(), "evsatra-tests-" & Process.GetCurrentProcess().Id)
     Private mainForm As Form
+    ' A window of the program's thread, made by the harness, through which code is sent to that thread.
+    Private marshal As Control
 
     Friend ReadOnly Property Forms As EvsaTra.My.MyProject.MyForms
         Get
@@ -42,13 +44,18 @@ Public Module App
         Next
         Assert.NotNull(mainForm)
         Thread.Sleep(500)
+        marshal = DirectCast(mainForm.Invoke(New Func(Of Control)(Function()
+                                                                       Dim c As New Control()
+                                                                       c.CreateControl()
+                                                                       Return c
+                                                                   End Function)), Control)
     End Sub
 
     ''' <summary>Runs the action on the program's thread; modal windows go to the answers in turn.</summary>
     Public Sub Run(action As Action, ParamArray answers() As Func(Of Form, Boolean))
         Start()
         Dim done As Exception = Nothing, finished As Boolean = False
-        mainForm.BeginInvoke(New Action(Sub()
+        marshal.BeginInvoke(New Action(Sub()
                                             Try
                                                 action()
                                             Catch ex As Exception
@@ -63,14 +70,14 @@ Public Module App
             If Now > limit Then Throw New TimeoutException("the program's thread did not come back; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name & If(f.Modal, "(modal)", "") & If(f.Visible, "", "(hidden)") & f.Text)))
             Dim modal As Form = Nothing
             Try
-                modal = DirectCast(mainForm.Invoke(New Func(Of Form)(Function() FindModal(seen))), Form)
+                modal = DirectCast(marshal.Invoke(New Func(Of Form)(Function() FindModal(seen))), Form)
             Catch
             End Try
             If modal Is Nothing Then Continue Do
             seen.Add(modal)
             Dim answer As Func(Of Form, Boolean) = Nothing
             If nextAnswer <= UBound(answers) Then answer = answers(nextAnswer) : nextAnswer += 1
-            mainForm.BeginInvoke(New Action(Sub() HandleModal(modal, answer)))
+            marshal.BeginInvoke(New Action(Sub() HandleModal(modal, answer)))
         Loop
         If done IsNot Nothing Then Throw New Exception("on the program's thread: " & done.Message, done)
     End Sub
