@@ -91,8 +91,6 @@ Public Class AnalysisTablesBTest
         Dim sasBefore = SasFiles(dir)
         ' Run with nothing chosen: the form's own message (or none), no table, no program.
         Dim docked = App.Run(Function()
-                                 ' As StubsTest: App.ProgramFolder is xunit's shadow copy, without the SAS stand-in.
-                                 App.Forms.a0.sasexename = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SAS.exe")
                                  App.Forms.MainFrame.act2menuItemName(key)
                                  Dim f As Control = App.Forms.MainFrame.curFormObj
                                  ClickRun(f)
