@@ -427,7 +427,7 @@ Partial Public Class MainFrame
         dstvw.showAllVarDist()
         ' Splits the variable list and the distribution view evenly.
         SplitContainer2.SplitterDistance = Int(SplitContainer2.Width / 2)
-        Dim msg As String = "Dataset: " + txtssdpath.Text + ".sas7bdat" + _
+        Dim msg As String = "Dataset: " + txtssdpath.Text + "\" + txtssdname.Text + ".sas7bdat" + _
                             "   #Obs:" + CStr(a0.nobs) + ", #Variables:" + CStr(a0.nv)
         If (a0.nnv > a0.nv) Then msg = msg + "  #New variables:" + CStr(a0.nnv - a0.nv)
         statusMessage.Text = msg

@@ -488,7 +488,8 @@ Partial Public Class MainFrame
                 End If
             End If
         End If
-
+        ' Exit ends the program, as closing the main window does.
+        a0.Close()
     End Sub
     Private Sub menuVariable_dropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuVariable.DropDownOpening
         Dim icnt As Integer

@@ -546,6 +546,8 @@ Public Class a1_newproject
     End Sub
 
     Private Sub txtssdname_textChanged(sender As Object, e As EventArgs) Handles txtssdname.TextChanged
+        ' Another file needs its own import code (dlm2Data sets the code after the name).
+        ssdformat = ""
         If a0.rununixsas Then
             ' Remote mode accepts only server paths, so any backslash or blank clears the box. The
             ' cleared text re-enters this handler and passes both checks.

@@ -348,6 +348,8 @@ Public Class a1_openproject
             Next i1
         End If
         sw.Close()
+        ' The recent list in memory follows the file, so it shows this project at the next Open.
+        readmsdProjects()
     End Sub
     Sub readmsdProjects()
         ' Read errors are ignored. A missing list file leaves no recent projects.

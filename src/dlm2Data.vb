@@ -94,12 +94,12 @@ Public Class dlm2Data
                 ' linesRead is the index of the last line read, not the count.
                 linesRead = lnct - 1
             Else
-                readAll = True : txtline = Split(sr.ReadToEnd(), vbCrLf) : linesRead = UBound(txtline)
+                readAll = True : txtline = Split(sr.ReadToEnd().Replace(vbCrLf, vbLf), vbLf) : linesRead = UBound(txtline)
                 For i = 0 To linesRead : lsttxtline.Items.Add(txtline(i)) : Next
             End If
             ' Trailing empty lines are dropped from the listbox. txtline keeps them, and linesRead
-            ' moves down past them.
-            Do Until txtline(linesRead) <> ""
+            ' moves down past them (to -1 for an empty file).
+            Do Until linesRead < 0 OrElse txtline(linesRead) <> ""
                 lsttxtline.Items.RemoveAt(linesRead) : linesRead = linesRead - 1
             Loop
             sr.Close()
@@ -407,7 +407,7 @@ Public Class dlm2Data
     End Sub
     Sub pasteText()
         Dim stxt As String = Clipboard.GetText().ToString().Trim()
-        Dim stxtline() As String = Split(stxt, vbCrLf)
+        Dim stxtline() As String = Split(stxt.Replace(vbCrLf, vbLf), vbLf)
         ' The array is sized for all pasted lines, but blank ones are skipped, so a few slots may
         ' stay unused.
         ReDim Preserve txtline(lsttxtline.Items.Count + UBound(stxtline))
