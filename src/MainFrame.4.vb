@@ -301,7 +301,7 @@ Partial Public Class MainFrame
             view_text.Text = fname
             Dim rdr As StreamReader
             rdr = New StreamReader(fname)
-            view_text.txt.Text = (rdr.ReadToEnd()).Replace(vbLf, vbNewLine & vbLf)
+            view_text.txt.Text = (rdr.ReadToEnd()).Replace(vbCrLf, vbLf).Replace(vbLf, vbNewLine)
             rdr.Close()
         Else
             view_text.Text = "File not found"

@@ -9,6 +9,8 @@ Public Class a1_openproject
             ' read ini file ok
             If Not a0.readdst(0) Then Exit Sub
             ' If readdst fails, the dialog stays open so the user can pick another file.
+            ' A saved project has a last access date, which a new project hid.
+            MainFrame.lbllastdate.Show() : MainFrame.txtlastdate.Show()
             MainFrame.formload(1)
             Me.Hide()
         End If

@@ -171,6 +171,9 @@ Public Class ProjectTest
                     Assert.Equal("AGE" & vbNullChar & "SEX", App.Forms.a0.strtbvset(1))
                     Assert.Equal({"BP", "Data", "Age by sex"}, m.trvw.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
                     Assert.Equal(4, m.varvw.Items.Count)
+                    m.trvw.SelectedNode = m.trvw.Nodes(0)
+                    Assert.True(m.txtlastdate.Visible)
+                    Assert.Equal(App.Forms.a0.lastdate, m.txtlastdate.Text)
                 End Sub)
     End Sub
 
@@ -248,8 +251,13 @@ Public Class ProjectTest
     End Sub
 
     <Fact>
-    Public Sub DistributionWindowShowsTheDistributions()
-        OpenBp()
+    Public Sub ViewersShowTheDistributionsAndATextFile()
+        Dim dir = OpenBp()
+        Dim log = Path.Combine(dir, "x.log")
+        File.WriteAllText(log, "line one" & vbLf & "line two" & vbLf)
+        App.Run(Sub() App.Forms.MainFrame.ShowOutputFile(log))
+        Assert.Equal("line one" & vbCrLf & "line two" & vbCrLf, App.Run(Function() App.Forms.view_text.txt.Text))
+        Assert.Equal(log, App.Run(Function() App.Forms.view_text.Text))
         App.Run(Sub()
                     App.Forms.MainFrame.act2menuItemName("U0_viewdstvw")
                     Dim v = App.Forms.view_list
