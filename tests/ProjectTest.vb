@@ -25,8 +25,6 @@ Public Class ProjectTest
     Private Shared Sub NewProject(data As String, ParamArray answers() As Func(Of Form, Boolean))
         App.EnterWithPcSas()
         App.Run(Sub()
-                    ' The SAS stand-in beside the tests (the program's folder seen from the tests may be a shadow copy).
-                    App.Forms.a0.sasexename = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SAS.exe")
                     App.Forms.MainFrame.act2menuItemName("U0_newproject")
                     Dim np = App.Forms.a1_newproject
                     np.txtwkpath.Text = Path.GetDirectoryName(data)
@@ -66,8 +64,9 @@ Public Class ProjectTest
         Assert.Contains("ID : $100." & vbCrLf & "AGE : $100." & vbCrLf & "SEX : $100." & vbCrLf & "SBP : $100.", sas)
         Assert.Contains("%datadst(p.bp,outfile=""" & dir & "\bp.dst"");", sas)
         Assert.False(File.Exists(Path.Combine(dir, "bp.dst")))
+        ' SAS ran and left its log, which is shown.
         Assert.True(App.Run(Function() App.Forms.view_text.Visible))
-        Assert.Contains("%datadst(p.bp", App.Run(Function() App.Forms.view_text.txt.Text))
+        Assert.Equal(File.ReadAllText(Path.Combine(dir, "bp_dst.log")), App.Run(Function() App.Forms.view_text.txt.Text))
         ' Another file chosen in the same dialog gets its own import code.
         Dim other = Path.Combine(dir, "bp2.csv")
         File.WriteAllText(other, "ID,WEIGHT" & vbLf & "1,70" & vbLf)
