@@ -94,22 +94,43 @@ Public Class ProjectTest
                 End Sub)
     End Sub
 
+    ''' <summary>In dlm2Data: line 1 as the variable names, line 2 as the first data line, then Save.</summary>
+    Private Shared Sub ImportLines()
+        Dim d = App.Forms.dlm2Data
+        d.lsttxtline.SelectedIndex = 0 : d.getVarname.PerformClick()
+        d.lsttxtline.SelectedIndex = 1 : d.getObs1.PerformClick()
+        d.menuSave2.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub Dlm2DataReadsAnLfFileAndWritesTheCleanTabFile()
         ' Quotes send the file to dlm2Data.
         Dim data = DataFile(q:="""")
         NewProject(data)
-        App.Run(Sub()
-                    Dim d = App.Forms.dlm2Data
-                    Assert.Equal(3, d.lsttxtline.Items.Count)
-                    d.lsttxtline.SelectedIndex = 0 : d.getVarname.PerformClick()
-                    d.lsttxtline.SelectedIndex = 1 : d.getObs1.PerformClick()
-                    d.menuSave2.PerformClick()
-                End Sub)
+        Assert.Equal(3, App.Run(Function() App.Forms.dlm2Data.lsttxtline.Items.Count))
+        App.Run(AddressOf ImportLines)
         Dim dir = Path.GetDirectoryName(data)
         Assert.Equal({"ID" & Tab & "AGE" & Tab & "SEX" & Tab & "SBP", "1" & Tab & "34" & Tab & "M" & Tab & "120", "2" & Tab & "51" & Tab & "F" & Tab & "135"},
                      File.ReadAllLines(Path.Combine(dir, "bp_new.xls")))
         Assert.Contains("%datadst(p.bp_new,", File.ReadAllText(Path.Combine(dir, "bp_new_dst.sas")))
+        CloseNewProjectDialog()
+    End Sub
+
+    <Fact>
+    Public Sub Dlm2DataTakesPastedLfLinesAsTheProjectsData()
+        Dim dir = App.NewFolder("paste")
+        App.EnterWithPcSas()
+        App.Run(Sub()
+                    App.Forms.MainFrame.act2menuItemName("U0_newproject")
+                    App.Forms.a1_newproject.txtwkpath.Text = dir
+                    App.Forms.a1_newproject.txtprojname.Text = "PASTED"
+                    App.Forms.a1_newproject.btncreate.PerformClick()
+                    Clipboard.SetText("ID" & Tab & "AGE" & vbLf & "1" & Tab & "34" & vbLf & "2" & Tab & "51")
+                    App.Forms.dlm2Data.menuPaste.PerformClick()
+                    ImportLines()
+                End Sub)
+        Assert.Equal({"ID" & Tab & "AGE", "1" & Tab & "34", "2" & Tab & "51"}, File.ReadAllLines(Path.Combine(dir, "PASTED_data.xls")))
+        Assert.True(File.Exists(Path.Combine(dir, "PASTED_data_dst.sas")))
         CloseNewProjectDialog()
     End Sub
 
