@@ -68,6 +68,7 @@ Public Class DataStepsTest
             Case "D_304_d4_mvar2mobs"
                 App.Run(Sub()
                             Dim f = CType(Docked(), d4_mvar2mobs)
+                            ' The cells the list's right-click (keep? / new name / index value) fills in.
                             For Each it As ListViewItem In f.lstvars.Items
                                 Select Case it.SubItems(1).Text
                                     Case "ID" : it.SubItems(4).Text = "Y"
