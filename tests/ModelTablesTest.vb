@@ -69,8 +69,6 @@ Public Class ModelTablesTest
         Dim boxes = Split(drops).Select(Function(d) Split(d, "=")(0)).ToList()
         App.Messages.Clear()
         Dim shown = App.Run(Function()
-                                 ' The SAS stand-in beside the tests (App.ProgramFolder is xunit's shadow copy, without it).
-                                 App.Forms.a0.sasexename = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SAS.exe")
                                  App.Forms.MainFrame.act2menuItemName(key)
                                  Dim f As Form = App.Forms.MainFrame.curFormObj
                                  DirectCast(Find(f, "btnrun"), Button).PerformClick()
