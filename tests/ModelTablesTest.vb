@@ -108,8 +108,7 @@ Public Class ModelTablesTest
 
     <Fact>
     Public Sub ProjectDefaultsFillT3RowVariablesAndT7TiesWhichItsMenuChanges()
-        Demo.OpenProject()
-        Dim dir = App.Run(Function() App.Forms.a0.wkpath)
+        Dim dir = Demo.OpenProject()
         ' The outcome/exposure/covariate defaults a project's .ini carries (a1_openproject reads them into a0).
         Dim got = App.Run(Function()
                               Dim a = App.Forms.a0
