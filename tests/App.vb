@@ -12,6 +12,8 @@ Public Module App
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Home As String = Path.Combine(Path.GetTempPath(), "evsatra-tests-" & Process.GetCurrentProcess().Id)
     Private mainForm As Form
+    ' A window of the program's thread, made by the harness, through which code is sent to that thread.
+    Private marshal As Control
 
     Friend ReadOnly Property Forms As EvsaTra.My.MyProject.MyForms
         Get
@@ -42,13 +44,18 @@ Public Module App
         Next
         Assert.NotNull(mainForm)
         Thread.Sleep(500)
+        marshal = DirectCast(mainForm.Invoke(New Func(Of Control)(Function()
+                                                                       Dim c As New Control()
+                                                                       c.CreateControl()
+                                                                       Return c
+                                                                   End Function)), Control)
     End Sub
 
     ''' <summary>Runs the action on the program's thread; modal windows go to the answers in turn.</summary>
     Public Sub Run(action As Action, ParamArray answers() As Func(Of Form, Boolean))
         Start()
         Dim done As Exception = Nothing, finished As Boolean = False
-        mainForm.BeginInvoke(New Action(Sub()
+        marshal.BeginInvoke(New Action(Sub()
                                             Try
                                                 action()
                                             Catch ex As Exception
@@ -60,17 +67,17 @@ Public Module App
         Dim limit As DateTime = Now.AddSeconds(60)
         Do Until finished
             Thread.Sleep(50)
-            If Now > limit Then Throw New TimeoutException("the program's thread did not come back")
+            If Now > limit Then Throw New TimeoutException("the program's thread did not come back; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name & If(f.Modal, "(modal)", "") & If(f.Visible, "", "(hidden)") & f.Text)))
             Dim modal As Form = Nothing
             Try
-                modal = DirectCast(mainForm.Invoke(New Func(Of Form)(Function() FindModal(seen))), Form)
+                modal = DirectCast(marshal.Invoke(New Func(Of Form)(Function() FindModal(seen))), Form)
             Catch
             End Try
             If modal Is Nothing Then Continue Do
             seen.Add(modal)
             Dim answer As Func(Of Form, Boolean) = Nothing
             If nextAnswer <= UBound(answers) Then answer = answers(nextAnswer) : nextAnswer += 1
-            mainForm.BeginInvoke(New Action(Sub() HandleModal(modal, answer)))
+            marshal.BeginInvoke(New Action(Sub() HandleModal(modal, answer)))
         Loop
         If done IsNot Nothing Then Throw New Exception("on the program's thread: " & done.Message, done)
     End Sub
@@ -82,6 +89,8 @@ Public Module App
     End Function
 
     Private Function FindModal(seen As HashSet(Of Form)) As Form
+        ' A dialog shown again (Mono reuses a file dialog's form) counts as new once it was closed.
+        seen.RemoveWhere(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms
             If f.Visible AndAlso f.Modal AndAlso Not seen.Contains(f) Then Return f
         Next
@@ -108,8 +117,12 @@ Public Module App
                    Assert.True(IsMessageBox(f), "expected a message box, got " & f.Name)
                    Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                    If result = DialogResult.None Then
-                       Dim buttons = DirectCast(f.GetType().GetField("buttons", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Button())
-                       result = buttons(0).DialogResult
+                       Select Case CType(f.GetType().GetField("msgbox_buttons", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), MessageBoxButtons)
+                           Case MessageBoxButtons.YesNo, MessageBoxButtons.YesNoCancel : result = DialogResult.Yes
+                           Case MessageBoxButtons.AbortRetryIgnore : result = DialogResult.Abort
+                           Case MessageBoxButtons.RetryCancel : result = DialogResult.Retry
+                           Case Else : result = DialogResult.OK
+                       End Select
                    End If
                    f.DialogResult = result
                    Return True
