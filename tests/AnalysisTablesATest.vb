@@ -9,13 +9,19 @@ Public Class AnalysisTablesATest
     ''' <summary>Answers for the message boxes a Run may show (each closed with Yes, or OK).</summary>
     Private Shared ReadOnly Yes As Func(Of Form, Boolean)() = Enumerable.Repeat(App.Press(DialogResult.Yes), 4).ToArray()
 
-    ''' <summary>The demo project, with the SAS stand-in taken from the test's own folder (not a shadow copy).</summary>
     Private Shared Function OpenDemo() As String
         Dim dir = Demo.OpenProject()
-        App.Run(Sub() App.Forms.a0.sasexename = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SAS.exe"))
         App.Messages.Clear()
         Return dir
     End Function
+
+    ''' <summary>The population box's range dialog, answered with AGE 40 and up.</summary>
+    Private Shared ReadOnly AgeFrom40 As Func(Of Form, Boolean) = App.Fill(Of EvsaTra.cond_range)(
+        Sub(c)
+            c.cbxvar.SelectedIndex = c.cbxvar.FindString("AGE:")
+            c.txtmin.Text = "40"
+            c.OK_Button.PerformClick()
+        End Sub)
 
     Private Shared Function C(f As Form, name As String) As Control
         Return f.Controls.Find(name, True)(0)
@@ -38,8 +44,8 @@ Public Class AnalysisTablesATest
         For Each w As WeakReference In strips
             Dim m = TryCast(w.Target, ContextMenuStrip)
             If m IsNot Nothing AndAlso m.Visible Then
-                m.Items.Cast(Of ToolStripItem).First(Function(x) x.Text = item).PerformClick()
                 m.Close()
+                m.Items.Cast(Of ToolStripItem).First(Function(x) x.Text.Trim = item).PerformClick()
                 Exit Sub
             End If
         Next
@@ -103,31 +109,37 @@ Public Class AnalysisTablesATest
         Dim dir = OpenDemo()
         Dim name = "DEMO_1_" & Split(key, "_")(3)
         Dim sas = Path.Combine(dir, name, name & ".sas")
+        App.Run(Sub()
+                    Dim mf = App.Forms.MainFrame
+                    mf.act2menuItemName(key)
+                    Dim f = DirectCast(mf.curFormObj, Form)
+                    Assert.Equal(key.Substring(6), f.Name)
+                    Assert.Same(mf.SplitContainer2.Panel1, f.Parent)
+                    Assert.Same(mf.SplitContainer2.Panel2, mf.varvw.Parent)
+                    Assert.True(f.Visible)
+                    ' Nothing chosen: the form's own message, no table.
+                    Assert.Equal(emptyMessage, Run(f))
+                    Assert.Equal(0, App.Forms.a0.ntable)
+                    ' A row dragged out of the form's own list onto its combos is ignored.
+                    For Each cb In AllControls(f).OfType(Of ComboBox).Where(Function(x) x.AllowDrop)
+                        Dim before = cb.Text
+                        Drop(cb)
+                        Assert.Equal(before, cb.Text)
+                    Next
+                    FillForm(f, fill)
+                End Sub, Yes)
+        ' With a population condition from the box's right-click menu, Run.
         Dim saved = App.Run(Function()
-                                Dim mf = App.Forms.MainFrame
-                                mf.act2menuItemName(key)
-                                Dim f = DirectCast(mf.curFormObj, Form)
-                                Assert.Equal(key.Substring(6), f.Name)
-                                Assert.Same(mf.SplitContainer2.Panel1, f.Parent)
-                                Assert.Same(mf.SplitContainer2.Panel2, mf.varvw.Parent)
-                                Assert.True(f.Visible)
-                                ' Nothing chosen: the form's own message, no table.
-                                Assert.Equal(emptyMessage, Run(f))
-                                Assert.Equal(0, App.Forms.a0.ntable)
-                                ' A row dragged out of the form's own list onto its combos is ignored.
-                                For Each cb In AllControls(f).OfType(Of ComboBox).Where(Function(x) x.AllowDrop)
-                                    Dim before = cb.Text
-                                    Drop(cb)
-                                    Assert.Equal(before, cb.Text)
-                                Next
-                                FillForm(f, fill)
+                                Dim f = DirectCast(App.Forms.MainFrame.curFormObj, Form)
+                                ClickMenu(C(f, "cbxpopslt"), "variable(s) range")
                                 Assert.Equal("", Run(f))
                                 Return f.GetType().GetField("strtbvset").GetValue(f) & "/" & Checks(f)
-                            End Function, Yes)
+                            End Function, AgeFrom40)
         Dim text = File.ReadAllText(sas)
         For Each s In expected.Split("|"c)
             Assert.Contains(s, text)
         Next
+        Assert.Contains("if (AGE>=40);", text)
         Assert.True(File.Exists(Path.ChangeExtension(sas, ".log")), "SAS (stand-in) was started")
         Assert.Contains("SAS log file", App.Run(Function() App.Forms.MainFrame.txtview.Text))
         ' Click another node and back: the form comes back as it was; Run again keeps the table's name.
