@@ -6,6 +6,7 @@ Imports System.Reflection
 ''' </summary>
 Public Class AnalysisTablesATest
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+
     ''' <summary>Answers for the message boxes a Run may show (each closed with Yes, or OK).</summary>
     Private Shared ReadOnly Yes As Func(Of Form, Boolean)() = Enumerable.Repeat(App.Press(DialogResult.Yes), 4).ToArray()
 
@@ -82,7 +83,8 @@ Public Class AnalysisTablesATest
         Return p.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
 
-    ''' <summary>Key; how to fill; texts the .sas must hold (| between); the form's message when Run finds nothing chosen.</summary>
+    ''' <summary>Key; how to fill; texts the .sas must hold (| between); the form's message when Run finds nothing chosen.
+    ''' s4_cor's Spearman must come back on reopening, s5_glm's Gamma take its own link, s5_mixed get a method.</summary>
     Public Shared ReadOnly Property Tables As IEnumerable(Of Object())
         Get
             Return {
@@ -133,7 +135,7 @@ Public Class AnalysisTablesATest
                                 Dim f = DirectCast(App.Forms.MainFrame.curFormObj, Form)
                                 ClickMenu(C(f, "cbxpopslt"), "variable(s) range")
                                 Assert.Equal("", Run(f))
-                                Return f.GetType().GetField("strtbvset").GetValue(f) & "/" & Checks(f)
+                                Return f.GetType().GetField("strtbvset").GetValue(f) & vbTab & Checks(f)
                             End Function, AgeFrom40)
         Dim text = File.ReadAllText(sas)
         For Each s In expected.Split("|"c)
@@ -151,7 +153,7 @@ Public Class AnalysisTablesATest
                     Dim f = DirectCast(mf.curFormObj, Form)
                     Assert.Equal(key.Substring(6), f.Name)
                     CallByName(f, "getStrTbVset", CallType.Method)
-                    Assert.Equal(saved, f.GetType().GetField("strtbvset").GetValue(f) & "/" & Checks(f))
+                    Assert.Equal(saved, f.GetType().GetField("strtbvset").GetValue(f) & vbTab & Checks(f))
                     Assert.Equal("", Run(f))
                     Assert.Equal(name, Split(App.Forms.a0.strtbtitle(1), vbNullChar)(1))
                     mf.act2menuItemName("U0_saveProject")
@@ -162,7 +164,7 @@ Public Class AnalysisTablesATest
                     App.Forms.a1_openproject.txtprojectname.Text = Path.Combine(dir, "DEMO.ini")
                     App.Forms.a1_openproject.openProject()
                     Assert.Equal(1, App.Forms.a0.ntable)
-                    Assert.Equal(Split(saved, "/")(0), App.Forms.a0.strtbvset(1))
+                    Assert.Equal(Split(saved, vbTab)(0), App.Forms.a0.strtbvset(1))
                     Assert.Equal(Split(App.Forms.a0.strtbtitle(1), vbNullChar)(0), App.Forms.MainFrame.trvw.Nodes(2).Text)
                 End Sub, Yes)
     End Sub
