@@ -162,6 +162,7 @@ Public Class s4_icc
         unboldlabel()
         lblrater.Font = New Font(lblrater.Font, FontStyle.Bold)
         MainFrame.curLstObj = cbxrater
+        allsubs.addVar2Cbx(Me.cbxrater, 2, True)
     End Sub
     Private Sub cbxbyvar_dragenter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragEnter
         e.Effect = DragDropEffects.Move

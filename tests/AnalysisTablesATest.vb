@@ -53,7 +53,7 @@ Public Class AnalysisTablesATest
         Throw New Exception("no menu opened")
     End Sub
 
-    ''' <summary>"ctl=A B" drops A and B on ctl; "ctl:=text" picks the combo's item starting with text;
+    ''' <summary>"ctl=A B" drops A and B on ctl; "ctl:=text" clicks the combo and picks its item starting with text;
     ''' "ctl+=2 4" copies "2 4" and pastes it with the list's right-click menu.</summary>
     Private Shared Sub FillForm(f As Form, spec As String)
         For Each part In spec.Split(";"c)
@@ -62,6 +62,7 @@ Public Class AnalysisTablesATest
                 ClickMenu(C(f, part.Split("+"c)(0)), "Paste list")
             ElseIf part.Contains(":=") Then
                 Dim cb = DirectCast(C(f, part.Split(":"c)(0)), ComboBox)
+                GetType(Control).GetMethod("OnGotFocus", Flags).Invoke(cb, {EventArgs.Empty})
                 cb.SelectedIndex = cb.FindString(part.Substring(part.IndexOf(":=") + 2))
             Else
                 Drop(C(f, part.Split("="c)(0)), part.Split("="c)(1).Split(" "c))
@@ -96,7 +97,7 @@ Public Class AnalysisTablesATest
                 New Object() {"S_122_s3_xtable", "cbxrowvar=SEX;cbxcolvar=GROUP", "TABLE SEX*GROUP/CHISQ;", "Must select a row variable!"},
                 New Object() {"S_131_s4_cor", "lstxvar=AGE SBP;cbxmethod:=Spearman", "PROC CORR DATA=demo Spearman;|VAR SBP AGE;", ""},
                 New Object() {"S_132_s4_polychor", "lstxvar=SEX GROUP", "TABLE (GROUP SEX)*(GROUP SEX)/plcorr;", ""},
-                New Object() {"S_133_s4_icc", "lstxvar=SBP;cbxcolvar=GROUP", "%s4_icc(data=demo,id=GROUP|var=SBP", ""},
+                New Object() {"S_133_s4_icc", "lstxvar=SBP;cbxcolvar=GROUP;cbxrater:=sex", "%s4_icc(data=demo,id=GROUP|rater=SEX,|var=SBP", ""},
                 New Object() {"S_141_s5_glm", "cbxyvar=SBP;lstxvar=AGE SEX;cbxdist:=Gamma", "MODEL SBP=SEX AGE|/dist=Gamma link=power(-1);", "Missing independent variables!"},
                 New Object() {"S_142_s5_gam", "cbxyvar=SBP;lstxvar=AGE;lstcovf=SEX", "PROC GAM DATA=demo;|PARAM(SEX)|spline(AGE)", "Missing independent variables!"},
                 New Object() {"S_143_s5_mixed", "cbxyvar=SBP;lstcovf=AGE;cbxsubj=ID", "PROC MIXED DATA=demo METHOD=REML;|model SBP=AGE /s;|sub=ID", "Missing independent variables!"},
