@@ -138,7 +138,7 @@ Public Class viewVariables
         If MsgBox(L, vbYesNo) <> MsgBoxResult.Yes Then Exit Sub
         vx(1) = 0
         vx(2) = 0
-        vx(3) = vx(0) & "_CONT=" & vx(0) & "-0"
+        vx(3) = vx(0) & "_CONT=" & vx(0) & "-0;"
         vx(0) = vx(0) & "_CONT"
         a0.nnv += 1
         a0.vtxt(a0.nnv) = Join(vx, Chr(0))
@@ -156,7 +156,7 @@ Public Class viewVariables
         If MsgBox(L, vbYesNo) <> MsgBoxResult.Yes Then Exit Sub
         vx(1) = 21
         vx(2) = "-"
-        vx(3) = vx(0) & "_CATG=" & vx(0)
+        vx(3) = vx(0) & "_CATG=" & vx(0) & ";"
         vx(0) = vx(0) & "_CATG"
         a0.nnv += 1
         a0.vtxt(a0.nnv) = Join(vx, Chr(0))
