@@ -200,7 +200,7 @@ Public Class var_ftransform
             Case "chkceiling"
                 fstm = "ceil(" + oldname + ")"
             Case "chkround"
-                fstm = "round(" + oldname + ",digit=" + dgt.ToString + ")"
+                fstm = "round(" + oldname + ",1E-" + dgt.ToString + ")"
             Case "chksin"
                 fstm = "sin(" + oldname + ")"
             Case "chkcos"

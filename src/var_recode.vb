@@ -30,8 +30,9 @@ Public Class var_recode
                     tnn = tnn + " " + vcode
                 End If
             End If
-            ' n keeps its previous value when vcode is not numeric.
-            If n < CDbl(varmin) Then
+            ' Only numeric codes count; varmin is replaced while it still holds a non-numeric
+            ' first code such as ".".
+            If IsNumeric(vcode) AndAlso (Not IsNumeric(varmin) OrElse n < CDbl(varmin)) Then
                 varmin = n
             End If
 
@@ -50,7 +51,7 @@ Public Class var_recode
             Dim sn = Split(Trim(tnn))
             varmin = sn(0)
             For j = 1 To UBound(sn)
-                If sn(j) < varmin Then varmin = sn(j)
+                If CDbl(sn(j)) < CDbl(varmin) Then varmin = sn(j)
             Next
             var_rcd = var_rcd + vbTab + varmin
             tnn = Trim(Replace(" " + Trim(tnn) + " ", " " + varmin + " ", " "))

@@ -71,13 +71,13 @@ Public Class vchg_yvar
         If chkforall.Checked Then
             ' Every row gets the same family (column 4) and link (column 5), whatever each row's
             ' type.
-            For i = 0 To MainFrame.curLstObj.Items.Count - 1
-                MainFrame.curLstObj.Items(i).SubItems(4).Text = thefamily
-                MainFrame.curLstObj.Items(i).SubItems(5).Text = thelnk
+            For i = 0 To thelstobj.Items.Count - 1
+                thelstobj.Items(i).SubItems(4).Text = thefamily
+                thelstobj.Items(i).SubItems(5).Text = thelnk
             Next
         Else 'for one outcome
-            MainFrame.curLstObj.Items(theidx).SubItems(4).Text = thefamily
-            MainFrame.curLstObj.Items(theidx).SubItems(5).Text = thelnk
+            thelstobj.Items(theidx).SubItems(4).Text = thefamily
+            thelstobj.Items(theidx).SubItems(5).Text = thelnk
 
         End If
         Me.Close()

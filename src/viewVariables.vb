@@ -430,18 +430,20 @@ Public Class viewVariables
             fnum.ReadLine()
         Next
 
-        ' After eleven skipped lines, a tab-separated line holds a0.ntable and a0.ndtmg. Each of
-        ' those entries is then read as three lines: title, parameters and variable set.
+        ' After eleven skipped lines, a tab-separated line holds the other project's table and
+        ' datastep counts. Each of those entries is then read as three lines: title, parameters
+        ' and variable set, and added after this project's own.
         pfld = Split(fnum.ReadLine, vbTab)
-        a0.ntable = pfld(0)
-        a0.ndtmg = pfld(1)
+        Dim nt0 As Integer = a0.ntable, nd0 As Integer = a0.ndtmg
+        a0.ntable += pfld(0)
+        a0.ndtmg += pfld(1)
 
-        For i As Integer = 1 To a0.ntable
+        For i As Integer = nt0 + 1 To a0.ntable
             a0.strtbtitle(i) = fnum.ReadLine
             a0.strtbparm(i) = fnum.ReadLine
             a0.strtbvset(i) = fnum.ReadLine
         Next
-        For i As Integer = 1 To a0.ndtmg
+        For i As Integer = nd0 + 1 To a0.ndtmg
             a0.strtdtitle(i) = fnum.ReadLine
             a0.strtdparm(i) = fnum.ReadLine
             a0.strtdvset(i) = fnum.ReadLine
