@@ -14,7 +14,7 @@ Public Class VariableToolsTest
         VarVw.setVidx()
     End Sub
 
-    ''' <summary>Name and label of every variable row, then "|" and the record's code count, codes and code labels.</summary>
+    ''' <summary>The variable's row: its label, then the record's code count, codes and code labels, "|"-separated.</summary>
     Private Shared Function Row(name As String) As String
         For Each it As ListViewItem In VarVw.Items
             If it.SubItems(2).Text = name AndAlso it.SubItems(1).Text.Trim > "" Then
