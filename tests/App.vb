@@ -63,20 +63,27 @@ Public Module App
                                             End Try
                                             finished = True
                                         End Sub))
-        Dim seen As New HashSet(Of Form), nextAnswer As Integer = 0
+        ' The modal windows answered, with when and how: one still open two seconds after its answer
+        ' (sent before its modal loop began) is answered again the same way.
+        Dim seen As New Dictionary(Of Form, Tuple(Of DateTime, Func(Of Form, Boolean))), nextAnswer As Integer = 0
         Dim limit As DateTime = Now.AddSeconds(60)
         Do Until finished
             Thread.Sleep(50)
-            If Now > limit Then Throw New TimeoutException("the program's thread did not come back; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name & If(f.Modal, "(modal)", "") & If(f.Visible, "", "(hidden)") & f.Text)))
+            If Now > limit Then Throw New TimeoutException("the program's thread did not come back; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(Function(f) f.GetType().Name & If(f.Modal, "(modal)", "") & " " & f.Text)))
             Dim modal As Form = Nothing
             Try
                 modal = DirectCast(marshal.Invoke(New Func(Of Form)(Function() FindModal(seen))), Form)
             Catch
             End Try
             If modal Is Nothing Then Continue Do
-            seen.Add(modal)
             Dim answer As Func(Of Form, Boolean) = Nothing
-            If nextAnswer <= UBound(answers) Then answer = answers(nextAnswer) : nextAnswer += 1
+            If seen.ContainsKey(modal) Then
+                answer = seen(modal).Item2
+            ElseIf nextAnswer <= UBound(answers) Then
+                answer = answers(nextAnswer) : nextAnswer += 1
+            End If
+            seen(modal) = Tuple.Create(Now, answer)
+            Thread.Sleep(100)
             marshal.BeginInvoke(New Action(Sub() HandleModal(modal, answer)))
         Loop
         If done IsNot Nothing Then Throw New Exception("on the program's thread: " & done.Message, done)
@@ -88,11 +95,13 @@ Public Module App
         Return result
     End Function
 
-    Private Function FindModal(seen As HashSet(Of Form)) As Form
+    Private Function FindModal(seen As Dictionary(Of Form, Tuple(Of DateTime, Func(Of Form, Boolean)))) As Form
         ' A dialog shown again (Mono reuses a file dialog's form) counts as new once it was closed.
-        seen.RemoveWhere(Function(f) Not f.Visible)
+        For Each f In seen.Keys.Where(Function(x) Not x.Visible).ToList()
+            seen.Remove(f)
+        Next
         For Each f As Form In Application.OpenForms
-            If f.Visible AndAlso f.Modal AndAlso Not seen.Contains(f) Then Return f
+            If f.Visible AndAlso f.Modal AndAlso (Not seen.ContainsKey(f) OrElse Now > seen(f).Item1.AddSeconds(2)) Then Return f
         Next
         Return Nothing
     End Function
