@@ -147,4 +147,12 @@ Public Class TextToolsTest
                 End Sub, App.Press(DialogResult.Yes), ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
         Assert.Equal({"id" & vbTab & "dose", "2" & vbTab & "4", "3" & vbTab & "6", "4" & vbTab & "8"}, File.ReadAllLines(out))
     End Sub
+
+    <Fact>
+    Public Sub AnEmptyFileGivesTextMatchsOwnMessage()
+        Dim empty = WriteFile("empty.txt")
+        App.Messages.Clear()
+        OpenInTextMatch(empty, empty)
+        Assert.Contains(empty & " is blank", App.Messages)
+    End Sub
 End Class
