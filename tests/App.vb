@@ -147,6 +147,15 @@ Public Module App
                End Function
     End Function
 
+    ''' <summary>An answer to a file dialog: its file name becomes the path, then OK.</summary>
+    Public Function ChooseFile(dialog As Func(Of FileDialog), path As String) As Func(Of Form, Boolean)
+        Return Function(f As Form)
+                   dialog().FileName = path
+                   f.DialogResult = DialogResult.OK
+                   Return True
+               End Function
+    End Function
+
     ''' <summary>Behind the licence gate, as a0.btnstart_Click leads after a0.chkSAS chose PC SAS with the SAS stand-in.</summary>
     Public Sub EnterWithPcSas()
         Run(Sub()

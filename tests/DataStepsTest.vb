@@ -64,7 +64,7 @@ Public Class DataStepsTest
                                 f.lstdata.Items(1).Selected = True
                                 f.btnchgoutput.PerformClick()
                             End If
-                        End Sub, App.Fill(Of Form)(Sub(d) App.Forms.MainFrame.OpenFileDialog1.FileName = other))
+                        End Sub, App.ChooseFile(Function() App.Forms.MainFrame.OpenFileDialog1, other))
             Case "D_304_d4_mvar2mobs"
                 App.Run(Sub()
                             Dim f = CType(Docked(), d4_mvar2mobs)

@@ -45,15 +45,6 @@ Public Class ProjectTest
         App.Run(Sub() If Application.OpenForms.OfType(Of EvsaTra.a1_newproject).Any() Then App.Forms.a1_newproject.btncancel.PerformClick())
     End Sub
 
-    ''' <summary>Answers a file dialog: its file name becomes the path, then OK.</summary>
-    Private Shared Function ChooseFile(dialog As Func(Of FileDialog), file As String) As Func(Of Form, Boolean)
-        Return Function(f As Form)
-                   dialog().FileName = file
-                   f.DialogResult = DialogResult.OK
-                   Return True
-               End Function
-    End Function
-
     <Fact>
     Public Sub NewProjectWritesTheImportProgramRunsSasAndShowsTheLog()
         Dim data = DataFile()
@@ -184,7 +175,7 @@ Public Class ProjectTest
                     Assert.Equal(dir & "\BP.ini", op.lstrecentprojects.Items(0))
                     op.btnbrowse.PerformClick()
                     op.btnopen.PerformClick()
-                End Sub, ChooseFile(Function() App.Forms.a1_openproject.OpenFileDialog1, ini))
+                End Sub, App.ChooseFile(Function() App.Forms.a1_openproject.OpenFileDialog1, ini))
         App.Run(Sub()
                     Dim m = App.Forms.MainFrame
                     Assert.Equal(4, App.Forms.a0.nv)
@@ -238,7 +229,7 @@ Public Class ProjectTest
         OpenBp()
         App.Messages.Clear()
         App.Run(Sub() App.Forms.MainFrame.act2menuItemName("U0_importini"),
-                ChooseFile(Function() App.Forms.MainFrame.OpenFileDialog1, Path.Combine(first, "BP.ini")), App.Press(DialogResult.OK))
+                App.ChooseFile(Function() App.Forms.MainFrame.OpenFileDialog1, Path.Combine(first, "BP.ini")), App.Press(DialogResult.OK))
         Assert.Equal("1 variables imported!", App.Messages.Single())
         Assert.Equal("AGE2", App.Run(Function() App.Forms.MainFrame.varvw.Items(4).SubItems(2).Text))
     End Sub

@@ -1,14 +1,5 @@
 ''' <summary>The text tools and the life table: their work is done in the program, with no SAS.</summary>
 Public Class TextToolsTest
-    ''' <summary>Answers a file dialog: the dialog's file name becomes the path, then OK.</summary>
-    Private Shared Function ChooseFile(dialog As Func(Of FileDialog), path As String) As Func(Of Form, Boolean)
-        Return Function(f As Form)
-                   dialog().FileName = path
-                   f.DialogResult = DialogResult.OK
-                   Return True
-               End Function
-    End Function
-
     ''' <summary>A column header click: the form keeps the clicked column in its field sltcolumn.</summary>
     Private Shared Sub ClickColumn(form As Form, column As Integer)
         form.GetType().GetField("sltcolumn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, column)
@@ -29,7 +20,7 @@ Public Class TextToolsTest
                     App.Forms.MainFrame.act2menuItemName("U5_textTools")
                     Application.OpenForms.OfType(Of EvsaTra.textTools).Last().btntrim.PerformClick()
                     App.Forms.textTrim.menuOpen.PerformClick()
-                End Sub, ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, src))
+                End Sub, App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, src))
         App.Run(Sub()
                     Dim t = App.Forms.textTrim
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
@@ -37,7 +28,7 @@ Public Class TextToolsTest
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 4 : t.setobsn()
                     ClickColumn(t, 2) : t.deleteColumn()
                     t.menuOfname.PerformClick()
-                End Sub, App.Press(DialogResult.Yes), ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
+                End Sub, App.Press(DialogResult.Yes), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
         Assert.Equal({"id" & vbTab & "sbp", "2" & vbTab & "135", "3" & vbTab & "128", "4" & vbTab & "141"}, File.ReadAllLines(out))
     End Sub
 
@@ -49,8 +40,8 @@ Public Class TextToolsTest
                     Application.OpenForms.OfType(Of EvsaTra.textTools).Last().btnmatch.PerformClick()
                     App.Forms.textMatch.refreshme()
                     App.Forms.textMatch.btnopen1.PerformClick()
-                End Sub, ChooseFile(Function() App.Forms.textMatch.OpenFileDialog1, file1))
-        App.Run(Sub() App.Forms.textMatch.btnopen2.PerformClick(), ChooseFile(Function() App.Forms.textMatch.OpenFileDialog1, file2))
+                End Sub, App.ChooseFile(Function() App.Forms.textMatch.OpenFileDialog1, file1))
+        App.Run(Sub() App.Forms.textMatch.btnopen2.PerformClick(), App.ChooseFile(Function() App.Forms.textMatch.OpenFileDialog1, file2))
     End Sub
 
     ''' <summary>A header click on table 1 or 2, then "Set as primary ID".</summary>
@@ -111,7 +102,7 @@ Public Class TextToolsTest
         App.Run(Sub()
                     App.Forms.MainFrame.act2menuItemName("U5_s6_lifett")
                     Application.OpenForms.OfType(Of EvsaTra.s6_lifett).Last().btnbrowsefile.PerformClick()
-                End Sub, ChooseFile(Function() App.Forms.a1_newproject.OpenFileDialog1, src))
+                End Sub, App.ChooseFile(Function() App.Forms.a1_newproject.OpenFileDialog1, src))
         App.Run(Sub()
                     Dim t = Application.OpenForms.OfType(Of EvsaTra.s6_lifett).Last()
                     ClickColumn(t, 1) : t.GetType().GetMethod("setColumnMortality", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t, Nothing)
@@ -119,7 +110,7 @@ Public Class TextToolsTest
                     ClickColumn(t, 0) : t.deleteColumn()
                     t.btnrun.PerformClick()
                     t.btnsave.PerformClick()
-                End Sub, App.Press(DialogResult.Yes), ChooseFile(Function() App.Forms.a1_newproject.OpenFileDialog1, out))
+                End Sub, App.Press(DialogResult.Yes), App.ChooseFile(Function() App.Forms.a1_newproject.OpenFileDialog1, out))
         Dim lines = File.ReadAllLines(out)
         Assert.Equal(5, lines.Length)
         ' Age 0: 100000 start, 1000 deaths (q 0.01); age 1: 99000 start, 198 deaths.
@@ -137,14 +128,14 @@ Public Class TextToolsTest
         App.Run(Sub()
                     App.Forms.textTrim.initialRead() : App.Forms.textTrim.initialSave()
                     App.Forms.textTrim.menuOpen.PerformClick()
-                End Sub, ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, src), App.Press(DialogResult.No))
+                End Sub, App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, src), App.Press(DialogResult.No))
         App.Run(Sub()
                     Dim t = App.Forms.textTrim
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 2 : t.setobs1()
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 4 : t.setobsn()
                     t.menuOfname.PerformClick()
-                End Sub, App.Press(DialogResult.Yes), ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
+                End Sub, App.Press(DialogResult.Yes), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
         Assert.Equal({"id" & vbTab & "dose", "2" & vbTab & "4", "3" & vbTab & "6", "4" & vbTab & "8"}, File.ReadAllLines(out))
     End Sub
 

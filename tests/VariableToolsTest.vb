@@ -210,7 +210,7 @@ Public Class VariableToolsTest
         SaveAndReopen(dirA)
         Dim dirB = Demo.OpenProject()
         RunTable(dirB)
-        App.Run(Key("U1_openderivedvars"), App.Fill(Of Form)(Sub(f) App.Forms.MainFrame.OpenFileDialog1.FileName = Path.Combine(dirA, "DEMO.ini")), App.Press(DialogResult.OK))
+        App.Run(Key("U1_openderivedvars"), App.ChooseFile(Function() App.Forms.MainFrame.OpenFileDialog1, Path.Combine(dirA, "DEMO.ini")), App.Press(DialogResult.OK))
         Assert.Equal("AGE2|0|0|", App.Run(Function() Row("AGE2")))
         Assert.Equal(2, App.Run(Function() App.Forms.a0.ntable))
     End Sub
