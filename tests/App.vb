@@ -14,6 +14,8 @@ Public Module App
     Private mainForm As Form
     ' A window of the program's thread, made by the harness, through which code is sent to that thread.
     Private marshal As Control
+    ' Set once the program's thread answered nothing within a Run's time: later tests then fail at once.
+    Private stuck As String
 
     Friend ReadOnly Property Forms As EvsaTra.My.MyProject.MyForms
         Get
@@ -34,25 +36,58 @@ Public Module App
         ' %APPDATA% of the program is $XDG_CONFIG_HOME under Mono: one fresh folder per test run.
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Home, "config"))
         Environment.SetEnvironmentVariable("MONO_IOMAP", "all")
+        ' The maker's server (a0's setting EVSATRA_SERVER): a port of this machine where nothing listens,
+        ' reached with no proxy that the machine may name.
+        Environment.SetEnvironmentVariable("EVSATRA_SERVER", "http://127.0.0.1:" & FreePort())
+        Environment.SetEnvironmentVariable("no_proxy", "127.0.0.1,localhost")
         Dim t As New Thread(Sub() AppDomain.CurrentDomain.ExecuteAssemblyByName("EvsaTra"))
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         For i = 1 To 300
-            If Application.OpenForms.Count > 0 Then mainForm = Application.OpenForms(0) : Exit For
+            If Application.OpenForms.Count > 0 AndAlso Application.OpenForms(0).IsHandleCreated Then mainForm = Application.OpenForms(0) : Exit For
             Thread.Sleep(100)
         Next
-        Assert.NotNull(mainForm)
+        If mainForm Is Nothing Then
+            stuck = "the program showed no window in 30 s; child processes: " & ChildProcesses()
+            Throw New TimeoutException(stuck)
+        End If
         Thread.Sleep(500)
-        marshal = DirectCast(mainForm.Invoke(New Func(Of Control)(Function()
-                                                                       Dim c As New Control()
-                                                                       c.CreateControl()
-                                                                       Return c
-                                                                   End Function)), Control)
+        marshal = Ask(mainForm, New Func(Of Control)(Function()
+                                                         Dim c As New Control()
+                                                         c.CreateControl()
+                                                         Return c
+                                                     End Function), Now.AddSeconds(60))
     End Sub
+
+    ''' <summary>Calls f on the program's thread and waits for it until the limit at most.</summary>
+    Private Function Ask(Of T)(through As Control, f As Func(Of T), limit As DateTime) As T
+        Dim asked = through.BeginInvoke(f)
+        If Not asked.AsyncWaitHandle.WaitOne(If(limit > Now, limit - Now, TimeSpan.Zero)) Then
+            stuck = "the program's thread answers nothing; its child processes: " & ChildProcesses()
+            Throw New TimeoutException(stuck)
+        End If
+        Return DirectCast(through.EndInvoke(asked), T)
+    End Function
+
+    ''' <summary>The command lines of the processes that this test run started, from /proc.</summary>
+    Private Function ChildProcesses() As String
+        Dim found As New List(Of String), thisRun = CStr(Process.GetCurrentProcess().Id)
+        For Each d In Directory.GetDirectories("/proc")
+            Try
+                Dim stat = File.ReadAllText(Path.Combine(d, "stat"))
+                If stat.Substring(stat.LastIndexOf(")"c) + 2).Split(" "c)(1) = thisRun Then
+                    found.Add(File.ReadAllText(Path.Combine(d, "cmdline")).Replace(vbNullChar, " ").Trim())
+                End If
+            Catch
+            End Try
+        Next
+        Return String.Join("; ", found)
+    End Function
 
     ''' <summary>Runs the action on the program's thread; modal windows go to the answers in turn.</summary>
     Public Sub Run(action As Action, ParamArray answers() As Func(Of Form, Boolean))
+        If stuck IsNot Nothing Then Throw New TimeoutException("since an earlier test, " & stuck)
         Start()
         Dim done As Exception = Nothing, finished As Boolean = False
         marshal.BeginInvoke(New Action(Sub()
@@ -69,11 +104,14 @@ Public Module App
         Dim limit As DateTime = Now.AddSeconds(60)
         Do Until finished
             Thread.Sleep(50)
-            If Now > limit Then Throw New TimeoutException("the program's thread did not come back; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(Function(f) f.GetType().Name & If(f.Modal, "(modal)", "") & " " & f.Text)))
+            If Now > limit Then
+                stuck = "the program's thread did not come back; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(Function(f) f.GetType().Name & If(f.Modal, "(modal)", "") & " " & f.Text)) & "; child processes: " & ChildProcesses()
+                Throw New TimeoutException(stuck)
+            End If
             Dim modal As Form = Nothing
             Try
-                modal = DirectCast(marshal.Invoke(New Func(Of Form)(Function() FindModal(seen))), Form)
-            Catch
+                modal = Ask(marshal, New Func(Of Form)(Function() FindModal(seen)), limit)
+            Catch ex As Exception When stuck Is Nothing
             End Try
             If modal Is Nothing Then Continue Do
             Dim answer As Func(Of Form, Boolean) = Nothing
@@ -167,6 +205,14 @@ Public Module App
                 Forms.MainFrame.formload(0)
             End Sub)
     End Sub
+
+    ''' <summary>A port of this machine where nothing listens now.</summary>
+    Public Function FreePort() As Integer
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        FreePort = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+    End Function
 
     ''' <summary>A new folder under the test run's home.</summary>
     Public Function NewFolder(name As String) As String

@@ -315,10 +315,7 @@ Public Class ProjectTest
     ''' <summary>A web server on this machine for one request: /evsaTratats/install/EvsaTra_examples.zip gets the
     ''' bytes (Nothing: 404); returns its address.</summary>
     Private Shared Function Serve(zip As Byte()) As String
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Dim address = "http://127.0.0.1:" & CType(probe.LocalEndpoint, Net.IPEndPoint).Port
-        probe.Stop()
+        Dim address = "http://127.0.0.1:" & App.FreePort()
         Dim listener As New Net.HttpListener
         listener.Prefixes.Add(address & "/")
         listener.Start()
