@@ -1,12 +1,8 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The analysis tables s1-s5 (S_101 ... S_146) and the table jobs of the tree, tried as a user would on the demo
 ''' project: variables dragged from the variable list (or pasted from a list's right-click menu), Run, the tree.
 ''' </summary>
 Public Class AnalysisTablesATest
-    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-
     ''' <summary>Answers for the message boxes a Run may show (each closed with Yes, or OK).</summary>
     Private Shared ReadOnly Yes As Func(Of Form, Boolean)() = Enumerable.Repeat(App.Press(DialogResult.Yes), 4).ToArray()
 
@@ -15,14 +11,6 @@ Public Class AnalysisTablesATest
         App.Messages.Clear()
         Return dir
     End Function
-
-    ''' <summary>The population box's range dialog, answered with AGE 40 and up.</summary>
-    Private Shared ReadOnly AgeFrom40 As Func(Of Form, Boolean) = App.Fill(Of EvsaTra.cond_range)(
-        Sub(c)
-            c.cbxvar.SelectedIndex = c.cbxvar.FindString("AGE:")
-            c.txtmin.Text = "40"
-            c.OK_Button.PerformClick()
-        End Sub)
 
     Private Shared Function C(f As Form, name As String) As Control
         Return f.Controls.Find(name, True)(0)
@@ -35,22 +23,7 @@ Public Class AnalysisTablesATest
             it.Selected = Array.IndexOf(names, it.SubItems(2).Text.Trim) >= 0
         Next
         App.Forms.MainFrame.dragVarToTable = If(names.Length = 0, -1, vw.SelectedIndices(0))
-        GetType(Control).GetMethod("OnDragDrop", Flags).Invoke(target, {New DragEventArgs(Nothing, 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
-    End Sub
-
-    ''' <summary>Right-clicks the control and clicks the named item of the menu that opens.</summary>
-    Private Shared Sub ClickMenu(target As Control, item As String)
-        GetType(Control).GetMethod("OnMouseUp", Flags).Invoke(target, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
-        Dim strips = DirectCast(GetType(ToolStripManager).GetField("toolstrips", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), IEnumerable)
-        For Each w As WeakReference In strips
-            Dim m = TryCast(w.Target, ContextMenuStrip)
-            If m IsNot Nothing AndAlso m.Visible Then
-                m.Close()
-                m.Items.Cast(Of ToolStripItem).First(Function(x) x.Text.Trim = item).PerformClick()
-                Exit Sub
-            End If
-        Next
-        Throw New Exception("no menu opened")
+        App.Raise(target, "OnDragDrop", New DragEventArgs(Nothing, 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
     End Sub
 
     ''' <summary>"ctl=A B" drops A and B on ctl; "ctl:=text" clicks the combo and picks its item starting with text;
@@ -59,10 +32,10 @@ Public Class AnalysisTablesATest
         For Each part In spec.Split(";"c)
             If part.Contains("+=") Then
                 Clipboard.SetText(part.Substring(part.IndexOf("+=") + 2))
-                ClickMenu(C(f, part.Split("+"c)(0)), "Paste list")
+                App.ClickMenu(C(f, part.Split("+"c)(0)), "Paste list")
             ElseIf part.Contains(":=") Then
                 Dim cb = DirectCast(C(f, part.Split(":"c)(0)), ComboBox)
-                GetType(Control).GetMethod("OnGotFocus", Flags).Invoke(cb, {EventArgs.Empty})
+                App.Raise(cb, "OnGotFocus", EventArgs.Empty)
                 cb.SelectedIndex = cb.FindString(part.Substring(part.IndexOf(":=") + 2))
             Else
                 Drop(C(f, part.Split("="c)(0)), part.Split("="c)(1).Split(" "c))
@@ -134,10 +107,10 @@ Public Class AnalysisTablesATest
         ' With a population condition from the box's right-click menu, Run.
         Dim saved = App.Run(Function()
                                 Dim f = DirectCast(App.Forms.MainFrame.curFormObj, Form)
-                                ClickMenu(C(f, "cbxpopslt"), "variable(s) range")
+                                App.ClickMenu(C(f, "cbxpopslt"), "variable(s) range")
                                 Assert.Equal("", Run(f))
                                 Return f.GetType().GetField("strtbvset").GetValue(f) & vbTab & Checks(f)
-                            End Function, AgeFrom40)
+                            End Function, App.RangeOf("AGE", "40", ""))
         Dim text = File.ReadAllText(sas)
         For Each s In expected.Split("|"c)
             Assert.Contains(s, text)
@@ -199,8 +172,8 @@ Public Class AnalysisTablesATest
                     Dim f As EvsaTra.s5_mixed = App.Forms.MainFrame.curFormObj
                     FillForm(f, "cbxyvar=SEX;lstcovf=GROUP;cbxsubj=ID")
                     ' A double-click on GROUP (Mono raises DoubleClick with a plain EventArgs) shows its codes under it.
-                    GetType(Control).GetMethod("OnMouseUp", Flags).Invoke(f.lstcovf, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-                    GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(f.lstcovf, {EventArgs.Empty})
+                    App.Raise(f.lstcovf, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                    App.Raise(f.lstcovf, "OnDoubleClick", EventArgs.Empty)
                     Assert.Equal(3, f.lstcovf.Items.Count)
                     Assert.Equal("Dependent variable should be continuous and fit a Gaussian distribution!", Run(f))
                     Assert.Equal(0, App.Forms.a0.ntable)

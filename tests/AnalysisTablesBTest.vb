@@ -1,9 +1,5 @@
-Imports System.Reflection
-
 ''' <summary>Analysis tables s6-s9 and p1_plot: open by key, fill, Run, .sas, reopen from the tree, .ini.</summary>
 Public Class AnalysisTablesBTest
-    Private Shared ReadOnly Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-
     ' Drops the named variables, one drag each, from the main variable list on a control of the form, as
     ' MainFrame.varvw's ItemDrag does (dragVarToTable = the dragged row).
     Private Shared Sub Drop(form As Control, ctlName As String, names() As String)
@@ -15,7 +11,7 @@ Public Class AnalysisTablesBTest
                 If it.SubItems(2).Text = nm Then it.Selected = True : App.Forms.MainFrame.dragVarToTable = it.Index
             Next
             Dim e As New DragEventArgs(New DataObject(vw.SelectedItems), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)
-            GetType(Control).GetMethod("OnDragDrop", Hidden).Invoke(c, {e})
+            App.Raise(c, "OnDragDrop", e)
         Next
     End Sub
 
@@ -27,27 +23,8 @@ Public Class AnalysisTablesBTest
                 it.Selected = (it.SubItems(1).Text = row)
             Next
         End If
-        GetType(Control).GetMethod("OnMouseUp", Hidden).Invoke(c, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
-        Dim strips = DirectCast(GetType(ToolStripManager).GetField("toolstrips", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), IEnumerable)
-        For Each s In strips
-            Dim menu = TryCast(If(TypeOf s Is WeakReference, DirectCast(s, WeakReference).Target, s), ContextMenuStrip)
-            If menu Is Nothing OrElse Not menu.Visible Then Continue For
-            menu.Close()
-            For Each mi As ToolStripItem In menu.Items
-                If mi.Text.Trim = item Then mi.PerformClick() : Return
-            Next
-        Next
-        Throw New Exception("no menu item " & item)
+        App.ClickMenu(c, item)
     End Sub
-
-    ' The population condition dialog, answered with AGE 40 and up.
-    Private Shared Function AgeFrom40() As Func(Of Form, Boolean)
-        Return App.Fill(Of EvsaTra.cond_range)(Sub(c)
-                                                   c.cbxvar.SelectedIndex = c.cbxvar.FindString("AGE:")
-                                                   c.txtmin.Text = "40"
-                                                   c.OK_Button.PerformClick()
-                                               End Sub)
-    End Function
 
     ' how: "ctl=VAR VAR" drops; "ctl-VAR" deletes a row through the list's right-click menu, "ctl>item" clicks
     ' another item of it; "ctl#n" picks item n.
@@ -108,7 +85,7 @@ Public Class AnalysisTablesBTest
                     FillForm(f, how)
                     MenuClick(f, "cbxpopslt", "variable(s) range")
                     ClickRun(f)
-                End Sub, AgeFrom40())
+                End Sub, App.RangeOf("AGE", "40", ""))
         Dim name = App.Run(Function() Split(App.Forms.a0.strtbtitle(1), vbNullChar)(1))
         Assert.Equal(3, App.Run(Function() App.Forms.MainFrame.trvw.Nodes.Count))
         Dim sas = File.ReadAllText(Path.Combine(dir, name, name & ".sas"))

@@ -194,6 +194,35 @@ Public Module App
                End Function
     End Function
 
+    ''' <summary>An answer to the population box's range dialog: variable v from lo to hi ("" leaves a side open).</summary>
+    Public Function RangeOf(v As String, lo As String, hi As String) As Func(Of Form, Boolean)
+        Return Fill(Of EvsaTra.cond_range)(Sub(c)
+                                               c.cbxvar.SelectedIndex = c.cbxvar.FindString(v & ":")
+                                               c.txtmin.Text = lo : c.txtmax.Text = hi
+                                               c.OK_Button.PerformClick()
+                                           End Sub)
+    End Function
+
+    ''' <summary>Raises a control's event through its protected On... method, as the user's action would.</summary>
+    Public Sub Raise(ctl As Control, onEvent As String, e As EventArgs)
+        GetType(Control).GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {e})
+    End Sub
+
+    ''' <summary>The context menu a right click showed (Mono keeps every ToolStrip in ToolStripManager.toolstrips).</summary>
+    Public Function ShownMenu() As ContextMenuStrip
+        Dim l = DirectCast(GetType(ToolStripManager).GetField("toolstrips", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), List(Of WeakReference))
+        Return l.Select(Function(w) TryCast(w.Target, ContextMenuStrip)).LastOrDefault(Function(m) m IsNot Nothing AndAlso m.Visible)
+    End Function
+
+    ''' <summary>Right-clicks the control and clicks the named item of the menu that opens.</summary>
+    Public Sub ClickMenu(target As Control, item As String)
+        Raise(target, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        Dim m = ShownMenu()
+        If m Is Nothing Then Throw New Exception("no menu opened")
+        m.Close()
+        m.Items.Cast(Of ToolStripItem).First(Function(x) x.Text.Trim = item).PerformClick()
+    End Sub
+
     ''' <summary>Behind the licence gate, as a0.btnstart_Click leads after a0.chkSAS chose PC SAS with the SAS stand-in.</summary>
     Public Sub EnterWithPcSas()
         Run(Sub()

@@ -14,21 +14,13 @@ Public Class ConditionsAndListsTest
                        End Function)
     End Function
 
-    Private Shared Function RangeOf(v As String, lo As String, hi As String) As Func(Of Form, Boolean)
-        Return App.Fill(Of EvsaTra.cond_range)(Sub(c)
-                                                   c.cbxvar.SelectedIndex = c.cbxvar.FindString(v & ":")
-                                                   c.txtmin.Text = lo : c.txtmax.Text = hi
-                                                   c.OK_Button.PerformClick()
-                                               End Sub)
-    End Function
-
     <Fact>
     Public Sub RangeConditionLandsInThePopulationBoxAndTheSasProgram()
         Dim f = OpenTtest1()
         App.Run(Sub()
                     App.Forms.MainFrame.curPopSltObj = f.cbxpopslt
                     EvsaTra.allsubs.sltcond_range()
-                End Sub, RangeOf("AGE", "30", "60"))
+                End Sub, App.RangeOf("AGE", "30", "60"))
         Assert.Equal("(AGE>=30 & AGE<=60)", App.Run(Function() f.cbxpopslt.Text))
         App.Run(Sub() f.btnrun.PerformClick())
         Dim sas = Directory.GetFiles(dir, "*.sas", SearchOption.AllDirectories).
@@ -51,7 +43,7 @@ Public Class ConditionsAndListsTest
                                                            End Sub))
         Assert.Equal("(MISSING(AGE) | MISSING(SBP))", App.Run(Function() f.cbxpopslt.Text))
         ' A lower bound alone leaves missing values out; an upper bound alone must too.
-        App.Run(Sub() EvsaTra.allsubs.sltcond_range(), RangeOf("SBP", "", "130"))
+        App.Run(Sub() EvsaTra.allsubs.sltcond_range(), App.RangeOf("SBP", "", "130"))
         Assert.Equal("(NOT MISSING(SBP) & SBP<=130)", App.Run(Function() f.cbxpopslt.Text))
         App.Run(Sub() EvsaTra.allsubs.sltcond_compare(),
                 App.Fill(Of EvsaTra.cond_compare)(Sub(c)
@@ -109,7 +101,7 @@ Public Class ConditionsAndListsTest
                     App.Forms.MainFrame.act2menuItemName("U1_valedit")
                     App.Forms.MainFrame.curPopSltObj = App.Forms.var_edit.txtcond1
                     EvsaTra.allsubs.sltcond_range()
-                End Sub, RangeOf("AGE", "60", ""))
+                End Sub, App.RangeOf("AGE", "60", ""))
         Dim rec = App.Run(Function()
                               App.Forms.var_edit.txtnv1.Text = "60"
                               App.Forms.var_edit.btnsave.PerformClick()

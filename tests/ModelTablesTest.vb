@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Text.RegularExpressions
 
 ''' <summary>
@@ -13,12 +12,8 @@ Public Class ModelTablesTest
             it.Selected = (it.SubItems(2).Text.Trim = name)
         Next
         App.Forms.MainFrame.dragVarToTable = vv.SelectedIndices(0)
-        Raise(ctl, "OnDragDrop", New DragEventArgs(Nothing, 0, -5000, -5000, DragDropEffects.Move, DragDropEffects.Move))
-        Raise(ctl, "OnMouseLeave", EventArgs.Empty)
-    End Sub
-
-    Private Shared Sub Raise(ctl As Control, onEvent As String, e As EventArgs)
-        GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {e})
+        App.Raise(ctl, "OnDragDrop", New DragEventArgs(Nothing, 0, -5000, -5000, DragDropEffects.Move, DragDropEffects.Move))
+        App.Raise(ctl, "OnMouseLeave", EventArgs.Empty)
     End Sub
 
     Private Shared Function Find(f As Form, name As String) As Control
@@ -42,12 +37,6 @@ Public Class ModelTablesTest
     Private Shared Function SasLines(dir As String, tableNumber As Integer) As String()
         Dim fname = Split(App.Run(Function() App.Forms.a0.strtbtitle(tableNumber)), vbNullChar)(1)
         Return File.ReadAllLines(Path.Combine(dir, fname, fname & ".sas")).Select(Function(s) s.Trim().TrimEnd(","c)).ToArray()
-    End Function
-
-    ''' <summary>The context menu a right click showed (Mono keeps every ToolStrip in ToolStripManager.toolstrips).</summary>
-    Private Shared Function ShownMenu() As ContextMenuStrip
-        Dim l = DirectCast(GetType(ToolStripManager).GetField("toolstrips", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), List(Of WeakReference))
-        Return l.Select(Function(w) TryCast(w.Target, ContextMenuStrip)).LastOrDefault(Function(m) m IsNot Nothing AndAlso m.Visible)
     End Function
 
     <Theory>
@@ -134,8 +123,8 @@ Public Class ModelTablesTest
                                 Dim f As Form = App.Forms.MainFrame.curFormObj
                                 Dim y = DirectCast(Find(f, "lstyvar"), ListView)
                                 y.Items(0).Selected = True
-                                Raise(y, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
-                                Dim m = ShownMenu()
+                                App.Raise(y, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+                                Dim m = App.ShownMenu()
                                 Dim texts = String.Join("|", m.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text.Trim()))
                                 m.Items.Cast(Of ToolStripItem).First(Function(i) i.Text.Trim() = "Efron").PerformClick()
                                 m.Close()
