@@ -12,10 +12,6 @@ Public Class AnalysisTablesATest
         Return dir
     End Function
 
-    Private Shared Function C(f As Form, name As String) As Control
-        Return f.Controls.Find(name, True)(0)
-    End Function
-
     ''' <summary>Drags the named rows of the variable list (none: a row of the form's own list) and drops them on the control.</summary>
     Private Shared Sub Drop(target As Control, ParamArray names() As String)
         Dim vw = App.Forms.MainFrame.varvw
@@ -32,20 +28,20 @@ Public Class AnalysisTablesATest
         For Each part In spec.Split(";"c)
             If part.Contains("+=") Then
                 Clipboard.SetText(part.Substring(part.IndexOf("+=") + 2))
-                App.ClickMenu(C(f, part.Split("+"c)(0)), "Paste list")
+                App.ClickMenu(App.Find(f, part.Split("+"c)(0)), "Paste list")
             ElseIf part.Contains(":=") Then
-                Dim cb = DirectCast(C(f, part.Split(":"c)(0)), ComboBox)
+                Dim cb = DirectCast(App.Find(f, part.Split(":"c)(0)), ComboBox)
                 App.Raise(cb, "OnGotFocus", EventArgs.Empty)
                 cb.SelectedIndex = cb.FindString(part.Substring(part.IndexOf(":=") + 2))
             Else
-                Drop(C(f, part.Split("="c)(0)), part.Split("="c)(1).Split(" "c))
+                Drop(App.Find(f, part.Split("="c)(0)), part.Split("="c)(1).Split(" "c))
             End If
         Next
     End Sub
 
     Private Shared Function Run(f As Form) As String
         App.Messages.Clear()
-        CType(C(f, "btnrun"), Button).PerformClick()
+        CType(App.Find(f, "btnrun"), Button).PerformClick()
         Return String.Join("|", App.Messages)
     End Function
 
@@ -107,7 +103,7 @@ Public Class AnalysisTablesATest
         ' With a population condition from the box's right-click menu, Run.
         Dim saved = App.Run(Function()
                                 Dim f = DirectCast(App.Forms.MainFrame.curFormObj, Form)
-                                App.ClickMenu(C(f, "cbxpopslt"), "variable(s) range")
+                                App.ClickMenu(App.Find(f, "cbxpopslt"), "variable(s) range")
                                 Assert.Equal("", Run(f))
                                 Return f.GetType().GetField("strtbvset").GetValue(f) & vbTab & Checks(f)
                             End Function, App.RangeOf("AGE", "40", ""))

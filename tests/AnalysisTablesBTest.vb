@@ -4,7 +4,7 @@ Public Class AnalysisTablesBTest
     ' MainFrame.varvw's ItemDrag does (dragVarToTable = the dragged row).
     Private Shared Sub Drop(form As Control, ctlName As String, names() As String)
         Dim vw = App.Forms.MainFrame.varvw
-        Dim c = form.Controls.Find(ctlName, True)(0)
+        Dim c = App.Find(form, ctlName)
         For Each nm In names
             vw.SelectedItems.Clear()
             For Each it As ListViewItem In vw.Items
@@ -17,7 +17,7 @@ Public Class AnalysisTablesBTest
 
     ' Right-clicks a control (row `row` selected first if it is a list) and clicks the item of the menu shown.
     Private Shared Sub MenuClick(form As Control, ctlName As String, item As String, Optional row As String = Nothing)
-        Dim c = form.Controls.Find(ctlName, True)(0)
+        Dim c = App.Find(form, ctlName)
         If row IsNot Nothing Then
             For Each it As ListViewItem In DirectCast(c, ListView).Items
                 it.Selected = (it.SubItems(1).Text = row)
@@ -37,13 +37,13 @@ Public Class AnalysisTablesBTest
             ElseIf InStr(part, ">") > 0 Then
                 MenuClick(form, Split(part, ">")(0), Split(part, ">")(1))
             Else
-                DirectCast(form.Controls.Find(Split(part, "#")(0), True)(0), ComboBox).SelectedIndex = CInt(Split(part, "#")(1))
+                DirectCast(App.Find(form, Split(part, "#")(0)), ComboBox).SelectedIndex = CInt(Split(part, "#")(1))
             End If
         Next
     End Sub
 
     Private Shared Sub ClickRun(form As Control)
-        DirectCast(form.Controls.Find("btnrun", True)(0), Button).PerformClick()
+        DirectCast(App.Find(form, "btnrun"), Button).PerformClick()
     End Sub
 
     Private Shared Function SasFiles(dir As String) As Integer

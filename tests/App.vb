@@ -203,6 +203,11 @@ Public Module App
                                            End Sub)
     End Function
 
+    ''' <summary>The control of that name on the form, at any depth.</summary>
+    Public Function Find(f As Control, name As String) As Control
+        Return f.Controls.Find(name, True)(0)
+    End Function
+
     ''' <summary>Raises a control's event through its protected On... method, as the user's action would.</summary>
     Public Sub Raise(ctl As Control, onEvent As String, e As EventArgs)
         GetType(Control).GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {e})

@@ -23,7 +23,7 @@ Public Class DataStepsTest
     End Function
 
     Private Shared Sub ClickOK()
-        CType(CType(Docked(), Form).Controls.Find("btnOK", True)(0), Button).PerformClick()
+        CType(App.Find(CType(Docked(), Form), "btnOK"), Button).PerformClick()
     End Sub
 
     ''' <summary>The macro call at the end of datastep\&lt;out&gt;.sas, from "%" to ");".</summary>
@@ -160,7 +160,7 @@ Public Class DataStepsTest
                     ClickOK()
                 End Sub, App.Press(DialogResult.OK))
         If message = "" Then
-            Assert.False(App.Run(Function() CType(Docked(), Form).Controls.Find("btnOK", True)(0).Enabled))
+            Assert.False(App.Run(Function() App.Find(CType(Docked(), Form), "btnOK").Enabled))
         Else
             Assert.Equal({message}, App.Messages)
         End If

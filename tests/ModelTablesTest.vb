@@ -16,15 +16,11 @@ Public Class ModelTablesTest
         App.Raise(ctl, "OnMouseLeave", EventArgs.Empty)
     End Sub
 
-    Private Shared Function Find(f As Form, name As String) As Control
-        Return f.Controls.Find(name, True)(0)
-    End Function
-
     ''' <summary>Each list's variable names, and the texts of the given boxes.</summary>
     Private Shared Function Filled(f As Form, boxes As IEnumerable(Of String)) As String
         Dim l As New List(Of String)
         For Each name In boxes.Distinct()
-            Dim c = Find(f, name)
+            Dim c = App.Find(f, name)
             If TypeOf c Is ListView Then
                 l.Add(name & "=" & String.Join(" ", DirectCast(c, ListView).Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text)))
             Else
@@ -60,11 +56,11 @@ Public Class ModelTablesTest
         Dim shown = App.Run(Function()
                                  App.Forms.MainFrame.act2menuItemName(key)
                                  Dim f As Form = App.Forms.MainFrame.curFormObj
-                                 DirectCast(Find(f, "btnrun"), Button).PerformClick()
+                                 DirectCast(App.Find(f, "btnrun"), Button).PerformClick()
                                  For Each d In Split(drops)
-                                     Drop(Find(f, Split(d, "=")(0)), Split(d, "=")(1))
+                                     Drop(App.Find(f, Split(d, "=")(0)), Split(d, "=")(1))
                                  Next
-                                 DirectCast(Find(f, "btnrun"), Button).PerformClick()
+                                 DirectCast(App.Find(f, "btnrun"), Button).PerformClick()
                                  Return Filled(f, boxes)
                              End Function, App.Press(DialogResult.OK))
         Assert.Equal({noOutcome}, App.Messages.ToArray())
@@ -110,7 +106,7 @@ Public Class ModelTablesTest
                                   App.Forms.MainFrame.act2menuItemName("S_3_t3_sreg")
                                   Dim rows = Filled(App.Forms.MainFrame.curFormObj, {"lstcovp"})
                                   App.Forms.MainFrame.act2menuItemName("S_7_t7_phreg")
-                                  Dim y = DirectCast(Find(App.Forms.MainFrame.curFormObj, "lstyvar"), ListView)
+                                  Dim y = DirectCast(App.Find(App.Forms.MainFrame.curFormObj, "lstyvar"), ListView)
                                   Return rows & "; ties=" & y.Items(0).SubItems(4).Text
                               Finally
                                   a.yvar = "" : a.xvar = "" : a.covp = "" : a.byvar = "" : a.colvar = ""
@@ -121,14 +117,14 @@ Public Class ModelTablesTest
         ' The outcome list's right-click menu sets the ties method, which the macro call then gets.
         Dim items = App.Run(Function()
                                 Dim f As Form = App.Forms.MainFrame.curFormObj
-                                Dim y = DirectCast(Find(f, "lstyvar"), ListView)
+                                Dim y = DirectCast(App.Find(f, "lstyvar"), ListView)
                                 y.Items(0).Selected = True
                                 App.Raise(y, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                                 Dim m = App.ShownMenu()
                                 Dim texts = String.Join("|", m.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text.Trim()))
                                 m.Items.Cast(Of ToolStripItem).First(Function(i) i.Text.Trim() = "Efron").PerformClick()
                                 m.Close()
-                                DirectCast(Find(f, "btnrun"), Button).PerformClick()
+                                DirectCast(App.Find(f, "btnrun"), Button).PerformClick()
                                 Return texts
                             End Function)
         Assert.Contains("Change ties method to:|Efron|Breslow|Exact|Discrete", items)
@@ -146,10 +142,10 @@ Public Class ModelTablesTest
                               Try
                                   mf.act2menuItemName("S_401_winput")
                                   Dim f As Form = mf.curFormObj
-                                  DirectCast(Find(f, "cbxpar1"), ComboBox).SelectedIndex = 1
-                                  DirectCast(Find(f, "cbxpar2"), ComboBox).SelectedIndex = 1
-                                  Drop(Find(f, "lstxvar"), "AGE")
-                                  DirectCast(Find(f, "btnsave"), Button).PerformClick()
+                                  DirectCast(App.Find(f, "cbxpar1"), ComboBox).SelectedIndex = 1
+                                  DirectCast(App.Find(f, "cbxpar2"), ComboBox).SelectedIndex = 1
+                                  Drop(App.Find(f, "lstxvar"), "AGE")
+                                  DirectCast(App.Find(f, "btnsave"), Button).PerformClick()
                                   mf.trvw.SelectedNode = mf.trvw.Nodes(0)
                                   mf.trvw.SelectedNode = mf.trvw.Nodes(2)
                                   Return Split(App.Forms.a0.strtbtitle(1), vbNullChar)(2) & " " & Filled(mf.curFormObj, {"lbltable", "lstxvar", "cbxpar1", "cbxpar2"})
