@@ -540,9 +540,9 @@ Public Class textMatch
             ncidc = lvw2.Items(ic2).SubItems(idcol2).Text.Trim
             If ncidc = idc Then
                 lvwhide.Items(ic).SubItems(0).Text = "1" : ic = ic + 1
-            ElseIf ncidc > idc Then
+            ElseIf ncidc.CompareTo(idc) > 0 Then
                 ic = ic + 1
-            ElseIf ncidc < idc Then
+            Else
                 ic2 = ic2 + 1
             End If
 
@@ -581,9 +581,9 @@ Public Class textMatch
             ncidc = lvw2.Items(ic2).SubItems(idcol2).Text.Trim
             If ncidc = idc Then
                 lvw.Items.RemoveAt(ic) : ic = ic - 1
-            ElseIf ncidc < idc Then
+            ElseIf ncidc.CompareTo(idc) < 0 Then
                 ic = ic - 1
-            ElseIf ncidc > idc Then
+            Else
                 ic2 = ic2 - 1
             End If
             If ic < jc Then
@@ -629,9 +629,9 @@ Public Class textMatch
                 Next
                 If nincrem = 1 Then ic = ic + 1 : jc = jc + 1
                 If nincrem = 2 Then ic = ic + 1
-            ElseIf ncidc > idc Then
+            ElseIf ncidc.CompareTo(idc) > 0 Then
                 ic = ic + 1
-            ElseIf ncidc < idc Then
+            Else
                 jc = jc + 1
             End If
             If ic > icd2 Then

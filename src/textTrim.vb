@@ -683,8 +683,8 @@ Public Class textTrim
 
         curlines = iend
         ' Refreshes the list view so that, with no last line set, it grows along with the loaded
-        ' lines.
-        showdata()
+        ' lines; it has rows only once a first data line is chosen.
+        If obs1line >= 0 Then showdata()
 
     End Sub
     Private Sub sl_MyScroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles sl.MyScroll, lsttxtline.MouseWheel, lsttxtline.MouseMove, lsttxtline.KeyUp

@@ -339,7 +339,8 @@ Public Class ProjectTest
         App.EnterWithPcSas()
         Dim version As String = ""
         App.Run(Sub() App.Forms.MainFrame.act2menuItemName("U7_about"), App.Fill(Of EvsaTra.aboutme)(Sub(f) version = f.lblversion.Text))
-        Assert.StartsWith("This version was built on 20", version)
+        ' The build's version is 1.YY.MM.DD, the day it was built.
+        Assert.Equal("This version was built on " & File.GetLastWriteTime(GetType(EvsaTra.a0).Assembly.Location).ToString("yyyy-MM-dd"), version)
         App.Run(Sub() App.Forms.MainFrame.act2menuItemName("U6_manual"))
         Assert.True(App.Run(Function() App.Forms.webshow.Visible))
         App.Run(Sub() App.Forms.webshow.Hide())

@@ -32,6 +32,38 @@ Public Class TextToolsTest
         Assert.Equal({"id" & vbTab & "sbp", "2" & vbTab & "135", "3" & vbTab & "128", "4" & vbTab & "141"}, File.ReadAllLines(out))
     End Sub
 
+    <Fact>
+    Public Sub TextTrimShowsNoRowsBeforeTheFirstDataLineAndAppendsAFile()
+        Dim src = WriteFile("cities.csv", "id,city,n", "1,""Paris, FR"",3", "2,Lyon,4", "3,Nice,5", "4,Metz,6", "5,Caen,7")
+        Dim more = WriteFile("more.csv", "6,Brest,8", "7,Nancy,9")
+        App.EnterWithPcSas()
+        App.Run(Sub()
+                    App.Forms.textTrim = Nothing
+                    App.Forms.MainFrame.act2menuItemName("U5_textTools")
+                    Application.OpenForms.OfType(Of EvsaTra.textTools).Last().btntrim.PerformClick()
+                    App.Forms.textTrim.menuOpen.PerformClick()
+                End Sub, App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, src))
+        Dim rowsBefore = App.Run(Function()
+                                     App.Raise(App.Forms.textTrim.lsttxtline, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
+                                     App.Forms.textTrim.menuFile.ShowDropDown()
+                                     Return App.Forms.textTrim.lvw.Items.Count
+                                 End Function)
+        Assert.Equal(0, rowsBefore)
+        App.Run(Sub() App.Forms.textTrim.menuAppend.PerformClick(), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, more))
+        Dim cities = App.Run(Function()
+                                 Dim t = App.Forms.textTrim
+                                 t.menuFile.HideDropDown()
+                                 t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
+                                 t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 1 : t.setobs1()
+                                 ' The comma inside the quotes becomes a space.
+                                 Dim found = t.lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).ToArray()
+                                 ' The next test gets a new window, whose Open is enabled.
+                                 App.Forms.textTrim = Nothing
+                                 Return found
+                             End Function)
+        Assert.Equal({"Paris  FR", "Lyon", "Nice", "Metz", "Caen", "Brest", "Nancy"}, cities)
+    End Sub
+
     ''' <summary>Opens File I and File II in textMatch through its Open buttons.</summary>
     Private Shared Sub OpenInTextMatch(file1 As String, file2 As String)
         App.EnterWithPcSas()
@@ -66,6 +98,26 @@ Public Class TextToolsTest
         Dim lines = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(f1), "visits_new.xls"))
         Assert.Equal({"ID" & vbTab & "AGE" & vbTab & "SBP", "1" & vbTab & "34" & vbTab & "120", "2" & vbTab & "51" & vbTab & "135", "3" & vbTab & "47" & vbTab & "128"}, lines.Take(4).ToArray())
         Assert.Equal(6, lines.Length)
+    End Sub
+
+    ''' <summary>The rows of File I after the File I menu item picked, with the first column of both files as ID.</summary>
+    Private Shared Function MatchedRows(file1 As String, file2 As String, menu As Func(Of ToolStripMenuItem), ParamArray answers() As Func(Of Form, Boolean)) As String()
+        OpenInTextMatch(file1, file2)
+        Return App.Run(Function()
+                           SetId(1, 0) : SetId(2, 0)
+                           App.Forms.textMatch.menuFile1.ShowDropDown() : menu().PerformClick()
+                           Return App.Forms.textMatch.lvw.Items.Cast(Of ListViewItem).Select(Function(i) String.Join(",", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))).ToArray()
+                       End Function, answers)
+    End Function
+
+    <Fact>
+    Public Sub TextMatchFindsIdsThatDifferInCase()
+        Dim f1 = WriteFile("ids1.txt", "ID" & vbTab & "AGE", "a01" & vbTab & "34", "B02" & vbTab & "51", "c03" & vbTab & "47")
+        Dim f2 = WriteFile("ids2.txt", "ID" & vbTab & "SBP", "B02" & vbTab & "135", "c03" & vbTab & "128")
+        Assert.Equal({"B02,51", "c03,47"}, MatchedRows(f1, f2, Function() App.Forms.textMatch.matchkeep1))
+        Assert.Equal({"a01,34"}, MatchedRows(f1, f2, Function() App.Forms.textMatch.matchdrop1))
+        Assert.Equal({"a01,34", "B02,51,135", "c03,47,128"},
+                     MatchedRows(f1, f2, Function() App.Forms.textMatch.matchcombine1, App.Fill(Of EvsaTra.matchsetting)(Sub(d) d.OK_Button.PerformClick())))
     End Sub
 
     <Fact>
