@@ -541,6 +541,8 @@ Public Class textTrim
     ''' </summary>
     Sub showdata()
         On Error Resume Next
+        ' Rows start at the first data line, so there are none until it is chosen.
+        If obs1line < 0 Then Exit Sub
         Dim dlmrep As String
         dlmrep = setDLMrep(txtdelim)
 
@@ -683,8 +685,8 @@ Public Class textTrim
 
         curlines = iend
         ' Refreshes the list view so that, with no last line set, it grows along with the loaded
-        ' lines; it has rows only once a first data line is chosen.
-        If obs1line >= 0 Then showdata()
+        ' lines.
+        showdata()
 
     End Sub
     Private Sub sl_MyScroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles sl.MyScroll, lsttxtline.MouseWheel, lsttxtline.MouseMove, lsttxtline.KeyUp
