@@ -11,16 +11,22 @@ Public Class TextToolsTest
         Return p
     End Function
 
+    ''' <summary>Opens the file in a new textTrim window, through the text tools launcher and File > Open.</summary>
+    Private Shared Sub OpenInTextTrim(src As String, ParamArray answers() As Func(Of Form, Boolean))
+        App.EnterWithPcSas()
+        App.Run(Sub()
+                    App.Forms.textTrim = Nothing
+                    App.Forms.MainFrame.act2menuItemName("U5_textTools")
+                    Application.OpenForms.OfType(Of EvsaTra.textTools).Last().btntrim.PerformClick()
+                    App.Forms.textTrim.menuOpen.PerformClick()
+                End Sub, {App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, src)}.Concat(answers).ToArray())
+    End Sub
+
     <Fact>
     Public Sub TextTrimKeepsTheChosenRowsAndColumns()
         Dim src = WriteFile("in.csv", "id,age,sbp", "1,34,120", "2,51,135", "3,47,128", "4,62,141", "5,29,117", "6,55,139")
         Dim out = Path.Combine(Path.GetDirectoryName(src), "out.xls")
-        App.EnterWithPcSas()
-        App.Run(Sub()
-                    App.Forms.MainFrame.act2menuItemName("U5_textTools")
-                    Application.OpenForms.OfType(Of EvsaTra.textTools).Last().btntrim.PerformClick()
-                    App.Forms.textTrim.menuOpen.PerformClick()
-                End Sub, App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, src))
+        OpenInTextTrim(src)
         App.Run(Sub()
                     Dim t = App.Forms.textTrim
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
@@ -36,13 +42,7 @@ Public Class TextToolsTest
     Public Sub TextTrimShowsNoRowsBeforeTheFirstDataLineAndAppendsAFile()
         Dim src = WriteFile("cities.csv", "id,city,n", "1,""Paris, FR"",3", "2,Lyon,4", "3,Nice,5", "4,Metz,6", "5,Caen,7")
         Dim more = WriteFile("more.csv", "6,Brest,8", "7,Nancy,9")
-        App.EnterWithPcSas()
-        App.Run(Sub()
-                    App.Forms.textTrim = Nothing
-                    App.Forms.MainFrame.act2menuItemName("U5_textTools")
-                    Application.OpenForms.OfType(Of EvsaTra.textTools).Last().btntrim.PerformClick()
-                    App.Forms.textTrim.menuOpen.PerformClick()
-                End Sub, App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, src))
+        OpenInTextTrim(src)
         Dim rowsBefore = App.Run(Function()
                                      App.Raise(App.Forms.textTrim.lsttxtline, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
                                      App.Forms.textTrim.menuFile.ShowDropDown()
@@ -56,10 +56,7 @@ Public Class TextToolsTest
                                  t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
                                  t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 1 : t.setobs1()
                                  ' The comma inside the quotes becomes a space.
-                                 Dim found = t.lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).ToArray()
-                                 ' The next test gets a new window, whose Open is enabled.
-                                 App.Forms.textTrim = Nothing
-                                 Return found
+                                 Return t.lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).ToArray()
                              End Function)
         Assert.Equal({"Paris  FR", "Lyon", "Nice", "Metz", "Caen", "Brest", "Nancy"}, cities)
     End Sub
@@ -176,11 +173,7 @@ Public Class TextToolsTest
         rows.Insert(0, "id,dose")
         Dim src = WriteFile("big.csv", rows.ToArray())
         Dim out = Path.Combine(Path.GetDirectoryName(src), "big.xls")
-        App.EnterWithPcSas()
-        App.Run(Sub()
-                    App.Forms.textTrim.initialRead() : App.Forms.textTrim.initialSave()
-                    App.Forms.textTrim.menuOpen.PerformClick()
-                End Sub, App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, src), App.Press(DialogResult.No))
+        OpenInTextTrim(src, App.Press(DialogResult.No))
         App.Run(Sub()
                     Dim t = App.Forms.textTrim
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
