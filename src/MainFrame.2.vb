@@ -25,7 +25,7 @@ Partial Public Class MainFrame
         ' can fit them, so a working width of 1100 gives 990, which is raised to 1050.
         Me.Width = Screen.PrimaryScreen.WorkingArea.Width * 0.9
         Me.Height = Screen.PrimaryScreen.WorkingArea.Height * 0.9
-        If Me.Width < 1080 And Screen.PrimaryScreen.WorkingArea.Width >= 1050 Then Me.Width = 1050
+        If Me.Width < 1050 And Screen.PrimaryScreen.WorkingArea.Width >= 1050 Then Me.Width = 1050
         If Me.Height < 750 And Screen.PrimaryScreen.WorkingArea.Height >= 750 Then Me.Height = 750
 
         openBlank = False
