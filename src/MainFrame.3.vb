@@ -229,6 +229,8 @@ Partial Public Class MainFrame
         End If
     End Sub
 
+    Private trvwMenu As ContextMenuStrip = Nothing
+
     Private Sub trvw_rClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles trvw.NodeMouseClick
         ' Selecting on any click makes the context-menu handlers, which read SelectedNode, act on
         ' the clicked node.
@@ -241,7 +243,9 @@ Partial Public Class MainFrame
         End If
 
         If Not e.Button = System.Windows.Forms.MouseButtons.Right Then Exit Sub
+        If trvwMenu IsNot Nothing Then trvwMenu.Dispose()
         Dim s As New ContextMenuStrip : Dim sufix As String = ""
+        trvwMenu = s
         If e.Node.Parent Is Nothing Then
             If e.Node.Index = 0 Then
                 s.Items.Add("View " + a0.projname + ".htm", Nothing, AddressOf viewProjectHTM)
@@ -269,7 +273,7 @@ Partial Public Class MainFrame
                     s.Items.Add("Update " + a0.projname + "_datadst.htm", Nothing, AddressOf createDatadstHTM)
                 Else : s.Items.Add("Create " + a0.projname + "_datadst.htm", Nothing, AddressOf createDatadstHTM)
                 End If
-                ' For remote runs, a download is offered when the page is missing or was created
+                ' For remote runs, a download is offered when the page is missing or was written
                 ' before the current .sas file.
                 If a0.rununixsas Then
                     If Not File.Exists(rfn) Then
@@ -278,7 +282,7 @@ Partial Public Class MainFrame
                         End If
                     Else
                         If File.Exists(a0.wkpath + "\" + a0.projname + "_datadst.sas") Then
-                            If File.GetCreationTime(rfn) < File.GetCreationTime(tsasfn) Then
+                            If File.GetLastWriteTime(rfn) < File.GetLastWriteTime(tsasfn) Then
                                 s.Items.Add("Download " + a0.projname + "_datadst.htm", Nothing, AddressOf downloadrst)
                             End If
                         End If
