@@ -233,26 +233,24 @@ Partial Public Class MainFrame
         process_info_obj.Arguments = cmdStrTemp
 
 
-        Dim return_value As Integer = 1
+        Dim sas_started As Boolean = False
 
-        ' If Process.Start throws, control jumps to L0 with return_value still 1, so the Shell
-        ' fallback runs; a nonzero SAS exit code takes the same path.
+        ' If Process.Start throws, control jumps to L0 with sas_started still False, so the Shell
+        ' fallback runs.
         On Error GoTo L0
         Dim theprocess As Process = Process.Start(process_info_obj)
+        sas_started = True
         theprocess.WaitForExit()
-        Dim exit_code As Integer = theprocess.ExitCode
         theprocess.Close()
-        return_value = exit_code
         a0.runsasShell = 0
 L0:
 
 
-100:    If return_value <> 0 Then
+100:    If Not sas_started Then
             ' runsasShell = 1 tells runCode4theTable that the run went through Shell, so it shows
             ' a wait message instead of reading the log.
             a0.runsasShell = 1
-            ' With Wait set to True, Shell blocks until SAS ends, and SAS runs again with the same
-            ' arguments.
+            ' With Wait set to True, Shell blocks until SAS ends; SAS gets the same arguments.
             Shell(a0.sasexename & " " & cmdStrTemp, vbNormalFocus, True)
         End If
 
