@@ -70,6 +70,7 @@ Partial Public Class MainFrame
         Dim bitmp As New Bitmap(pngname)
         Dim bmpw = bitmp.Width
         Dim bmph = bitmp.Height
+        bitmp.Dispose()
         ' Each side is at least 90% of the browser size and never smaller than the image, so the
         ' aspect ratio is not kept. A 400x300 image in an 800x600 browser is drawn at 720x540.
         Dim lenmax = Math.Max(Math.Floor(wb.Width * 0.9), bmpw)
