@@ -165,8 +165,8 @@ Public Class var_ftransform
     End Sub
 
     Private Sub btnsave_Click(sender As Object, e As EventArgs) Handles btnsave.Click
-        ' With no transformation ever picked, the dialog closes without creating a variable.
-        If curchk Is Nothing Then Me.Close() : Exit Sub
+        ' With no transformation picked, the dialog closes without creating a variable.
+        If curchk Is Nothing OrElse Not curchk.checked Then Me.Close() : Exit Sub
         Dim nname = curchk.name.ToString
         ' Both names go into the formula in upper case.
         Dim newname = lblnewname.Text.ToUpper
@@ -239,9 +239,9 @@ Public Class var_ftransform
         ' The counter is raised before writing, so the new record takes the next free index, which
         ' is also the index passed to addNewVariable.
         a0.nnv += 1
-        ' The chk2str branch builds a complete macro call that already ends in ";" and names the
-        ' new variable itself, so only the other branches get the "NEW = ...;" wrapper.
-        If nname <> "chk2str" Then fstm = newname + " = " + fstm + ";"
+        ' The chk2str macro form builds a complete macro call that already ends in ";" and names the
+        ' new variable itself, so only the other forms get the "NEW = ...;" wrapper.
+        If nname <> "chk2str" Or txtstrl.Text = "" Then fstm = newname + " = " + fstm + ";"
         ' The record holds Chr(0)-separated fields, with the name first and the formula fourth.
         ' The load code reads field 0 as the name, so the name must stay first.
         a0.vtxt(a0.nnv) = newname & Chr(0) & "0" & Chr(0) & "0" & Chr(0) & fstm
