@@ -143,13 +143,14 @@ Public Class a0
         Dim lne As String = "", lne0 As String = "", lne1 As String = ""
         idx = 0
         On Error Resume Next
-        Do Until lne = "Variables List:"
+        Do Until lne = "Variables List:" Or sr.Peek() = -1
             lne = sr.ReadLine().Trim()
             If Mid(lne, 1, 14).Trim() = "Data file name" Then lne0 = Mid(lne, 25).Trim()
             If Mid(lne, 1, 13).Trim() = "Data location" Then lne1 = Mid(lne, 25).Trim()
             If Mid(lne, 1, 14).Trim() = "Number of obse" Then nobs = CDbl(Mid(lne, 25).Trim())
             If Mid(lne, 1, 14).Trim() = "Number of vari" Then nv = CDbl(Mid(lne, 25).Trim())
         Loop
+        If lne <> "Variables List:" Then sr.Close() : MsgBox(".dst file is invalid!") : Return False
         If ssdname = "" Then ssdname = lne0
         If ssdpath = "" Then ssdpath = lne1
 
@@ -192,6 +193,7 @@ Public Class a0
         sr.Close()
 
         nvt = i0
+        If Err.Number <> 0 Then MsgBox(".dst file is invalid!") : Return False
 
         If newProj Then
             Dim y0 As String, k As Integer, isnum As Integer, j As Integer, y1 As String
@@ -300,7 +302,7 @@ Public Class a0
             Next
             Dim sr As New System.IO.StreamReader(newdst)
             On Error Resume Next
-            Do Until lne = "Variables List:"
+            Do Until lne = "Variables List:" Or sr.Peek() = -1
                 lne = sr.ReadLine().Trim()
                 If Mid(lne, 1, 14).Trim() = "Number of vari" Then nv0 = CDbl(Mid(lne, 25).Trim())
             Loop
