@@ -412,7 +412,7 @@ Public Class a1_newproject
             totline = totline + 1
             allLines(totline) = sfile.ReadLine()
             If totline >= 100 Then Exit While
-            If InStr(allLines(totline), Chr(34), CompareMethod.Text) > 0 Then Return False
+            If InStr(allLines(totline), Chr(34), CompareMethod.Text) > 0 Then sfile.Close() : Return False
         End While
         sfile.Close()
 
@@ -508,10 +508,9 @@ Public Class a1_newproject
         Dim idataextension = allsubs.fname2extension(ssdfname)
         Dim idataname = allsubs.fname2pname(ssdfname)
 
-        ' InStr finds the extension anywhere inside "sas7bdat", so "sas" or "bdat" count as SAS.
-        ' An empty search string makes InStr return 1, so a file with no extension is also treated
-        ' as SAS.
-        If InStr("sas7bdat", idataextension, CompareMethod.Text) > 0 Then
+        ' Only the extension "sas7bdat" counts as SAS; a file with no extension is also treated as
+        ' SAS.
+        If StrComp(idataextension, "sas7bdat", CompareMethod.Text) = 0 Or idataextension = "" Then
             ssdformat = "SAS"
         ElseIf InStr(".xls.dat.txt.csv.xlsx.", idataextension, CompareMethod.Text) > 0 Then
             If chkxlsformat(txtssdname.Text.ToString) Then
