@@ -119,11 +119,12 @@ Public Class a1_openproject
                     answer = MsgBox(msgtxt, MsgBoxStyle.YesNo, "Data location changed")
                     If answer = MsgBoxResult.Yes Then a0.ssdpath = a0.wkpath
                 End If
-            ElseIf Not File.Exists(sp(0) & "\" & a0.ssdname & ".sas7bdat") Then
+            ElseIf Not File.Exists(sp(1) & ".sas7bdat") Then
                 ' sourcodefolder not file data; copy data as dst
                 mtxtu = "Original dataset file: " & sp(1) & ".sas7bdat not found!"
                 mtxtu = mtxtu & vbCrLf & "Please copy the dataset to " & a0.wkpath
                 MsgBox(mtxtu, , "Dataset not found")
+                myf.Close()
                 Exit Function
             End If
         End If
@@ -142,6 +143,7 @@ Public Class a1_openproject
 
                     answer = MsgBox(txtmsg, MsgBoxStyle.YesNo)
                     If answer = MsgBoxResult.No Then
+                        myf.Close()
                         Exit Function
                     Else
                         a0.runpcsas = False
@@ -151,6 +153,7 @@ Public Class a1_openproject
                 Else
                     txtmsg = "Dataset: " & a0.ssdpath & "\" & a0.ssdname & ".sas7bdat not found!"
                     MsgBox(txtmsg, , "Dataset not found")
+                    myf.Close()
                     Exit Function
                 End If
             End If
@@ -164,6 +167,7 @@ Public Class a1_openproject
                     txtmsg = txtmsg & vbCrLf & "Do you want to run SAS in local PC?"
                     answer = MsgBox(txtmsg, MsgBoxStyle.YesNo)
                     If answer = MsgBoxResult.No Then
+                        myf.Close()
                         Exit Function
                     Else
                         a0.runpcsas = True
@@ -173,6 +177,7 @@ Public Class a1_openproject
                     ' sas7bdat in PC not use unix sas
                     txtmsg = "Dataset: " & a0.ssdpath & "\" & a0.ssdname & ".sas7bdat located in PC!"
                     MsgBox(txtmsg, , "Wrong Dataset")
+                    myf.Close()
                     Exit Function
                 End If
             End If
@@ -183,6 +188,7 @@ Public Class a1_openproject
             ' edv/dst file's name in the .ini file is different from default new project setting(edv.xml)
             txtmsg = "Please move the .dst file: " & sp(0) & "\" & sp(2) & " to " & a0.wkpath
             MsgBox(txtmsg, , ".dst file not found")
+            myf.Close()
             Exit Function
         End If
 
@@ -379,6 +385,7 @@ Public Class a1_openproject
         If idx = 0 Then
             ' list files in msd file
             iniloadindex = 0
+            btnsampleproject.Text = "Example projects"
             For i As Integer = 1 To a0.noldproject
                 lstrecentprojects.Items.Add(a0.oldproject(i))
             Next i
