@@ -19,8 +19,14 @@ Public Class a2_serverSetting
 
         tmp = tmp.Replace("[hostname]", txtHostName.Text.Trim)
         tmp = tmp.Replace("[user]", txtLoginName.Text.Trim)
-        tmp = tmp.Replace("[password]", txtPassword.Text.Trim)
+        tmp = tmp.Replace("[password]", quoteArg(txtPassword.Text.Trim))
         Return tmp
+    End Function
+
+    Private Function quoteArg(ByVal s As String) As String
+        s = System.Text.RegularExpressions.Regex.Replace(s, "(\\*)""", "$1$1\""")
+        s = System.Text.RegularExpressions.Regex.Replace(s, "(\\+)$", "$1$1")
+        Return Chr(34) + s + Chr(34)
     End Function
 
     Public Function wrtsftpuploadbatfile(ByVal sasfileFullName As String, ByVal unixpath As String)
@@ -71,7 +77,7 @@ Public Class a2_serverSetting
 
         tmp = tmp.Replace("[hostname]", txtHostName.Text.Trim)
         tmp = tmp.Replace("[user]", txtLoginName.Text.Trim)
-        tmp = tmp.Replace("[password]", txtPassword.Text.Trim)
+        tmp = tmp.Replace("[password]", quoteArg(txtPassword.Text.Trim))
         Return tmp
     End Function
 
