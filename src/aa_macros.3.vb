@@ -189,7 +189,7 @@ Partial Public Class aa_macros
         ' so fields set on this instance are not seen there.
         s = "-0-4-5-6-7-9-11-12-13-133-145-146-185-186-192-303-304-305-306-"
         Dim thisobj As New aa_macros()
-        CallByName(thisobj, tmpstr, CallType.Method, tableNumber, outRfname, True)
+        CallByName(thisobj, tmpstr, CallType.Method, tableNumber, outRfname, append)
     End Sub
     Public Function wrtPopslt(ByVal popsltStr As String) As String
         Dim tmpstr As String = "DATA " & a0.ssdname & "; set EvsaTratats;"
