@@ -22,7 +22,7 @@ Partial Public Class aa_macros
         ' The first dot ends the macro reference and the second is literal, so outfile=t1 with an
         ' empty _workpath_ gives the body file t1.htm.
         bw.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If svset(5) > "" Then bw.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & svset(5) & """;QUIT;")
+        If svset(5) > "" Then bw.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & svset(5).Replace("""", """""") & """;QUIT;")
         '''''''''' sort data if by variable is defined
         If Trim(svset(2)) > "" Then bw.WriteLine("PROC SORT DATA=" & a0.ssdname & ";BY " & svset(2) & ";RUN;")
         '''''''''' 
@@ -390,7 +390,7 @@ Partial Public Class aa_macros
                 Next jj
             End If
         Else
-            For jj = 0 To nx - 1
+            For jj = 0 To Math.Min(ny, nx) - 1
                 bw.WriteLine("axis2 label=(""" & yb(jj) & """);")
                 bw.WriteLine("axis1 label=(""" & xb(jj) & """ j=center);")
                 bw.WriteLine("proc gplot data=_tmpplot;")
