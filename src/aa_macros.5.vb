@@ -495,7 +495,7 @@ Partial Public Class aa_macros
         oFile.WriteLine("data _tmppred;set _tmppred; if _tmpoutlier=. then delete; run;")
         oFile.WriteLine("filename dummyods temp;")
         oFile.WriteLine("goptions dev=png;")
-        oFile.WriteLine("symbol0 value=circle color=dark;")
+        oFile.WriteLine("symbol1 value=circle color=dark;")
         oFile.WriteLine("symbol2 value=dot color=red;")
         oFile.WriteLine("ods html file=dummyods gpath=""&_workpath_"";")
         ' Points are grouped by the outlier flag, so the SYMBOL statements above set how each flag
