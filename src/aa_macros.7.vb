@@ -181,13 +181,13 @@ Partial Public Class aa_macros
 
                         ' _tmpy is 1 when y(i) equals its last level and 0 otherwise, so the mean
                         ' bar is a proportion. For example, 40 of 200 rows in Q1 gives 0.2. This
-                        ' step rewrites _tmpplot in place, so rows dropped for a missing y(i) stay
-                        ' dropped for every later pair.
-                        wrt.WriteLine("DATA _tmpplot;set _tmpplot; _tmpy=(" & y(i) & "=" & lgp(nlg - 1) & ");if " & y(i) & "=. then delete;RUN;")
+                        ' step writes to _tmpplot1, so rows dropped for a missing y(i) stay in
+                        ' _tmpplot for every later pair.
+                        wrt.WriteLine("DATA _tmpplot1;set _tmpplot; _tmpy=(" & y(i) & "=" & lgp(nlg - 1) & ");if " & y(i) & "=. then delete;RUN;")
                         ' The BY statement in GBARLINE needs this sort. With no by-variable, only
                         ' _tmpq5 is sorted.
-                        wrt.WriteLine("PROC SORT DATA=_tmpplot;BY " & bvar & " _tmpq5;RUN;")
-                        wrt.WriteLine("PROC GBARLINE DATA=_tmpplot;")
+                        wrt.WriteLine("PROC SORT DATA=_tmpplot1;BY " & bvar & " _tmpq5;RUN;")
+                        wrt.WriteLine("PROC GBARLINE DATA=_tmpplot1;")
                         wrt.WriteLine("  BAR _tmpq5 /discrete sumvar=_tmpy mean space=4 maxis=axis1 raxis=axis2" _
                                       & " name=""&outfile._" & y(i) & "_" & x(j) & """;")
                         If bvar > "" Then
