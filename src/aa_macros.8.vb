@@ -204,9 +204,11 @@ Partial Public Class aa_macros
             Dim tmp() As String = Split(a0.popslt(p), Chr(0))
             HANN = HANN & vbCrLf & " " & tmp(0) & "=""" & tmp(4) & """"
             FANN = FANN & vbCrLf & " value " & tmp(0) & " " & "0=""No"" 1=""Yes"";"
+            FMTANN = FMTANN & vbCrLf & " " & tmp(0) & " " & tmp(0) & "."
             If p > 1 Then
                 HANN = HANN & vbCrLf & " _STEP" & p & "_=""Subjects left at step " & p & """"
                 FANN = FANN & vbCrLf & " value _STEP" & p & "_" & " 0=""Excluded"" 1=""Included"";"
+                FMTANN = FMTANN & vbCrLf & " _STEP" & p & "_ _STEP" & p & "_."
             End If
         Next
 
