@@ -28,6 +28,7 @@ Partial Module allsubs
             Else
                 varid = CInt(clipvars(i))
             End If
+            If varid = -1 Then Continue For
             Dim sa As String() = Split(a0.vtxt(varid), vbNullChar)
             ' An empty label falls back to the variable name in field 0.
             If sa(4).Trim = "" Then sa(4) = sa(0)
@@ -52,6 +53,7 @@ Partial Module allsubs
             Else
                 varid = CInt(clipvars(i))
             End If
+            If varid = -1 Then Continue For
             'Existing in list?
             If InStr(selectedvars, "*" & varid & "*", CompareMethod.Text) > 0 Then Continue For
             Dim tmp() As String = Split(a0.vtxt(varid), vbNullChar)
@@ -99,9 +101,9 @@ Partial Module allsubs
         For i = 4 To theListview.Columns.count - 1
             theListview.Columns.RemoveAt(4)
         Next
-        ' Names whose first five characters are found in "_crit _step" get fixed Included/Excluded
+        ' Names whose first five characters are "_crit" or "_step" get fixed Included/Excluded
         ' columns instead of category columns.
-        If InStr("_crit _step", Mid(varname, 1, 5), CompareMethod.Text) > 0 Then
+        If StrComp(Mid(varname, 1, 5), "_crit", CompareMethod.Text) = 0 Or StrComp(Mid(varname, 1, 5), "_step", CompareMethod.Text) = 0 Then
             columns = "Included" & vbTab & "Excluded"
         Else
             Dim idx
@@ -132,8 +134,8 @@ Partial Module allsubs
         Next
         For j = 0 To theVarList.items.count - 1
             ' Only rows with non-blank sub-item 1 add a column, titled from sub-item 2.
-            If theVarList.items(j).subitems(1).ToString.Trim > "" Then
-                theListview.columns.add(theVarList.items(j).subitems(2).ToString, 60, HorizontalAlignment.Left)
+            If theVarList.items(j).subitems(1).Text.Trim > "" Then
+                theListview.columns.add(theVarList.items(j).subitems(2).Text, 60, HorizontalAlignment.Left)
             End If
         Next j
         If Trim(addColumnTxt) > "" Then
