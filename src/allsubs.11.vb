@@ -69,7 +69,9 @@ Partial Module allsubs
         On Error Resume Next
         Dim MyLstIndex As Integer = -1
         For i = 0 To theLvwObj.items.count - 1
-            If theStr.ToUpper.Trim = theLvwObj.Items(i).SubItems(theCol).Text.ToUpper.Trim Then
+            Dim isMatch As Boolean = False
+            isMatch = (theStr.ToUpper.Trim = theLvwObj.Items(i).SubItems(theCol).Text.ToUpper.Trim)
+            If isMatch Then
                 MyLstIndex = i
                 Exit For
             End If
