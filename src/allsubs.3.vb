@@ -155,6 +155,7 @@ here:
         theindex = MainFrame.curLstObj.selectedindices(0)
         varname = MainFrame.curLstObj.Items(theindex).SubItems(0).Text.Trim
         hide = False
+        If MainFrame.curLstObj.Items(theindex).SubItems(1).Text.Trim = "" Then hide = True
         If theindex < MainFrame.curLstObj.items.Count - 1 Then
             ' A blank column 1 in the next row means the codes are already expanded, so this click
             ' collapses them instead.
