@@ -102,6 +102,7 @@ Partial Module allsubs
                 newitem.SubItems.Add(vi.subitems(3).text)
                 newitem.SubItems.Add(vi.subitems(4).text)
                 theListView.Items.Insert(i, newitem)
+                i = i + 1
 
                 newitem.Selected = True
 

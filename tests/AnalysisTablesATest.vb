@@ -64,15 +64,15 @@ Public Class AnalysisTablesATest
                 New Object() {"S_113_s2_anova", "lstxvar=SBP;cbxcolvar=GROUP", "PROC ANOVA DATA=demo;|CLASS GROUP;|MODEL SBP=GROUP;", ""},
                 New Object() {"S_121_s3_table1", "cbxcolvar=SEX", "PROC FREQ DATA=demo;|TABLE SEX", "Must select a variable!"},
                 New Object() {"S_122_s3_xtable", "cbxrowvar=SEX;cbxcolvar=GROUP", "TABLE SEX*GROUP/CHISQ;", "Must select a row variable!"},
-                New Object() {"S_131_s4_cor", "lstxvar=AGE SBP;cbxmethod:=Spearman", "PROC CORR DATA=demo Spearman;|VAR SBP AGE;", ""},
-                New Object() {"S_132_s4_polychor", "lstxvar=SEX GROUP", "TABLE (GROUP SEX)*(GROUP SEX)/plcorr;", ""},
+                New Object() {"S_131_s4_cor", "lstxvar=AGE SBP;cbxmethod:=Spearman", "PROC CORR DATA=demo Spearman;|VAR AGE SBP;", ""},
+                New Object() {"S_132_s4_polychor", "lstxvar=SEX GROUP", "TABLE (SEX GROUP)*(SEX GROUP)/plcorr;", ""},
                 New Object() {"S_133_s4_icc", "lstxvar=SBP;cbxcolvar=GROUP;cbxrater:=sex", "%s4_icc(data=demo,id=GROUP|rater=SEX,|var=SBP", ""},
-                New Object() {"S_141_s5_glm", "cbxyvar=SBP;lstxvar=AGE SEX;cbxdist:=Gamma", "MODEL SBP=SEX AGE|/dist=Gamma link=power(-1);", "Missing independent variables!"},
+                New Object() {"S_141_s5_glm", "cbxyvar=SBP;lstxvar=AGE SEX;cbxdist:=Gamma", "MODEL SBP=AGE SEX|/dist=Gamma link=power(-1);", "Missing independent variables!"},
                 New Object() {"S_142_s5_gam", "cbxyvar=SBP;lstxvar=AGE;lstcovf=SEX", "PROC GAM DATA=demo;|PARAM(SEX)|spline(AGE)", "Missing independent variables!"},
                 New Object() {"S_143_s5_mixed", "cbxyvar=SBP;lstcovf=AGE;cbxsubj=ID", "PROC MIXED DATA=demo METHOD=REML;|model SBP=AGE /s;|sub=ID", "Missing independent variables!"},
                 New Object() {"S_144_s5_mixpfl", "cbxyvar=SBP;cbxxvar=SEX;cbxtimevar=GROUP;cbxsubj=ID", "%s5_mixpfl(demo,y=SBP,time=GROUP,group=SEX|subject=ID", "Missing time variable!"},
                 New Object() {"S_145_s5_clogit", "cbxyvar=SEX;lstxvar=AGE;cbxcolvar:=GROUP", "MODEL _time*SEX(0)=AGE|STRATA GROUP;", "Missing independent variables!"},
-                New Object() {"S_146_s5_rbreg", "cbxyvar=SBP;lstxvar=AGE SEX", "PROC ROBUSTREG DATA=demo|MODEL SBP=SEX AGE", "Missing independent variables!"}}
+                New Object() {"S_146_s5_rbreg", "cbxyvar=SBP;lstxvar=AGE SEX", "PROC ROBUSTREG DATA=demo|MODEL SBP=AGE SEX", "Missing independent variables!"}}
         End Get
     End Property
 
