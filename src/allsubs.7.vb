@@ -147,10 +147,11 @@ Partial Module allsubs
         Dim _FileStream As System.IO.FileStream = _FileInfo.OpenRead()
 
         ' Stream to which the file to be upload is written 
+        Dim _Stream As System.IO.Stream = Nothing
         Try
 
             ' responsestream 
-            Dim _Stream As System.IO.Stream = _FtpWebRequest.GetRequestStream()
+            _Stream = _FtpWebRequest.GetRequestStream()
 
             ' Read from the file stream 2kb at a time 
             Dim bytesRead As Integer = _FileStream.Read(buff, 0, buffLength)
@@ -173,6 +174,9 @@ Partial Module allsubs
             ' Display the Error 
             MessageBox.Show(_Exception.Message, "Upload Error",
             MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If _Stream IsNot Nothing Then _Stream.Close()
+            _FileStream.Close()
         End Try
     End Sub
     'sftpupload_N_run copy file to the remote sever and run SAS
@@ -208,19 +212,14 @@ Partial Module allsubs
             ' Extensions are tried in the order htm, gif, png, xls, and only the first one found
             ' is added.
             If File.Exists(pcpath & "\" & outfilename & ".htm") Then
-                MainFrame.trvw.Nodes(trvwPNode).Nodes.Add(outfilename & ".htm")
-                ' Child 1 is selected because sftpdownload clears it first, so the new output
-                ' always lands at index 1.
-                MainFrame.trvw.SelectedNode = MainFrame.trvw.Nodes(trvwPNode).Nodes(1)
+                ' The newly added output node is selected.
+                MainFrame.trvw.SelectedNode = MainFrame.trvw.Nodes(trvwPNode).Nodes.Add(outfilename & ".htm")
             ElseIf File.Exists(pcpath & "\" & outfilename & ".gif") Then
-                MainFrame.trvw.Nodes(trvwPNode).Nodes.Add(outfilename & ".gif")
-                MainFrame.trvw.SelectedNode = MainFrame.trvw.Nodes(trvwPNode).Nodes(1)
+                MainFrame.trvw.SelectedNode = MainFrame.trvw.Nodes(trvwPNode).Nodes.Add(outfilename & ".gif")
             ElseIf File.Exists(pcpath & "\" & outfilename & ".png") Then 'ods png only generate 1 png
-                MainFrame.trvw.Nodes(trvwPNode).Nodes.Add(outfilename & ".png")
-                MainFrame.trvw.SelectedNode = MainFrame.trvw.Nodes(trvwPNode).Nodes(1)
+                MainFrame.trvw.SelectedNode = MainFrame.trvw.Nodes(trvwPNode).Nodes.Add(outfilename & ".png")
             ElseIf File.Exists(pcpath & "\" & outfilename & ".xls") Then
-                MainFrame.trvw.Nodes(trvwPNode).Nodes.Add(outfilename & ".xls")
-                MainFrame.trvw.SelectedNode = MainFrame.trvw.Nodes(trvwPNode).Nodes(1)
+                MainFrame.trvw.SelectedNode = MainFrame.trvw.Nodes(trvwPNode).Nodes.Add(outfilename & ".xls")
             End If
             view_webshow.Show()
             view_webshow.showOutputs(outfilename, "")
