@@ -43,9 +43,11 @@ Partial Module allsubs
                 If MainFrame.varvw.Items(i).SubItems(0).Text.Trim = "Y" Then
                     theText = MainFrame.varvw.Items(i).SubItems(1).Text.Trim
                     vstr = Split(a0.vtxt(theText), Chr(0))
-                    s3 = vstr(0).ToLower
-                    If vstr(4).Trim > "" And StrComp(vstr(4), vstr(0), CompareMethod.Text) <> 0 Then s3 &= ": " & vstr(4)
-                    If vstr(1) = 2 Then theObj.Items.Add(s3)
+                    If UBound(vstr) >= 5 Then
+                        s3 = vstr(0).ToLower
+                        If vstr(4).Trim > "" And StrComp(vstr(4), vstr(0), CompareMethod.Text) <> 0 Then s3 &= ": " & vstr(4)
+                        If vstr(1) = 2 Then theObj.Items.Add(s3)
+                    End If
                 End If
             Next
         End If
@@ -203,6 +205,7 @@ Partial Module allsubs
             ' The SAS program goes next to the data file under the same base name, replacing any
             ' file already there.
             Dim sas1 = p1 & "\" & p2 & ".sas"
+            sr.Close()
             Dim sw As New StreamWriter(sas1, False)
             sw.WriteLine(aa_macros.varchr2num.Text)
             sw.WriteLine(aa_macros.wordcnt.Text)
@@ -222,7 +225,6 @@ Partial Module allsubs
             sw.WriteLine("%varChr2Num(_tmpread,outdata=rd." & p2 & ");")
             sw.WriteLine("proc datasets;delete _tmpread;run;")
             sw.Close()
-            sr.Close()
 
             Dim myProcess As New System.Diagnostics.ProcessStartInfo
             myProcess.FileName = a0.sasexename
