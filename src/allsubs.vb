@@ -295,6 +295,7 @@ Partial Module allsubs
         sr = New StreamReader(a0.msdFName)
         ''  Use a while loop for looping and reading each line of the text file until the end is reached
         If sr.Peek() = -1 Then
+            sr.Close()
             Exit Sub
         End If
         ' An empty file returns above and leaves noldproject unchanged. Only paths that still
