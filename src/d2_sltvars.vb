@@ -21,17 +21,19 @@ Public Class d2_sltvars
         Dim keepbedroped As Boolean = False
         Dim tempstr As String = ""
         ' With no names in field 4, every variable goes to the keep list.
-        If Trim(t(4)) > "" Then
+        If UBound(t) >= 4 AndAlso Trim(t(4)) > "" Then
             keepbedroped = True
             ' Padding with spaces lets each name match as a whole word, so "age" does not match
             ' inside "stage".
             tempstr = " " & t(4) & " "
         End If
 
-        If Trim(t(5)) = "T" Then
-            chkvarorder.Checked = True
-        Else
-            chkvarorder.Checked = False
+        If UBound(t) >= 5 Then
+            If Trim(t(5)) = "T" Then
+                chkvarorder.Checked = True
+            Else
+                chkvarorder.Checked = False
+            End If
         End If
         For i = 1 To a0.nnv
             If Trim(a0.vtxt(i)) > "" Then
@@ -47,7 +49,7 @@ Public Class d2_sltvars
                         ' Each matched name is replaced in place by its index, so the keep list
                         ' later follows the saved order, not the dataset order. Example: " sex age
                         ' " becomes " 3 1 ".
-                        tempstr = tempstr.Replace(" " & d(0) & " ", " " & i & " ")
+                        tempstr = Strings.Replace(tempstr, " " & d(0) & " ", " " & i & " ", 1, -1, CompareMethod.Text)
                     Else
                         lstdrop.Items.Add(sublst1)
                     End If
