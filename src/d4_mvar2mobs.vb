@@ -105,7 +105,7 @@ Public Class d4_mvar2mobs
                     lstvars.Items(varidx0).SubItems(4).Text = "Y"
                     lstvars.Items(varidx0).SubItems(5).Text = " "
                     lstvars.Items(varidx0).SubItems(6).Text = " "
-                Else
+                ElseIf tkeepvar(i).Trim > "" Then
                     lossVar &= " " & tkeepvar(i)
                 End If
             Next
@@ -213,6 +213,7 @@ Public Class d4_mvar2mobs
                 thisDtmgNumber = a0.ndtmg + 1
             End If
         Else
+            If Not chkdatastepExist(outdataname) Then Exit Sub    ' data step exist checking
             thisDtmgNumber = a0.ndtmg + 1
         End If
         Dim dtitle(4) As String
