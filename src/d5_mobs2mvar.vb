@@ -104,16 +104,16 @@ Public Class d5_mobs2mvar
                         ' case.
                         If InStr(1, mvTp, " " & temp(0) & " ", CompareMethod.Text) > 0 Then
                             lsttpvar.Items.Add(lstitem)
-                            mvTp = mvTp.Replace(" " & temp(0) & " ", " ")
+                            mvTp = Replace(mvTp, " " & temp(0) & " ", " ", 1, -1, CompareMethod.Text)
                         ElseIf InStr(1, myvk1, " " & temp(0) & " ", CompareMethod.Text) > 0 Then
                             lstkeep.Items.Add(lstitem)
-                            myvk1 = myvk1.Replace(" " & temp(0) & " ", " ")
+                            myvk1 = Replace(myvk1, " " & temp(0) & " ", " ", 1, -1, CompareMethod.Text)
                         ElseIf InStr(1, tpv, " " & temp(0) & " ", CompareMethod.Text) > 0 Then
                             lstid.Items.Add(lstitem)
-                            tpv = tpv.Replace(" " & temp(0) & " ", " ")
+                            tpv = Replace(tpv, " " & temp(0) & " ", " ", 1, -1, CompareMethod.Text)
                         ElseIf InStr(1, vcd, " " & temp(0) & " ", CompareMethod.Text) > 0 Then
                             lstvisit.Items.Add(lstitem)
-                            vcd = vcd.Replace(" " & temp(0) & " ", " ")
+                            vcd = Replace(vcd, " " & temp(0) & " ", " ", 1, -1, CompareMethod.Text)
                         Else
                             lstvars.Items.Add(lstitem)
 
