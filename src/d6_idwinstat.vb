@@ -115,13 +115,13 @@ Public Class d6_idwinstat
                     ' is in more than one list, the calc list wins over ID, and ID wins over time.
                     If InStr(1, calcVars, " " & vars(0) & " ", vbTextCompare) > 0 Then
                         lsttpvar.Items.Add(item)
-                        calcVars = Replace(calcVars, " " & vars(0) & " ", " ")
+                        calcVars = Replace(calcVars, " " & vars(0) & " ", " ", 1, -1, vbTextCompare)
                     ElseIf InStr(1, idVars, " " & vars(0) & " ", vbTextCompare) > 0 Then
                         lstid.Items.Add(item)
-                        idVars = Replace(idVars, " " & vars(0) & " ", " ")
+                        idVars = Replace(idVars, " " & vars(0) & " ", " ", 1, -1, vbTextCompare)
                     ElseIf InStr(1, timeVars, " " & vars(0) & " ", vbTextCompare) > 0 Then
                         lstvisit.Items.Add(item)
-                        timeVars = Replace(timeVars, " " & vars(0) & " ", " ")
+                        timeVars = Replace(timeVars, " " & vars(0) & " ", " ", 1, -1, vbTextCompare)
                     Else
                         lstvars.Items.Add(item)
                     End If
