@@ -142,10 +142,10 @@ Public Class d7_mltid
                     ' is left.
                     If InStr(1, id_var, " " & strV(0) & " ", CompareMethod.Text) > 0 Then
                         Me.lstid.Items.Add(newItem)
-                        id_var = id_var.Replace(" " & strV(0) & " ", " ")
+                        id_var = Replace(id_var, " " & strV(0) & " ", " ", 1, -1, CompareMethod.Text)
                     ElseIf InStr(1, keep_var, " " & strV(0) & " ", CompareMethod.Text) > 0 Then
                         Me.lstkeep.Items.Add(newItem)
-                        keep_var = keep_var.Replace(" " & strV(0) & " ", " ")
+                        keep_var = Replace(keep_var, " " & strV(0) & " ", " ", 1, -1, CompareMethod.Text)
                     Else
                         lstvars.Items.Add(newItem)
 
