@@ -4,6 +4,7 @@ Public Class d8_varstat
     Public ngrp As Integer
     Public lgrp As Integer
     Dim sortvname As Boolean = False
+    Dim tmnuLast As ContextMenuStrip
 
     Private Sub me_sizeChange(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' The dialog is held at a fixed size.
@@ -287,7 +288,11 @@ Public Class d8_varstat
         If e.Button <> MouseButtons.Right Then
             Exit Sub
         End If
+        If tmnuLast IsNot Nothing Then
+            tmnuLast.Dispose()
+        End If
         Dim tmnu As New ContextMenuStrip
+        tmnuLast = tmnu
         Dim tmphide As Integer
         tmphide = 0
         If lsttime.Items.Count < lstyvar.Items.Count Then
@@ -508,8 +513,8 @@ Public Class d8_varstat
             lgrp = 0
             bl = True
             ' ngrp counts distinct time or test IDs. lgrp is the size of the first run, and later
-            ' runs are compared with it when a new value starts. Times 1 1 2 2 3 3 give ngrp = 3
-            ' and lgrp = 2.
+            ' runs are compared with it when a new value starts, the last run after the loop.
+            ' Times 1 1 2 2 3 3 give ngrp = 3 and lgrp = 2.
             For ii = 1 To UBound(xtm)
                 If xtm(ii) > xtm(ii - 1) Then
                     If lgrp = 0 Then
@@ -525,6 +530,9 @@ Public Class d8_varstat
                     tgrp = tgrp + 1
                 End If
             Next
+            If lgrp <> 0 And lgrp <> tgrp Then
+                bl = False
+            End If
             If ngrp = 1 Then
                 MsgBox("Only apply to multiple time points or test IDs!")
                 Return False
@@ -551,8 +559,8 @@ Public Class d8_varstat
             Dim ii As Integer
             tgrp = 1
             ngrp = 1
-            ' lgrp starts at 10 and keeps the smallest group size found when a new group value
-            ' begins. Groups 1 1 2 2 2 give ngrp = 2 and lgrp = 2.
+            ' lgrp starts at 10 and keeps the smallest group size, the last group's included.
+            ' Groups 1 1 2 2 2 give ngrp = 2 and lgrp = 2.
             lgrp = 10
             For ii = 1 To UBound(xtm)
                 If xtm(ii) > xtm(ii - 1) Then
@@ -565,6 +573,9 @@ Public Class d8_varstat
                     tgrp = tgrp + 1
                 End If
             Next
+            If tgrp < lgrp Then
+                lgrp = tgrp
+            End If
             If ngrp < 2 Then
                 MsgBox("Number of group < 2, please use t-test")
                 Return False
