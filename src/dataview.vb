@@ -74,7 +74,7 @@ Public Class dataview
         End If
         fr.Close()
         ' Trailing blank lines are excluded from maxNum.
-        While Trim(t(maxNum)) = ""
+        While maxNum >= 0 AndAlso Trim(t(maxNum)) = ""
             maxNum = maxNum - 1
         End While
         ' In EPD files a numeric first line gives the header position; for example "3" puts the
@@ -115,6 +115,7 @@ Public Class dataview
         m = curNum + 1
         If Not allshow Then
             curNum = Math.Min(curNum + 1000, maxNum)
+            If curNum = maxNum Then showAll = True
         Else
             curNum = maxNum
             showAll = True
@@ -136,10 +137,10 @@ Public Class dataview
     End Sub
     Private Sub me_mousewheel(ByVal sender As Object, ByVal e As MouseEventArgs) Handles lstdata.MouseWheel
         ' Loads the next 1000 lines once the top visible row comes within 200 of curNum.
-        If lstdata.TopItem.Index > curNum - 200 Then showmorelines(False)
+        If lstdata.TopItem IsNot Nothing AndAlso lstdata.TopItem.Index > curNum - 200 Then showmorelines(False)
     End Sub
     Private Sub lstdata_keydown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstdata.KeyDown
-        If lstdata.TopItem.Index > curNum - 200 Then showmorelines(False)
+        If lstdata.TopItem IsNot Nothing AndAlso lstdata.TopItem.Index > curNum - 200 Then showmorelines(False)
     End Sub
     ''' <summary>
     ''' The form is hidden, never disposed, so the same instance can load another file later.
@@ -151,7 +152,7 @@ Public Class dataview
 
     WithEvents sl As MyListener
     Private Sub sl_MyScroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles sl.MyScroll
-        If lstdata.TopItem.Index > curNum - 200 Then showmorelines(False)
+        If lstdata.TopItem IsNot Nothing AndAlso lstdata.TopItem.Index > curNum - 200 Then showmorelines(False)
     End Sub
     Private Sub dataview_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Width = Screen.PrimaryScreen.WorkingArea.Width * 0.9
@@ -299,7 +300,7 @@ Public Class dataview
         OpenFileDialog1.ValidateNames = True
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Title = "Save to a file"
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         saveAs = OpenFileDialog1.FileName.Trim
         Me.Text = "Write to " & saveAs
 
@@ -328,15 +329,15 @@ Public Class dataview
             saveS = saveS & vbTab & lstdata.Columns(k).Text
         Next
 
-        On Error Resume Next
+        On Error GoTo 200
         fnw = New IO.StreamWriter(saveAs)
         fnw.WriteLine(saveS)
         For i = 0 To n
             k = CInt(t(0))
-            saveS = lstdata.Items(i).SubItems(k).Text
+            saveS = If(k < lstdata.Items(i).SubItems.Count, lstdata.Items(i).SubItems(k).Text, "")
             For j = 1 To UBound(t)
                 k = CInt(t(j))
-                saveS = saveS & vbTab & lstdata.Items(i).SubItems(k).Text
+                saveS = saveS & vbTab & If(k < lstdata.Items(i).SubItems.Count, lstdata.Items(i).SubItems(k).Text, "")
             Next
             fnw.WriteLine(saveS)
             ' Updates the title every 100 rows, for example at i = 99.
@@ -345,6 +346,10 @@ Public Class dataview
         fnw.Close()
         Me.Text = "Write to " & saveAs & " #" & n
         MsgBox("Write to " & saveAs & ", done!")
+        Exit Sub
+200:
+        MsgBox("Write to " & saveAs & " failed: " & Err.Description)
+        If fnw IsNot Nothing Then fnw.Close()
     End Sub
 
 End Class
