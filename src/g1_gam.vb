@@ -330,6 +330,10 @@ Public Class g1_gam
 
         dragtotable = Me.lstxvar.GetItemAt(p1.X, p1.Y) 'from clientpoint to figure out the listviewitem location
 
+        ' names already in the X list before this drop; those rows were checked on earlier drops
+        Dim keptxvars As String = ""
+        If Me.lstxvar.Items.Count > 0 Then keptxvars = "*" & allsubs.joinListViewVarName(Me.lstxvar, 1, "*") & "*"
+
         allsubs.dragDropTableListViewYvar(Me.lstxvar, dragtotable, "0")
 
         If Me.lblxvar.Font.Bold = False Then
@@ -347,6 +351,7 @@ Public Class g1_gam
         For ii = cnt To 0 Step -1
             ddftype = Me.lstxvar.Items.Item(ii).SubItems(3).Text.Trim()
             ddfname = Me.lstxvar.Items.Item(ii).SubItems(1).Text
+            If InStr(1, keptxvars, "*" & ddfname.Trim & "*", vbTextCompare) > 0 Then Continue For
             'warning
             If CDbl(ddftype) >= 5 Then
                 If MsgBox(ddfname & " is a categorical variable, do you want to treat it as continuous?",
@@ -441,6 +446,7 @@ Public Class g1_gam
         Dim byvarName, byvarLabel, byvarDF As String
 
         'read the dragged variable from the variable list
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         byvarName = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(2).Text.Trim()
         byvarLabel = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(3).Text.Trim()
         byvarDF = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(4).Text.Trim()
