@@ -227,6 +227,7 @@ Public Class g2_km
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
         MainFrame.curLstObj = cbxcolvar
         Dim varname As String, vartype As String
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         ' dragVarToTable is used as the row index in MainFrame.varvw.
         varname = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         vartype = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
