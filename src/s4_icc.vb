@@ -255,6 +255,10 @@ Public Class s4_icc
         ' is built.
         allsubs.removeListViewVarByType(lstxvar, "the test", 1, 7)
         If lstxvar.Items.Count < 1 Then Exit Sub
+        If Me.cbxmltobs.SelectedIndex <> 0 And lstxvar.Items.Count < 2 Then
+            MsgBox("Should have multiple variables representing multiple measurement!")
+            Exit Sub
+        End If
 
         ' Wrapping names in "*" makes InStr match whole names only. For example, "*AGE*" is not
         ' found in "*X*AGE2*".
