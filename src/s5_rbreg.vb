@@ -140,7 +140,7 @@ Public Class s5_rbreg
         Dim typehere As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
 
         ' Only type 0 is accepted as the dependent variable, per the message.
-        If typehere <> 0 Then
+        If typehere <> "0" Then
             MsgBox("Dependent variable should be continuous!")
             Exit Sub
         End If
