@@ -15,7 +15,7 @@ Public Class s6_lifett
         ' screen can hold them.
         Me.Width = Screen.PrimaryScreen.WorkingArea.Width * 0.9
         Me.Height = Screen.PrimaryScreen.WorkingArea.Height * 0.9
-        If Me.Width < 1080 And Screen.PrimaryScreen.WorkingArea.Width >= 1050 Then
+        If Me.Width < 1050 And Screen.PrimaryScreen.WorkingArea.Width >= 1050 Then
             Me.Width = 1050
         End If
         If Me.Height < 750 And Screen.PrimaryScreen.WorkingArea.Height >= 750 Then
@@ -49,6 +49,7 @@ Public Class s6_lifett
         End If
         lstdata.Items.Clear()
         lstdata.Columns.Clear()
+        c = -1
         ' count lines
         Dim eachLine(200) As String
         Dim reader As New System.IO.StreamReader(datafile)
@@ -255,7 +256,7 @@ Public Class s6_lifett
             lstdata.Items.Remove(nextlv)
         Next
         ' Headers go once the last row is removed so a later paste starts from new titles.
-        If lstdata.Items.Count = 0 Then lstdata.Columns.Clear()
+        If lstdata.Items.Count = 0 Then lstdata.Columns.Clear() : c = -1
         lifett.Items.Clear()
     End Sub
 
