@@ -187,6 +187,7 @@ Public Class s7_np1
 
         ' In varvw, subitems 2, 3 and 4 are the name, label and type. Type "0" means not
         ' categorical.
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         tmpvarname = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         tmplabel = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         tmptype = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -228,6 +229,7 @@ Public Class s7_np1
         Dim tmplabel As String
         Dim tmptype As String
 
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         tmpvarname = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         tmplabel = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         tmptype = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(4).Text.Trim
