@@ -127,6 +127,7 @@ Public Class s9_manova
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
 
         Dim varNm1, varNm, varTyp As String
+        If MainFrame.dragVarToTable < 0 Then Return
 
         With MainFrame.varvw
             varNm1 = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(2).Text.Trim     'name
@@ -168,6 +169,7 @@ Public Class s9_manova
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
 
         Dim varNm1, varNm, varTyp As String
+        If MainFrame.dragVarToTable < 0 Then Return
 
         With MainFrame.varvw
             varNm1 = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(2).Text.Trim     'name
