@@ -28,7 +28,7 @@ Public Class s9_mahalanobis
         ' Only the part before the first ":" is kept, which drops the ": label" suffix that the
         ' drag-drop handler adds to the subject text.
         a(2) = "id" : b(2) = Split(Trim(cbxgeesubj.Text.ToString), ":")(0).ToUpper
-        a(3) = "where" : b(3) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        a(3) = "where" : b(3) = Split(cbxpopslt.Text, ":")(0)
         a(4) = "title" : b(4) = txttitle.Text.Trim
         a(5) = "outfile" : b(5) = ""
 
@@ -158,6 +158,7 @@ Public Class s9_mahalanobis
     End Sub
     Private Sub cbxgeesubj_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxgeesubj.DragDrop
         Dim varname, label As String
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         varname = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         label = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         ' The label is appended only when it is non-empty and differs from the name, ignoring
