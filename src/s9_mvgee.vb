@@ -120,8 +120,8 @@ Public Class s9_mvgee
         End If
     End Sub
     Private Sub lstyvar_drag(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstyvar.ItemDrag
-        ' -1 marks a drag that starts inside this form. The combo box drop handlers instead use
-        ' this value as a row index into MainFrame.varvw.
+        ' -1 marks a drag that starts inside this form. The combo box drop handlers ignore a drop
+        ' while it is -1.
         MainFrame.dragVarToTable = -1
         Me.DoDragDrop(lstyvar.SelectedItems, DragDropEffects.Move)
     End Sub
@@ -196,6 +196,7 @@ Public Class s9_mvgee
     End Sub
     Private Sub cbxxvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxxvar.DragDrop
         Dim tmpvarName, tmpvarlabel, tmpvartype As String
+        If MainFrame.dragVarToTable < 0 Then Return
         tmpvarName = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         tmpvarlabel = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         tmpvartype = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -222,6 +223,7 @@ Public Class s9_mvgee
     End Sub
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
         Dim tmpvarName, tmpvarlabel, tmpvartype As String
+        If MainFrame.dragVarToTable < 0 Then Return
         tmpvarName = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         tmpvarlabel = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         tmpvartype = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
