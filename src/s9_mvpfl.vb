@@ -148,6 +148,7 @@ Public Class s9_mvpfl
     End Sub
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
 
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim vnm, vlb, vty As String
         vnm = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         vlb = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
@@ -187,6 +188,7 @@ Public Class s9_mvpfl
     End Sub
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
 
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim vnm, vlb, vty As String
         vnm = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         vlb = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
