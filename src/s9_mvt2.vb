@@ -123,6 +123,7 @@ Public Class s9_mvt2
     Private Sub cbxcolvar_DragDrop(sender As Object, e As DragEventArgs) Handles cbxcolvar.DragDrop
         '------------------------------------------------------------------------------------------------------
         Dim varname, varlabel, vartype As String
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         varname = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         varlabel = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         vartype = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -157,6 +158,7 @@ Public Class s9_mvt2
     Private Sub cbxbyvar_DragDrop(sender As Object, e As DragEventArgs) Handles cbxbyvar.DragDrop
         '------------------------------------------------------------------------------------------------------
         Dim varname, varlabel, vartype As String
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         varname = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         varlabel = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         vartype = MainFrame.varvw.Items.Item(MainFrame.dragVarToTable).SubItems(4).Text.Trim
