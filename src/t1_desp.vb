@@ -270,6 +270,7 @@ Public Class t1_desp
     Private Sub cbxcolvar_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
         Dim tvaritm As String, varlevel As String, ctrtyp As String
 
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         tvaritm = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim()
         varlevel = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim()
         ctrtyp = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim()
