@@ -274,7 +274,7 @@ Public Class t3_sreg
 
     Private Sub lstyvar_drag(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstyvar.ItemDrag
         ' This is reset to -1 before dragging out of this list. The combo box drop handlers read
-        ' the value as a row index into MainFrame.varvw.
+        ' the value as a row index into MainFrame.varvw and ignore a drop while it is -1.
         MainFrame.dragVarToTable = -1
         Me.DoDragDrop(Me.lstyvar.SelectedItems, DragDropEffects.Move)
     End Sub
@@ -435,6 +435,7 @@ Public Class t3_sreg
     End Sub
 
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim vname As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim vlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim vlabeln As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -529,6 +530,7 @@ Public Class t3_sreg
     End Sub
 
     Private Sub cbxgeesubj_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxgeesubj.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim vname As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim vlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         If vlabel > "" And StrComp(vname, vlabel, CompareMethod.Text) <> 0 Then vname = vname + ": " + vlabel
