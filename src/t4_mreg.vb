@@ -559,6 +559,7 @@ Public Class t4_mreg
             chkccol.Enabled = True
         Else
             chkccol.Enabled = False
+            chkccol.Checked = False
         End If
         ' Typing or dropping a column stratification variable checks chkcolvar. Its handler then
         ' unchecks the other column layouts.
@@ -579,6 +580,7 @@ Public Class t4_mreg
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
         ' dragVarToTable is the row of MainFrame.varvw being dragged. Variables with an empty or
         ' "0" type are refused as stratification variables.
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim vn = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim 'Get the varname
         Dim lbn = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim  'Get the label
         Dim tpn = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim  'Get the type (N/D)
@@ -670,6 +672,7 @@ Public Class t4_mreg
         e.Effect = DragDropEffects.Move
     End Sub
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim vn = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim 'Get the varname
         Dim lbn = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim  'Get the label
         Dim tpn = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim  'Get the type (N/D)
@@ -789,6 +792,7 @@ Public Class t4_mreg
     ''' Unlike the stratification boxes, no type check is made on the subject variable.
     ''' </summary>
     Private Sub cbxgeesubj_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxgeesubj.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim vn = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim 'Get the varname
         Dim lbn = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim  'Get the label
         If lbn > "" And StrComp(vn, lbn, CompareMethod.Text) <> 0 Then vn = vn & ": " & lbn
