@@ -440,6 +440,7 @@ Public Class t5_ia
             Case 2
                 MsgBox("Risk factors(X) could be either continuous or categorical, but could not be both, please re-select!")
                 lstxvar.Items(lstxvar.Items.Count - 1).Remove()
+                xtype = getVarsType(lstxvar)
         End Select
         setFormOnXtype(xtype)
     End Sub
@@ -698,7 +699,7 @@ Public Class t5_ia
             cbxmdlobs.Enabled = False
             lblmdlobs.Enabled = False
         End If
-        If cbxmdlobs.Text.Trim = "" Then cbxmdlobs.Text = cbxmdlobs.Items(0).ToString
+        If cbxmdlobs.Text.Trim = "" And cbxmdlobs.Items.Count > 0 Then cbxmdlobs.Text = cbxmdlobs.Items(0).ToString
         ' Row options depend on the model count, so they are rebuilt here too.
         initialRowOptions()
     End Sub
@@ -718,6 +719,7 @@ Public Class t5_ia
     ''' ignoring case, is shown as "name: label", and other code splits on ":" to get the name back.
     ''' </summary>
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim strvar As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim strvarName As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim strtype As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -742,6 +744,7 @@ Public Class t5_ia
     End Sub
 
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim strvar As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim strvarName As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim strtype As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -891,6 +894,7 @@ Public Class t5_ia
     End Sub
 
     Private Sub cbxgeesubj_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxgeesubj.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim strvar As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim strvarName As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         If strvarName > "" And StrComp(strvar, strvarName, CompareMethod.Text) <> 0 Then strvar = strvar & ": " & strvarName
