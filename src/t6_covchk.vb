@@ -87,7 +87,7 @@ Public Class t6_covchk
         allsubs.inputvarStr2Listview(a0.covf, lstcovf, False, 2)
         allsubs.inputvarStr2Listview(a0.covp, lstcovp, False, 2)
         '---------------------checkbox visible-----------------
-        If lstxvar.Items.Count > 1 Then chkmltx.Enabled = True Else chkmltx.Enabled = False
+        If lstxvar.Items.Count > 1 Then chkmltx.Visible = True Else chkmltx.Visible = False
     End Sub
 
     ''' <summary>
@@ -394,6 +394,7 @@ Public Class t6_covchk
     Private Sub cbxbyvar_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
         ' These drops read the MainFrame.varvw row indexed by dragVarToTable: column 2 is the
         ' name, 3 the label and 4 the input type.
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim tempVarName As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim tempVarLbl As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim inputType As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
@@ -426,6 +427,7 @@ Public Class t6_covchk
     End Sub
 
     Private Sub cbxgeesubj_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles cbxgeesubj.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim tempVarName As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim tempVarLbl As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         If tempVarLbl > "" And StrComp(tempVarName, tempVarLbl, vbTextCompare) <> 0 Then tempVarName = tempVarName & ": " & tempVarLbl
