@@ -512,6 +512,7 @@ Public Class t7_phreg
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
         ' The dragged row is read from MainFrame.varvw at index dragVarToTable. Subitem 2 is the
         ' name, 3 the label and 4 the value tested here.
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim vname As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varl As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
 
@@ -551,6 +552,7 @@ Public Class t7_phreg
         e.Effect = DragDropEffects.Move
     End Sub
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         Dim vname As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim varl As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
         Dim ties As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim
