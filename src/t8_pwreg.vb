@@ -337,6 +337,7 @@ Public Class t8_pwreg
         Dim varlvaltot As String
         ' Reads the row of MainFrame.varvw that is being dragged, taking subitem 2 as the name, 3
         ' as the label and 4 as the value used for the check below.
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         vartxt = (MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim())
         varlvaltxt = (MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim())
         varlvaltot = (MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(4).Text.Trim())
@@ -374,6 +375,7 @@ Public Class t8_pwreg
     Private Sub cbxgeesubj_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles cbxgeesubj.DragDrop
         Dim vartxt As String
         Dim varlvaltxt As String
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
         vartxt = (MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim())
         varlvaltxt = (MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim())
         If varlvaltxt > "" And StrComp(vartxt, varlvaltxt, CompareMethod.Text) <> 0 Then
