@@ -69,6 +69,7 @@ Public Class t9_snp
         ' With neither outcome nor SNP defaults, the lists are left empty.
         If CStr(Trim(a0.yvar)) = "" And CStr(Trim(a0.xvar)) = "" Then Exit Sub
         allsubs.inputvarStr2Listview(a0.yvar, lstyvar, True, 2)
+        allsubs.inputvarStr2Listview(a0.xvar, lstxvar, False, 2)
         ' Fixed and other covariates are joined with Chr(0) and go into the one adjusting list.
         allsubs.inputvarStr2Listview(a0.covf & Chr(0) & a0.covp, lstcovf, False, 2)
     End Sub
