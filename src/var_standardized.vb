@@ -85,13 +85,14 @@ Public Class var_standardized
         ' Every name is rebuilt so lstname stays aligned with lstslt.
         lstname.Items.Clear()
 
-        For i = 0 To lstslt.Items.Count - 1
+        For i = lstslt.Items.Count - 1 To 0 Step -1
             Dim vname As String = lstslt.Items(i).ToString.Trim + lblsuffix.Text.Trim
-            While IsVNameExist(vname) = True
+            While vname > "" AndAlso IsVNameExist(vname) = True
                 vname = InputBox(vname + " variable name exist, please input a new name ==>", , vname).Trim
             End While
 
-            lstname.Items.Add(vname)
+            ' A cancelled or blank name drops that variable, as btnadd_Click does; the lists stay aligned.
+            If vname > "" Then lstname.Items.Insert(0, vname) Else lstslt.Items.RemoveAt(i)
         Next
     End Sub
 
