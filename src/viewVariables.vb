@@ -362,6 +362,7 @@ Public Class viewVariables
         If System.IO.File.Exists(iniFname) = False Then Exit Sub
         Dim fnum As System.IO.StreamReader
         fnum = New System.IO.StreamReader(iniFname)
+        Try
         Dim L As String, pfld() As String, nv As Integer
         L = fnum.ReadLine
         L = fnum.ReadLine
@@ -448,7 +449,9 @@ Public Class viewVariables
             a0.strtdparm(i) = fnum.ReadLine
             a0.strtdvset(i) = fnum.ReadLine
         Next
-        fnum.Close()
+        Finally
+            fnum.Close()
+        End Try
 
         MainFrame.mainframe_getdata()
     End Sub
@@ -492,11 +495,11 @@ Public Class viewVariables
         Dim k As Integer, Vid As String, j As Integer
         k = Me.SelectedIndices(0)
         Vid = Me.SelectedItems(0).SubItems(1).Text.Trim()
-        If Vid = "" Then
+        Do While Vid = ""
             k = k - 1
             If k < 0 Then Exit Sub
             Vid = Me.Items(k).SubItems(1).Text.Trim()
-        End If
+        Loop
 
         j = k + 1
         If j < Me.Items.Count Then
@@ -627,7 +630,7 @@ Public Class viewVariables
         i = 0
         For j As Integer = a0.nv + 1 To a0.nnv
             vxj = Split(a0.vtxt(j), Chr(0))
-            If StrComp(vx(3), vxj(3), CompareMethod.Text) = 0 Then
+            If UBound(vxj) >= 3 AndAlso StrComp(vx(3), vxj(3), CompareMethod.Text) = 0 Then
                 i = j
                 Exit For
             End If
@@ -638,10 +641,15 @@ Public Class viewVariables
             i = a0.nnv
             Me.addNewVariable(i, True)
         Else
-            If Items(i).SubItems(0).Text <> "Y" Then
-                Me.Items(i).SubItems(0).Text = "Y"
-                Me.showSltVars()
-            End If
+            For Each it As ListViewItem In Me.Items
+                If it.SubItems(1).Text.Trim() = CStr(i) Then
+                    If it.SubItems(0).Text <> "Y" Then
+                        it.SubItems(0).Text = "Y"
+                        Me.showSltVars()
+                    End If
+                    Exit For
+                End If
+            Next
         End If
         Return i
     End Function
