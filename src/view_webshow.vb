@@ -87,6 +87,8 @@ Public Class view_webshow
             s = s & vbCrLf & "<a href=" & ControlChars.Quote & fname & ControlChars.Quote & "><img src=" & ControlChars.Quote & fname & ControlChars.Quote & " width=""180"" height=""180""></a>"
         Next
         s = s & vbCrLf & "</body></html>"
+        If npngf > 100 Then npngf = 100
+        If curidx > npngf Then curidx = 0
         If npngf > 0 Then
             F = New System.IO.StreamWriter(a0.wkpath & "\" & tableName & "\tmp.htm")
             F.WriteLine(s)
@@ -119,7 +121,7 @@ Public Class view_webshow
         ' Keeps curidx in step with a chart opened from a thumbnail link, so back and forward
         ' continue from it.
         For i = 0 To npngf
-            If StrComp(url, pngf(i), vbTextCompare) = 0 Then
+            If StrComp(WebBrowser1.Url.LocalPath, pngf(i), vbTextCompare) = 0 Then
                 curidx = i
                 Exit For
             End If
