@@ -9,6 +9,7 @@ Imports System.Drawing
 Public Class viewdatadist : Inherits ListView
 
     Private curIdx As Integer
+    Private ctxMenu As ContextMenuStrip
 
     Public Sub New()
         MyBase.New()
@@ -209,7 +210,7 @@ Public Class viewdatadist : Inherits ListView
 
         ' The previously selected header is returned to LightBlue before the new one is marked
         ' LightPink.
-        If curIdx >= 0 And curIdx < Me.Items.Count Then
+        If curIdx >= 0 AndAlso curIdx < Me.Items.Count AndAlso Me.Items(curIdx).SubItems(0).Text.Trim.EndsWith("-") Then
             Me.Items(curIdx).BackColor = Color.LightBlue
         End If
         curIdx = itemIdx
@@ -351,7 +352,9 @@ Public Class viewdatadist : Inherits ListView
         ' Original variables get no menu. Only derived variables can be regenerated.
         If a0.vidx <= a0.nv Then Return
 
+        If ctxMenu IsNot Nothing Then ctxMenu.Dispose()
         Dim menuStrip As New ContextMenuStrip
+        ctxMenu = menuStrip
         menuStrip.Items.Add("Write & run SAS code to refresh distribution", Nothing, AddressOf Me.refreshVasDist1)
         menuStrip.Items.Add("Refresh distribution", Nothing, AddressOf Me.refreshVasDist2)
         menuStrip.Show(Cursor.Position, ToolStripDropDownDirection.Right)
