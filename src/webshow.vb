@@ -7,7 +7,7 @@ Public Class webshow
     Private Sub webshow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Width = Screen.PrimaryScreen.WorkingArea.Width * 0.9
         Height = Screen.PrimaryScreen.WorkingArea.Height * 0.9
-        If (Width < 1080) And (Screen.PrimaryScreen.WorkingArea.Width >= 1050) _
+        If (Width < 1050) And (Screen.PrimaryScreen.WorkingArea.Width >= 1050) _
         Then Width = 1050
         If (Height < 750) And (Screen.PrimaryScreen.WorkingArea.Height >= 750) _
         Then Height = 750
