@@ -110,7 +110,7 @@ Public Class winput
                     lblstart.Visible = True
                     cbxstart.Visible = True
                     lblstop.Visible = True
-                    cbxstop.Visible = False
+                    cbxstop.Visible = True
                     chkcox.Enabled = True
                     cbxstart.Enabled = True
                     cbxstop.Enabled = True
