@@ -243,7 +243,7 @@ Partial Public Class aa_macros
         ' becomes outfile.htm.
         s.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
         If strtbvset(3) > "" Then
-            s.WriteLine("TITLE;PROC IML;reset nocenter;print " + """Using subset of data: " + strtbvset(3) + """;QUIT;")
+            s.WriteLine("TITLE;PROC IML;reset nocenter;print " + """Using subset of data: " + strtbvset(3).Replace("""", """""") + """;QUIT;")
         End If
 
         For i = 0 To nx - 1
@@ -280,7 +280,7 @@ Partial Public Class aa_macros
         s.WriteLine("%let outfile=" & fname & ";")
         s.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
         If strtbvset(3) > "" Then
-            s.WriteLine("TITLE;PROC IML;reset nocenter;print " + """Using subset of data: " + strtbvset(3) + """;QUIT;")
+            s.WriteLine("TITLE;PROC IML;reset nocenter;print " + """Using subset of data: " + strtbvset(3).Replace("""", """""") + """;QUIT;")
         End If
 
         ' strtbvset(1) gives the hypothesised mean for the one-sample test, strtbvset(0) the

@@ -142,7 +142,7 @@ Partial Public Class aa_macros
         If a0.runpcsas Then bw.WriteLine("%let _workpath_=" + a0.wkpath + "\" & outmacro & "\;") Else bw.WriteLine("%let _workpath_=;")
         bw.WriteLine("%let outfile=" & outmacro & ";")
         bw.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If svset(5) > "" Then bw.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & svset(5) & """;QUIT;")
+        If svset(5) > "" Then bw.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & svset(5).Replace("""", """""") & """;QUIT;")
         '''''''''' anova
         If svset(1).Trim > "" Then
             bw.WriteLine("PROC means DATA=" & a0.ssdname & ";var " & svset(0) & ";class " & modvar & ";RUN;")
@@ -257,7 +257,7 @@ Partial Public Class aa_macros
         If a0.runpcsas Then bw.WriteLine("%let _workpath_=" + a0.wkpath + "\" & outmacro & "\;") Else bw.WriteLine("%let _workpath_=;")
         bw.WriteLine("%let outfile=" & outmacro & ";")
         bw.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If svset(2) > "" Then bw.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & svset(2) & """;QUIT;")
+        If svset(2) > "" Then bw.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & svset(2).Replace("""", """""") & """;QUIT;")
 
         bw.WriteLine("PROC FREQ DATA=" & a0.ssdname & ";")
         ' This TABLE line has no semicolon. The option line or the leading semicolon below ends
@@ -287,7 +287,7 @@ Partial Public Class aa_macros
         If a0.runpcsas Then bw.WriteLine("%let _workpath_=" + a0.wkpath + "\" & outmacro & "\;") Else bw.WriteLine("%let _workpath_=;")
         bw.WriteLine("%let outfile=" & outmacro & ";")
         bw.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If svset(3) > "" Then bw.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & svset(3) & """;QUIT;")
+        If svset(3) > "" Then bw.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & svset(3).Replace("""", """""") & """;QUIT;")
 
         bw.WriteLine("PROC FREQ DATA=" & a0.ssdname & ";")
         bw.WriteLine("  TABLE " & svset(0) & "*" & svset(1) & "/CHISQ;")
@@ -315,7 +315,7 @@ Partial Public Class aa_macros
         If a0.runpcsas Then bw.WriteLine("%let _workpath_=" + a0.wkpath + "\" & outmacro & "\;") Else bw.WriteLine("%let _workpath_=;")
         bw.WriteLine("%let outfile=" & outmacro & ";")
         bw.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If svset(4) > "" Then bw.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & svset(4) & """;QUIT;")
+        If svset(4) > "" Then bw.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & svset(4).Replace("""", """""") & """;QUIT;")
         '''''''''' correlation 
         If svset(6) <> "T" Then
             ' svset(3) is appended as PROC CORR options.

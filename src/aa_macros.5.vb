@@ -44,7 +44,7 @@ Partial Public Class aa_macros
         ' "&outfile..htm" resolves to the name plus ".htm". When _workpath_ is empty, the file
         ' goes to the SAS session's current folder.
         oFile.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If vset(4) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(4) & """;QUIT;")
+        If vset(4) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(4).Replace("""", """""") & """;QUIT;")
 
         oFile.WriteLine("PROC FREQ DATA=" & a0.ssdname & ";")
         ' Crossing two parenthesised lists makes PROC FREQ build one table for every pair, e.g. (a
@@ -83,7 +83,7 @@ Partial Public Class aa_macros
         End If
         oFile.WriteLine("%let outfile=" & outFname & ";")
         oFile.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If vset(6) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(6) & """;QUIT;")
+        If vset(6) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(6).Replace("""", """""") & """;QUIT;")
 
         oFile.WriteLine("%s4_icc(data=" & a0.ssdname & ",id=" & vset(1) & ",byvar=" & vset(2) & ",")
         oFile.WriteLine(" rater=" & vset(3) & ",nrater=" & vset(5) & ",mltobs=" & vset(4) & ",")
@@ -125,7 +125,7 @@ Partial Public Class aa_macros
         End If
         oFile.WriteLine("%let outfile=" & outFname & ";")
         oFile.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If vset(8) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(8) & """;QUIT;")
+        If vset(8) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(8).Replace("""", """""") & """;QUIT;")
 
         'PROC GENMOD statement
         If StrComp(vset(3), "binomial", CompareMethod.Text) = 0 Then
@@ -209,7 +209,7 @@ Partial Public Class aa_macros
 
         oFile.WriteLine("%let outfile=" & outFname & ";")
         oFile.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If vset(8) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(8) & """;QUIT;")
+        If vset(8) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(8).Replace("""", """""") & """;QUIT;")
 
         'PROC GAM statement
         oFile.WriteLine("PROC GAM DATA=" & a0.ssdname & ";")
@@ -268,7 +268,7 @@ Partial Public Class aa_macros
 
         oFile.WriteLine("%let outfile=" & outFname & ";")
         oFile.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If vset(9) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(9) & """;QUIT;")
+        If vset(9) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(9).Replace("""", """""") & """;QUIT;")
 
         ''PROC MIXED statement
         oFile.WriteLine("PROC MIXED DATA=" & a0.ssdname & " METHOD=" & vset(1) & ";")
@@ -319,7 +319,7 @@ Partial Public Class aa_macros
         End If
         oFile.WriteLine("%let outfile=" & outFname & ";")
         oFile.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If vset(8) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(8) & """;QUIT;")
+        If vset(8) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(8).Replace("""", """""") & """;QUIT;")
         ' The HTML file is closed before the macro call, because the macro writes its own file,
         ' named by outhtml.
         oFile.WriteLine("ods html close;")
@@ -432,7 +432,7 @@ Partial Public Class aa_macros
         End If
         oFile.WriteLine("%let outfile=" & outFname & ";")
         oFile.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If vset(5) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(5) & """;QUIT;")
+        If vset(5) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(5).Replace("""", """""") & """;QUIT;")
 
 
         'PROC PHREG statement
@@ -478,7 +478,7 @@ Partial Public Class aa_macros
         End If
         oFile.WriteLine("%let outfile=" & outFname & ";")
         oFile.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If vset(7) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(7) & """;QUIT;")
+        If vset(7) > "" Then oFile.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & vset(7).Replace("""", """""") & """;QUIT;")
 
         oFile.WriteLine("PROC ROBUSTREG DATA=" & a0.ssdname & " plots=all;")
         If Trim(vset(3)) > "" Then oFile.WriteLine("  CLASS " & vlist2lines(vset(3)) & ";")

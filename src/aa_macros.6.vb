@@ -68,7 +68,7 @@ Partial Public Class aa_macros
         ' The first dot ends the macro reference and the second is literal, so outfile=t3 gives
         ' t3.htm; double quotes are required for the macro variables to resolve.
         outW.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If dins(7) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(7) & """;QUIT;")
+        If dins(7) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(7).Replace("""", """""") & """;QUIT;")
         outW.WriteLine("PROC PHREG DATA=" & a0.ssdname & ";")
         Dim tmodel As String = ""
         'MODEL (onset,status)*treatime(0)=female bmi;  
@@ -104,7 +104,7 @@ Partial Public Class aa_macros
         End If
         outW.WriteLine("%let outfile=" & fname & ";")
         outW.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5) & """;QUIT;")
+        If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5).Replace("""", """""") & """;QUIT;")
         outW.WriteLine("PROC NPAR1WAY DATA=" & a0.ssdname & " WILCOXON;")
         outW.WriteLine("  CLASS " & dins(1) & ";")
         outW.WriteLine("  VAR " & dins(0) & ";")
@@ -157,7 +157,7 @@ Partial Public Class aa_macros
         outW.WriteLine("%let outfile=" & fname & ";")
         outW.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
 
-        If dins(3) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(3) & """;QUIT;")
+        If dins(3) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(3).Replace("""", """""") & """;QUIT;")
         outW.WriteLine("%s9_mahalanobis(data=" & a0.ssdname & ",")
         outW.WriteLine(" var=" & vlist2lines(dins(0)) & ",")
         outW.WriteLine(" mu=" & dins(1) & ",")
@@ -186,7 +186,7 @@ Partial Public Class aa_macros
             ' The first segment omits the HTML closing part, middle segments omit both ends and
             ' the last omits the opening part, so the appended segments form one HTML page.
             outW.WriteLine("ods html body=ohtml (no_bottom_matter);")
-            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5) & """;QUIT;")
+            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5).Replace("""", """""") & """;QUIT;")
             outW.WriteLine("%s9_mvt2(" & a0.ssdname & ",")
             outW.WriteLine(" var=" & vlist2lines(dins(0)) & ",")
             ' The subset title is printed only before the first group, not in every segment.
@@ -212,7 +212,7 @@ Partial Public Class aa_macros
             outW.WriteLine("ods html close;")
         Else
             outW.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5) & """;QUIT;")
+            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5).Replace("""", """""") & """;QUIT;")
             outW.WriteLine("%s9_mvt2(" & a0.ssdname & ",")
             outW.WriteLine(" var=" & vlist2lines(dins(0)) & ",")
             outW.WriteLine(" class=" & dins(1) & ");")
@@ -240,7 +240,7 @@ Partial Public Class aa_macros
             ' Same segment stitching as the mean vector test: no bottom here, neither end in the
             ' loop, no top in the last call.
             outW.WriteLine("ods html body=ohtml (no_bottom_matter);")
-            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5) & """;QUIT;")
+            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5).Replace("""", """""") & """;QUIT;")
             outW.WriteLine("%s9_manova(" & a0.ssdname & ",")
             outW.WriteLine(" var=" & vlist2lines(dins(0)) & ",")
             outW.WriteLine(" class=" & dins(1) & ",where=" & bvar & "=" & bgp(0) & ");")
@@ -261,7 +261,7 @@ Partial Public Class aa_macros
             outW.WriteLine("ods html close;")
         Else
             outW.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5) & """;QUIT;")
+            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5).Replace("""", """""") & """;QUIT;")
             outW.WriteLine("%s9_manova(" & a0.ssdname & ",")
             outW.WriteLine(" var=" & vlist2lines(dins(0)) & ",")
             outW.WriteLine(" class=" & dins(1) & ");")
@@ -288,7 +288,7 @@ Partial Public Class aa_macros
             outW.WriteLine("filename ohtml """ & "&_workpath_&outfile..htm"";")
             ' Same segment stitching as the mean vector test, for the profile macro.
             outW.WriteLine("ods html body=ohtml (no_bottom_matter);")
-            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5) & """;QUIT;")
+            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5).Replace("""", """""") & """;QUIT;")
             outW.WriteLine("%s9_mvpfl(" & a0.ssdname & ",")
             outW.WriteLine(" var=" & vlist2lines(dins(0)) & ",")
             outW.WriteLine(" class=" & dins(1) & ",where=" & bvar & "=" & bgp(0) & ");")
@@ -309,7 +309,7 @@ Partial Public Class aa_macros
             outW.WriteLine("ods html close;")
         Else
             outW.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5) & """;QUIT;")
+            If dins(5) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(5).Replace("""", """""") & """;QUIT;")
             outW.WriteLine("%s9_mvpfl(" & a0.ssdname & ",")
             outW.WriteLine(" var=" & vlist2lines(dins(0)) & ",")
             outW.WriteLine(" class=" & dins(1) & ");")
@@ -336,7 +336,7 @@ Partial Public Class aa_macros
         outW.WriteLine("%let outfile=" & fname & ";")
 
         outW.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If dins(8) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(8) & """;QUIT;")
+        If dins(8) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(8).Replace("""", """""") & """;QUIT;")
         setYvar(dins(0))
         Dim nrep As Integer = 1
         ' The degrees of freedom are (ny-1)*nrep; with 4 dependent variables and dins(6)=3, nrep
@@ -431,7 +431,7 @@ Partial Public Class aa_macros
         End If
         outW.WriteLine("%let outfile=" & fname & ";")
         outW.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
-        If dins(2) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(2) & """;QUIT;")
+        If dins(2) > "" Then outW.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & dins(2).Replace("""", """""") & """;QUIT;")
         ' The PROC statement is kept open so the optional OUT= option can follow on its own line;
         ' the lone semicolon closes it.
         outW.WriteLine("PROC PRINCOMP DATA=" & a0.ssdname)

@@ -26,7 +26,7 @@ Partial Public Class aa_macros
         wrt.WriteLine("%let outfile=" & outfilename & ";")
         wrt.WriteLine("ods html body=""&_workpath_&outfile..htm"";")
         If strvset(5) > "" Then _
-                wrt.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & strvset(5) _
+                wrt.WriteLine("TITLE;PROC IML;reset nocenter;print ""Using subset of data: " & strvset(5).Replace("""", """""") _
                               & """;QUIT;")
         wrt.WriteLine("PROC FACTOR DATA=" & a0.ssdname & " nfactors=" _
                       & strvset(4))
@@ -98,7 +98,7 @@ Partial Public Class aa_macros
 
         ' strvset(6) is written as is, unlike title2, which gets its quotes here.
         wrt.WriteLine("title " & strvset(6) & ";")
-        If strvset(5).Trim > "" Then wrt.WriteLine("title2 """ & strvset(5) & """;")
+        If strvset(5).Trim > "" Then wrt.WriteLine("title2 """ & strvset(5).Replace("""", """""") & """;")
         wrt.WriteLine("footnote h=0.9 justify=left")
         wrt.WriteLine("""Created on &_workdate_ with Empower(S) (www.statsvendor.example) utilizing SAS (SAS Institute, Inc.)"";")
 
