@@ -19,9 +19,9 @@ Public Class d9_missrpt
         strarr(0) = "var"
         vset(0) = allsubs.joinListViewVarName(lstsltvar, 1, " ")
         strarr(1) = "where"
-        ' Only the text before the first colon of the population entry is kept, uppercased. For
-        ' example "adult: age>=18" becomes "ADULT".
-        vset(1) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        ' Only the text before the first colon of the population entry is kept. For example
+        ' "adult: age>=18" becomes "adult".
+        vset(1) = Split(cbxpopslt.Text, ":")(0)
         strarr(2) = "title"
         vset(2) = ""
         strarr(3) = "outfile"

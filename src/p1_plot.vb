@@ -32,7 +32,7 @@ Public Class p1_plot
         strtbvset_parm(4) = "ycatg"
         strtbvset_value(4) = "F" : If chkycatg.Checked = True Then strtbvset_value(4) = "T"
         strtbvset_parm(5) = "where"
-        strtbvset_value(5) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        strtbvset_value(5) = Split(cbxpopslt.Text, ":")(0)
         strtbvset_parm(6) = "title"
         strtbvset_value(6) = txttitle.Text.Trim
         strtbvset_parm(7) = "outfile"

@@ -123,7 +123,7 @@ Public Class s1_normality
         keyname(2) = "mshapiro" : valnm(2) = "F"
         ' Keeps the text before the first colon, in upper case: "all: whole sample" gives "ALL".
         ' Text without a colon is kept whole.
-        keyname(3) = "where" : valnm(3) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        keyname(3) = "where" : valnm(3) = Split(cbxpopslt.Text, ":")(0)
         keyname(4) = "title" : valnm(4) = txttitle.Text.Trim
         keyname(5) = "outfile" : valnm(5) = ""
         strtbparm = Join(keyname, Chr(0))

@@ -30,7 +30,7 @@ Public Class s2_anova
         these(4) = "h1"
         those(4) = ""
         these(5) = "where"
-        those(5) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        those(5) = Split(cbxpopslt.Text, ":")(0)
         these(6) = "title"
         those(6) = txttitle.Text.Trim
         these(7) = "outfile"

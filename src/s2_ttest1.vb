@@ -27,9 +27,8 @@ Public Class s2_ttest1
         allparms(2) = "h1"
         allvalues(2) = ""
         allparms(3) = "where"
-        ' Only the part before the first colon is stored, uppercased. For example, "a: adults"
-        ' becomes "A".
-        allvalues(3) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        ' Only the part before the first colon is stored. For example, "a: adults" becomes "a".
+        allvalues(3) = Split(cbxpopslt.Text, ":")(0)
         allparms(4) = "title"
         allvalues(4) = txttitle.Text.Trim
         allparms(5) = "outfile"

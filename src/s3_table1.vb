@@ -41,7 +41,7 @@ Public Class s3_table1
         varsetval(1) = tmpstr
 
         varset(2) = "where"
-        varsetval(2) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        varsetval(2) = Split(cbxpopslt.Text, ":")(0)
 
         varset(3) = "title"
         varsetval(3) = txttitle.Text.Trim

@@ -27,7 +27,7 @@ Public Class s3_xtable
         strVsetting(2) = Split(Me.cbxbyvar.Text.ToString, ":")(0).ToUpper
 
         strVname(3) = "where"
-        strVsetting(3) = Split(Me.cbxpopslt.Text, ":")(0).ToUpper
+        strVsetting(3) = Split(Me.cbxpopslt.Text, ":")(0)
 
         strVname(4) = "title"
         ' The title keeps its case. The variable fields are upper-cased.

@@ -21,7 +21,7 @@ Public Class s4_cor
         names(2) = "byvar" : vars(2) = Split(cbxbyvar.Text.ToString, ":")(0).ToUpper
         ' Only the first word is kept, so "Spearman (rank based)" is stored as "Spearman".
         names(3) = "method" : vars(3) = Split(cbxmethod.Text, " ")(0)
-        names(4) = "where" : vars(4) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        names(4) = "where" : vars(4) = Split(cbxpopslt.Text, ":")(0)
         names(5) = "title" : vars(5) = txttitle.Text.Trim
         ' Pairwise is stored as "T" or "F", and importTable treats anything other than "T" as
         ' unchecked.

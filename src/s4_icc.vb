@@ -45,7 +45,7 @@ Public Class s4_icc
         strvar(5) = Trim(txtnrater.Text)
 
         parm(6) = "where"
-        strvar(6) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        strvar(6) = Split(cbxpopslt.Text, ":")(0)
 
         parm(7) = "title"
         strvar(7) = txttitle.Text.Trim

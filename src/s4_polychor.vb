@@ -16,7 +16,7 @@ Public Class s4_polychor
         ' Dropped names read "name: label", so only the part before the first colon is stored.
         strtb(2) = "byvar" : strtbvar(2) = Split(cbxbyvar.Text.ToString, ":")(0).ToUpper
         strtb(3) = "method" : strtbvar(3) = ""
-        strtb(4) = "where" : strtbvar(4) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        strtb(4) = "where" : strtbvar(4) = Split(cbxpopslt.Text, ":")(0)
         strtb(5) = "title" : strtbvar(5) = txttitle.Text.Trim
         strtb(6) = "outfile" : strtbvar(6) = ""
 

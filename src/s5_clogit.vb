@@ -30,7 +30,7 @@ Public Class s5_clogit
         s(2) = "byvar" : v(2) = Split(Me.cbxbyvar.Text.ToString, ":")(0).ToUpper
         s(3) = "matchset" : v(3) = Split(Me.cbxcolvar.Text.ToString, ":")(0).ToUpper
         s(4) = "method" : v(4) = ""
-        s(5) = "where" : v(5) = Split(Me.cbxpopslt.Text, ":")(0).ToUpper
+        s(5) = "where" : v(5) = Split(Me.cbxpopslt.Text, ":")(0)
         s(6) = "title" : v(6) = Me.txttitle.Text.Trim
         s(7) = "outfile" : v(7) = ""
 

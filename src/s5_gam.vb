@@ -52,7 +52,7 @@ Public Class s5_gam
 
 
         strArrName(8) = "where"
-        strArrValue(8) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        strArrValue(8) = Split(cbxpopslt.Text, ":")(0)
 
         strArrName(9) = "title"
         strArrValue(9) = txttitle.Text.Trim

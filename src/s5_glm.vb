@@ -50,7 +50,7 @@ Public Class s5_glm
         tbPartName(7) = joinListViewVarClassName(lstxvar, 2)    'ver 2.14, only for list view
 
         strSA(8) = "where"                              'ver 2.8, population
-        tbPartName(8) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        tbPartName(8) = Split(cbxpopslt.Text, ":")(0)
 
         strSA(9) = "title"                              'ver 2.8, title
         tbPartName(9) = txttitle.Text.Trim              'ver 2.8, title

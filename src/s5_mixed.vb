@@ -62,7 +62,7 @@ Public Class s5_mixed
         strtbvsetarr(8) = allsubs.joinListViewVarClassName(Me.lstcovf, 2)
 
         strtbparmarr(9) = "where"
-        strtbvsetarr(9) = Split(Me.cbxpopslt.Text, ":")(0).ToUpper
+        strtbvsetarr(9) = Split(Me.cbxpopslt.Text, ":")(0)
 
         strtbparmarr(10) = "title"
         strtbvsetarr(10) = Me.txttitle.Text.Trim

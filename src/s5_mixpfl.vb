@@ -42,7 +42,7 @@ Public Class s5_mixpfl
         ' Categorical covariate names followed by the group variable, separated by spaces. With no
         ' categorical covariates the value starts with a space.
         strset(7) = "class" : valset(7) = joinListViewVarClassName(lstcovf, 2) & " " & valset(1)
-        strset(8) = "where" : valset(8) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        strset(8) = "where" : valset(8) = Split(cbxpopslt.Text, ":")(0)
         strset(9) = "title" : valset(9) = txttitle.Text.Trim
         ' The output file is always left empty here.
         strset(10) = "outfile" : valset(10) = ""

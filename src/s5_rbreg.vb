@@ -27,7 +27,7 @@ Public Class s5_rbreg
         parm(4) = "id" : set1(4) = Split(cbxgeesubj.Text.ToString, ":")(0).ToUpper
         parm(5) = "" : set1(5) = ""
         parm(6) = "" : set1(6) = ""
-        parm(7) = "where" : set1(7) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        parm(7) = "where" : set1(7) = Split(cbxpopslt.Text, ":")(0)
         parm(8) = "title" : set1(8) = txttitle.Text.Trim
         parm(9) = "outfile" : set1(9) = ""
         strtbparm = Join(parm, vbNullChar)

@@ -36,7 +36,7 @@ Public Class s6_cox
         strvview(6) = cbxdist.Text.ToString()
 
         varn(7) = "where"
-        strvview(7) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        strvview(7) = Split(cbxpopslt.Text, ":")(0)
         varn(8) = "title"
         strvview(8) = txttitle.Text.Trim
 

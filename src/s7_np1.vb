@@ -51,7 +51,7 @@ Public Class s7_np1
         nvpair(4) = ""
 
         nparg(5) = "where"
-        nvpair(5) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        nvpair(5) = Split(cbxpopslt.Text, ":")(0)
 
         nparg(6) = "title"
         nvpair(6) = txttitle.Text.Trim

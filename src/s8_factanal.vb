@@ -42,8 +42,8 @@ Public Class s8_factanal
         strvset(4) = cbxfactors.Text.Trim
 
         strparm(5) = "where"
-        ' Not trimmed, unlike the other fields, but upper-cased.
-        strvset(5) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        ' Not trimmed, unlike the other fields.
+        strvset(5) = Split(cbxpopslt.Text, ":")(0)
 
         strparm(6) = "title"
         strvset(6) = txttitle.Text.Trim

@@ -23,8 +23,8 @@ Public Class s8_pca
         ' Only the text before the first dot is kept, so "work.scores" is stored as "work".
         xset(1) = Split(txtoutdata.Text.Trim, ".")(0)
         xparm(2) = "where"
-        ' The population is stored as the upper-cased text before the first colon.
-        xset(2) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        ' The population is stored as the text before the first colon.
+        xset(2) = Split(cbxpopslt.Text, ":")(0)
         xparm(3) = "title"
         xset(3) = txttitle.Text.Trim
         xparm(4) = "outfile"

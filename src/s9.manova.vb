@@ -24,7 +24,7 @@ Public Class s9_manova
         ' An empty slot that keeps "h1", "where", "title" and "outfile" at their fixed positions.
         s1(3) = "" : s2(3) = ""
         s1(4) = "h1" : s2(4) = ""
-        s1(5) = "where" : s2(5) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        s1(5) = "where" : s2(5) = Split(cbxpopslt.Text, ":")(0)
         s1(6) = "title" : s2(6) = txttitle.Text.Trim
         s1(7) = "outfile" : s2(7) = ""
 

@@ -46,7 +46,7 @@ Public Class s9_mvgee
         If strTbParmValue(6) <> 0 Then ' if selected xvar is not continuous then add xvar to CLASS
             strTbParmValue(7) = strTbParmValue(1) & " " & strTbParmValue(7)
         End If
-        strTbParmName(8) = "where" : strTbParmValue(8) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        strTbParmName(8) = "where" : strTbParmValue(8) = Split(cbxpopslt.Text, ":")(0)
         strTbParmName(9) = "title" : strTbParmValue(9) = txttitle.Text.Trim
         strTbParmName(10) = "outfile" : strTbParmValue(10) = ""
         '  outfile - is the out sas7bdat file

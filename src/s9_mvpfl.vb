@@ -33,7 +33,7 @@ Public Class s9_mvpfl
         pset(4) = ""
 
         vset(5) = "where"
-        pset(5) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        pset(5) = Split(cbxpopslt.Text, ":")(0)
 
         vset(6) = "title"
         pset(6) = txttitle.Text.Trim

@@ -27,7 +27,7 @@ Public Class s9_mvt2
         tbvallist(2) = "byvar" : tbvset(2) = Split(cbxbyvar.Text.ToString, ":")(0).ToUpper
         tbvallist(3) = "" : tbvset(3) = ""
         tbvallist(4) = "" : tbvset(4) = ""
-        tbvallist(5) = "where" : tbvset(5) = Split(cbxpopslt.Text, ":")(0).ToUpper
+        tbvallist(5) = "where" : tbvset(5) = Split(cbxpopslt.Text, ":")(0)
         tbvallist(6) = "title" : tbvset(6) = txttitle.Text.Trim
         tbvallist(7) = "outfile" : tbvset(7) = ""
         ' Names and values are joined with Chr(0) in parallel, so field i of strtbparm names field
