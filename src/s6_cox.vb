@@ -167,6 +167,7 @@ Public Class s6_cox
     End Sub
     Private Sub cbxyvar_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles cbxyvar.DragDrop
         Dim varlb, vartt, vartp As String
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
 
         ' dragVarToTable is a row of MainFrame.varvw. SubItems 2, 3 and 4 are the name, label and
         ' type. A label is appended only when it differs from the name ignoring case: "AGE" with
@@ -203,6 +204,7 @@ Public Class s6_cox
     End Sub
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles cbxbyvar.DragDrop
         Dim varlb, vartt, vartp As String
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
 
         varlb = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         vartt = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
@@ -240,6 +242,7 @@ Public Class s6_cox
     End Sub
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles cbxcolvar.DragDrop, cbxstart.DragDrop, cbxstop.DragDrop
         Dim varlb, vartt, vartp As String
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
 
         varlb = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         vartt = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim

@@ -76,6 +76,7 @@ Public Class s6_km
     End Sub
     Private Sub cbxyvar_DragDrop(ByVal sender As Object, _
 ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
 
         Dim varlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim vardesc As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
@@ -106,6 +107,7 @@ ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxyvar.DragDrop
     End Sub
     Private Sub cbxbyvar_DragDrop(ByVal sender As Object, _
         ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxbyvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
 
         Dim varlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim vardesc As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
@@ -141,6 +143,7 @@ ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxyvar.DragDrop
     End Sub
     Private Sub cbxcolvar_DragDrop(ByVal sender As Object, _
         ByVal e As System.Windows.Forms.DragEventArgs) Handles cbxcolvar.DragDrop
+        If MainFrame.dragVarToTable < 0 Then Exit Sub
 
         Dim varlabel As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(2).Text.Trim
         Dim vardesc As String = MainFrame.varvw.Items(MainFrame.dragVarToTable).SubItems(3).Text.Trim
