@@ -11,11 +11,10 @@ Public Class textMatch
 
     Private Sub mybase_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         ' The form takes 90% of the work area, but not less than 1050x750 when the screen is that
-        ' large. For example, a 1100-wide area gives 990, which is raised to 1050. A width from
-        ' 1050 to 1079 is also set to 1050.
+        ' large. For example, a 1100-wide area gives 990, which is raised to 1050.
         Me.Width = Screen.PrimaryScreen.WorkingArea.Width * 0.9
         Me.Height = Screen.PrimaryScreen.WorkingArea.Height * 0.9
-        If (Me.Width < 1080) And System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width >= 1050 Then Me.Width = 1050
+        If (Me.Width < 1050) And System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width >= 1050 Then Me.Width = 1050
         If (Me.Height < 750) And System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height >= 750 Then Me.Height = 750
         refreshme()
     End Sub
