@@ -61,6 +61,7 @@ Partial Module allsubs
                 If MainFrame.varvw.items(ii).subitems(0).text.trim = "Y" Then
                     jj = MainFrame.varvw.items(ii).subitems(1).text.trim
                     arr = VB.Split(a0.vtxt(jj), vbNullChar)
+                    If UBound(arr) < 5 Then Continue For
                     newitem = arr(0).ToLower
                     If arr(4).Trim > "" And StrComp(arr(4), arr(0), vbTextCompare) <> 0 Then newitem = newitem & ": " & arr(4)
                     If (vartype = 0 Or vartype = 2) And arr(1) = 0 Then
