@@ -81,9 +81,10 @@ Partial Module allsubs
                             End Select
                         End If
 
-                        ' Every variable is inserted at the same index, so several dropped
-                        ' together end up in reverse selection order.
+                        ' Each variable goes after the one inserted before it, so several dropped
+                        ' together keep their selection order.
                         theListView.Items.Insert(targetidx, lstitm)
+                        targetidx = targetidx + 1
                         lstitm.Selected = True
 
                     End If
