@@ -48,30 +48,30 @@ Public Class d0_sltobsvar
             ' lastobs, 4 keep, 5 ordervar, 6 allobs, 7 id, 8 outfile, 9 action.
             Dim stvset() As String = Split(a0.strtdvset(importDtmgNumber), Chr(0))
             nodeTxt = strttitle(1)
-            If stvset(6) = "T" Then
+            If UBound(stvset) >= 6 AndAlso stvset(6) = "T" Then
                 chkallobs.Checked = True : chksltobs.Checked = False
             End If
-            If stvset(6) = "F" Then
+            If UBound(stvset) >= 6 AndAlso stvset(6) = "F" Then
                 chkallobs.Checked = False : chksltobs.Checked = True
             End If
             ' Variables count as selected when a keep list was stored or the order flag is T.
-            If Trim(stvset(4)) > "" Or Trim(stvset(5)) = "T" Then
+            If (UBound(stvset) >= 4 AndAlso Trim(stvset(4)) > "") Or (UBound(stvset) >= 5 AndAlso Trim(stvset(5)) = "T") Then
                 chkallvar.Checked = False : chksltvar.Checked = True
             Else
                 chkallvar.Checked = True : chksltvar.Checked = False
             End If
             varname2cbxtext(stvset(7), cbxid)
             txtoutput.Text = stvset(8)
-            If stvset(9) = 1 Then
+            If UBound(stvset) >= 9 AndAlso stvset(9) = 1 Then
                 rbnhtml.Checked = True
                 lbloutputext.Text = ".htm"
             End If
-            If stvset(9) = 3 Then
+            If UBound(stvset) >= 9 AndAlso stvset(9) = 3 Then
                 rbntxt.Checked = True
                 lbloutputext.Text = ".xls"
             End If
-            If stvset(9) = 2 Then rbnssd.Checked = True
-            If stvset(9) = 4 Then
+            If UBound(stvset) >= 9 AndAlso stvset(9) = 2 Then rbnssd.Checked = True
+            If UBound(stvset) >= 9 AndAlso stvset(9) = 4 Then
                 rbnepd.Checked = True
                 lbloutputext.Text = ".epd"
             End If

@@ -96,7 +96,7 @@ Public Class d9_missrpt
                 itmx.SubItems.Add(y(4))
                 itmx.SubItems.Add(y(1))
                 If InStr(1, listvname, " " + y(0) + " ", CompareMethod.Text) > 0 Then
-                    listvname = listvname.Replace(" " + y(0) + " ", " ")
+                    listvname = Replace(listvname, " " + y(0) + " ", " ", 1, -1, CompareMethod.Text)
                     lstsltvar.Items.Add(itmx)
                 Else
                     lstallvar.Items.Add(itmx)
