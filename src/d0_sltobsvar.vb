@@ -208,6 +208,7 @@ Public Class d0_sltobsvar
                 thisDtmgNumber = a0.ndtmg + 1
             End If
         Else
+            If Not chkdatastepExist(ssdname) Then Exit Sub
             thisDtmgNumber = a0.ndtmg + 1
         End If
 

@@ -330,6 +330,7 @@ Public Class d3_dtadd
                 thisDtmgNumber = a0.ndtmg + 1
             End If
         Else
+            If Not allsubs.chkdatastepExist(outdname) Then Exit Sub
             thisDtmgNumber = a0.ndtmg + 1
         End If
 

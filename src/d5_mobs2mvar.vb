@@ -429,6 +429,7 @@ Public Class d5_mobs2mvar
                 thisDtmgNumber = a0.ndtmg + 1
             End If
         Else
+            If Not chkdatastepExist(newDtset) Then Return
             thisDtmgNumber = a0.ndtmg + 1
 
         End If

@@ -374,6 +374,7 @@ Public Class d6_idwinstat
                 thisDtmgNumber = a0.ndtmg + 1
             End If
         Else
+            If Not allsubs.chkdatastepExist(outDtf) Then Exit Sub
             thisDtmgNumber = a0.ndtmg + 1
         End If
 

@@ -283,6 +283,7 @@ Public Class d7_mltid
                 thisDtmgNumber = a0.ndtmg + 1
             End If
         Else
+            If allsubs.chkdatastepExist(outdat) <> True Then Exit Sub
             thisDtmgNumber = a0.ndtmg + 1
         End If
 

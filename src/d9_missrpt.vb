@@ -204,6 +204,7 @@ Public Class d9_missrpt
                 thisDtmgNumber = a0.ndtmg + 1
             End If
         Else
+            If allsubs.chkdatastepExist(newdtname) = False Then Exit Sub
             thisDtmgNumber = a0.ndtmg + 1
         End If
 
