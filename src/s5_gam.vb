@@ -155,6 +155,8 @@ Public Class s5_gam
         MainFrame.curLstObj = lstxvar
         Dim p As Point = lstxvar.PointToClient(New Point(e.X, e.Y))
         Dim dropITM As ListViewItem = lstxvar.GetItemAt(p.X, p.Y)
+        ' Variables already in the list were checked when they were dropped.
+        Dim kept As String = "*" & joinListViewVarName(lstxvar, 1, "*") & "*"
         dragDropTableListViewYvar(lstxvar, dropITM, "0")
 
         If lblxvar.Font.Bold = False Then
@@ -166,6 +168,7 @@ Public Class s5_gam
         For i As Integer = lstxvar.Items.Count - 1 To 0 Step -1
             Dim tmp As String = lstxvar.Items(i).SubItems(3).Text.Trim
             Dim v As String = lstxvar.Items(i).SubItems(1).Text
+            If InStr(1, kept, "*" & v.Trim & "*", CompareMethod.Text) > 0 Then Continue For
 
             ' Type 5 or more is categorical and kept only if the user says yes; types 1 to 4 are
             ' always removed; 0 stays.
