@@ -12,13 +12,13 @@ Public Class AnalysisTablesATest
         Return dir
     End Function
 
-    ''' <summary>Drags the named rows of the variable list (none: a row of the form's own list) and drops them on the control.</summary>
+    ''' <summary>Drags the named rows of the variable list and drops them on the control.</summary>
     Private Shared Sub Drop(target As Control, ParamArray names() As String)
         Dim vw = App.Forms.MainFrame.varvw
         For Each it As ListViewItem In vw.Items
             it.Selected = Array.IndexOf(names, it.SubItems(2).Text.Trim) >= 0
         Next
-        App.Forms.MainFrame.dragVarToTable = If(names.Length = 0, -1, vw.SelectedIndices(0))
+        App.Forms.MainFrame.dragVarToTable = vw.SelectedIndices(0)
         App.Raise(target, "OnDragDrop", New DragEventArgs(Nothing, 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
     End Sub
 
@@ -46,11 +46,7 @@ Public Class AnalysisTablesATest
     End Function
 
     Private Shared Function Checks(f As Form) As String
-        Return String.Join(" ", AllControls(f).OfType(Of CheckBox).Select(Function(x) x.Name & "=" & x.Checked))
-    End Function
-
-    Private Shared Function AllControls(p As Control) As IEnumerable(Of Control)
-        Return p.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+        Return String.Join(" ", App.AllControls(f).OfType(Of CheckBox).Select(Function(x) x.Name & "=" & x.Checked))
     End Function
 
     ''' <summary>Key; how to fill; texts the .sas must hold (| between); the form's message when Run finds nothing chosen.
@@ -92,12 +88,7 @@ Public Class AnalysisTablesATest
                     ' Nothing chosen: the form's own message, no table.
                     Assert.Equal(emptyMessage, Run(f))
                     Assert.Equal(0, App.Forms.a0.ntable)
-                    ' A row dragged out of the form's own list onto its combos is ignored.
-                    For Each cb In AllControls(f).OfType(Of ComboBox).Where(Function(x) x.AllowDrop)
-                        Dim before = cb.Text
-                        Drop(cb)
-                        Assert.Equal(before, cb.Text)
-                    Next
+                    App.DropOwnRowOnCombos(f)
                     FillForm(f, fill)
                 End Sub, Yes)
         ' With a population condition from the box's right-click menu, Run.

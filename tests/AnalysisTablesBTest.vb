@@ -70,6 +70,7 @@ Public Class AnalysisTablesBTest
         Dim docked = App.Run(Function()
                                  App.Forms.MainFrame.act2menuItemName(key)
                                  Dim f As Control = App.Forms.MainFrame.curFormObj
+                                 App.DropOwnRowOnCombos(f)
                                  ClickRun(f)
                                  Return f.Parent Is App.Forms.MainFrame.SplitContainer2.Panel1 AndAlso
                                         App.Forms.MainFrame.varvw.Parent Is App.Forms.MainFrame.SplitContainer2.Panel2

@@ -208,6 +208,22 @@ Public Module App
         Return f.Controls.Find(name, True)(0)
     End Function
 
+    ''' <summary>The controls of p, at any depth.</summary>
+    Public Function AllControls(p As Control) As IEnumerable(Of Control)
+        Return p.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    ''' <summary>A row dragged out of one of the form's own lists (its ItemDrag sets dragVarToTable to -1) and
+    ''' dropped on each combo of the form that takes drops leaves that combo as it was.</summary>
+    Public Sub DropOwnRowOnCombos(f As Control)
+        For Each cb In AllControls(f).OfType(Of ComboBox).Where(Function(x) x.AllowDrop)
+            Dim before = cb.Name & "=" & cb.Text
+            Forms.MainFrame.dragVarToTable = -1
+            Raise(cb, "OnDragDrop", New DragEventArgs(Nothing, 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+            Assert.Equal(before, cb.Name & "=" & cb.Text)
+        Next
+    End Sub
+
     ''' <summary>Raises a control's event through its protected On... method, as the user's action would.</summary>
     Public Sub Raise(ctl As Control, onEvent As String, e As EventArgs)
         GetType(Control).GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {e})

@@ -138,6 +138,15 @@ Public Class DataStepsTest
         Assert.Equal(expected, MacroCall(dir, out))
         Assert.Equal(1, App.Run(Function() App.Forms.a0.ndtmg))
 
+        ' A new step with the same output name is refused; the step and its files stay.
+        App.Messages.Clear()
+        App.Run(Sub() App.Forms.MainFrame.act2menuItemName(key))
+        Fill(key, dir)
+        App.Run(Sub() ClickOK())
+        Assert.Contains(out & " exist, please change output name!", App.Messages)
+        Assert.Equal(1, App.Run(Function() App.Forms.a0.ndtmg))
+        Assert.Equal(expected, MacroCall(dir, out))
+
         App.Run(Sub() App.Forms.MainFrame.act2menuItemName("U0_saveProject"), App.Press(DialogResult.OK))
         Dim ini = File.ReadAllText(Path.Combine(dir, "DEMO.ini"))
         For Each rec In App.Run(Function() {App.Forms.a0.strtdtitle(1), App.Forms.a0.strtdparm(1), App.Forms.a0.strtdvset(1)})

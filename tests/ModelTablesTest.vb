@@ -56,6 +56,7 @@ Public Class ModelTablesTest
         Dim shown = App.Run(Function()
                                  App.Forms.MainFrame.act2menuItemName(key)
                                  Dim f As Form = App.Forms.MainFrame.curFormObj
+                                 App.DropOwnRowOnCombos(f)
                                  DirectCast(App.Find(f, "btnrun"), Button).PerformClick()
                                  For Each d In Split(drops)
                                      Drop(App.Find(f, Split(d, "=")(0)), Split(d, "=")(1))

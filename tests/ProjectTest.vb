@@ -94,6 +94,18 @@ Public Class ProjectTest
     End Sub
 
     <Fact>
+    Public Sub NewProjectRefusesADstWithoutItsVariablesList()
+        Dim data = DataFile(dst:=True)
+        Dim dst = Path.ChangeExtension(data, ".dst")
+        File.WriteAllLines(dst, File.ReadAllLines(dst).Take(4))
+        App.Messages.Clear()
+        NewProject(data, App.Press(DialogResult.No))
+        Assert.Contains(".dst file is invalid!", App.Messages)
+        Assert.True(App.Run(Function() App.Forms.a1_newproject.Visible))
+        CloseNewProjectDialog()
+    End Sub
+
+    <Fact>
     Public Sub Dlm2DataReadsAnLfFileAndWritesTheCleanTabFile()
         ' Quotes send the file to dlm2Data.
         Dim data = DataFile(q:="""")

@@ -165,6 +165,13 @@ Public Class TextToolsTest
         ' Age 0: 100000 start, 1000 deaths (q 0.01); age 1: 99000 start, 198 deaths.
         Assert.StartsWith("0" & vbTab & "100000" & vbTab & "1000" & vbTab, lines(1))
         Assert.StartsWith("1" & vbTab & "99000" & vbTab & "198" & vbTab, lines(2))
+        ' Another file loaded has no mortality column chosen yet.
+        Dim other = WriteFile("one.txt", "Q", "0.1", "0.2")
+        App.Messages.Clear()
+        App.Run(Sub() Application.OpenForms.OfType(Of EvsaTra.s6_lifett).Last().btnbrowsefile.PerformClick(),
+                App.ChooseFile(Function() App.Forms.a1_newproject.OpenFileDialog1, other))
+        App.Run(Sub() Application.OpenForms.OfType(Of EvsaTra.s6_lifett).Last().btnrun.PerformClick())
+        Assert.Equal({"Please select mortality column!"}, App.Messages)
     End Sub
 
     <Fact>
