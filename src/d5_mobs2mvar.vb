@@ -40,7 +40,7 @@ Public Class d5_mobs2mvar
         allvarStr = ""
         ' A zero number starts a new specification, and a positive one reloads a saved one. Any
         ' other value leaves every list empty.
-        If importDtmgNumber = 0 Then ' revised from idx to 0  3/31/2014 issue # 63
+        If importDtmgNumber = 0 Then
             ' here is the case to initialization
             For i As Integer = 1 To a0.nnv ' add the mobs to the list
                 If Trim(a0.vtxt(i)) > "" Then
@@ -164,7 +164,6 @@ Public Class d5_mobs2mvar
 
     Private Sub lstnewname_dClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstnewname.MouseDoubleClick
         If lstnewname.SelectedItems.Count <> 1 Then Return
-        ' add rename 12/27/2012 issue 29
         Dim oldname As String = lstnewname.SelectedItems(0).SubItems(1).Text.Trim
         Dim newname As String = InputBox("Please enter new name for selected visit ==>", "", oldname).Trim
         ' The new name is refused when it is empty or equals any dataset variable name, ignoring
@@ -466,7 +465,6 @@ Public Class d5_mobs2mvar
             IO.Directory.CreateDirectory(a0.wkpath & "\datastep")
         End If
 
-        ' add MainFrame.curnode 12/27/2012 issue 31
         MainFrame.curNode = thisDtmgNumber + 1
         ' Runs only after the title, parm and vset strings are stored, because it is given just
         ' the entry number.
