@@ -29,7 +29,7 @@ Public Class s2_ttest2
         strarr(2) = "byvar" : parmarr(2) = (Split(cbxbyvar.Text.ToString, ":")(0)).ToUpper
         strarr(3) = "method" : parmarr(3) = ""
         strarr(4) = "h1" : parmarr(4) = ""
-        strarr(5) = "where" : parmarr(5) = (Split(cbxpopslt.Text, ":")(0))
+        strarr(5) = "where" : parmarr(5) = Split(cbxpopslt.Text, ":")(0)
         strarr(6) = "title" : parmarr(6) = txttitle.Text.Trim
         strarr(7) = "outfile" : parmarr(7) = ""
 
