@@ -163,6 +163,8 @@ Public Class a1_newproject
             lblRrun.Visible = True
             Me.Refresh()
             allsubs.runsasfile0(a0.wkpath + "\" + dstprogramfname, True)
+        Else
+            Exit Sub
         End If
         lblRrun.Visible = False
         Me.Refresh()
@@ -253,8 +255,7 @@ Public Class a1_newproject
     End Sub
 
     Function createDSTprogram()
-        ' A failing step is skipped and the function still returns True, so callers' checks always
-        ' pass.
+        ' A failing step is skipped; if any failed, the error is shown and the function returns False.
         On Error Resume Next
         Dim strSAS As String
         strSAS = "***************** Regarding ALL Following SAS Macros *********************;"
@@ -289,6 +290,7 @@ Public Class a1_newproject
         outfile.WriteLine("%datadst(p." + a0.ssdname + ",outfile=" + Chr(34) + idst + Chr(34) + ");")
 
         outfile.Close()
+        If Err.Number <> 0 Then MsgBox("Error in writing " & a0.wkpath + "\" + dstprogramfname & "!") : Return False
         Return True
     End Function
     ''' <summary>

@@ -160,7 +160,7 @@ Partial Module allsubs
     End Sub
 
     Public Function chkintcode(ByVal infstr As String, ByVal opt As Boolean) As Object
-        If Trim(infstr) > "" Then Return True
+        If Trim(infstr) = "" Then Return True
         ' Blank names are skipped; the first empty control clears wrtRcode and stops.
         Dim sa As String() = Split(infstr, "|"), i As Integer
         For i = 0 To UBound(sa)

@@ -254,7 +254,8 @@ Partial Module allsubs
         Dim sasfile = a0.wkpath & "\_tmp.sas"
         Dim sw As New StreamWriter(sasfile, False)
         sw.WriteLine(aa_macros.ssd2epd.Text)
-        sw.WriteLine("%ssd2epd(EvsaTratats,outfile=""" & epdfile & """);")
+        sw.WriteLine("libname p """ & fname2path(ssdfile) & """;")
+        sw.WriteLine("%ssd2epd(p." & fname2name(ssdfile) & ",outfile=""" & epdfile & """);")
         sw.Close()
 
         Dim myProcess As New System.Diagnostics.ProcessStartInfo

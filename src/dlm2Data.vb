@@ -574,6 +574,7 @@ Public Class dlm2Data
             ' in case there are a lot of lines read, reload the original textfile:
             If readAll = False And rowChanged = False And fldChange = True And StrComp(txtfname, "") > 0 Then
                 Dim sr As New StreamReader(txtfname), sw As New StreamWriter(outpath & "\" & outxlsname)
+                If sw Is Nothing Then sr.Close() : MsgBox("Error in writing the file!") : Exit Sub
                 ' Lines before the first data line are skipped, and the header is replaced by
                 ' outVarname.
                 For j = 0 To obs1line - 1 : sr.ReadLine() : Next
@@ -598,12 +599,13 @@ Public Class dlm2Data
                     If Int(i / 100) * 100 = i Then
                         outRecords.Text = "Output records: " & i : StatusStrip1.Refresh()
                     End If
-                    If lastline > 0 AndAlso i >= lastline Then Exit Do
+                    If lastline > 0 AndAlso i >= lastline - obs1line + 1 Then Exit Do
                 Loop
                 sr.Close() : sw.Close()
                 outRecords.Text = "Output records: " & i
             Else
                 Dim sw As New StreamWriter(outpath & "\" & outxlsname)
+                If sw Is Nothing Then MsgBox("Error in writing the file!") : Exit Sub
                 sw.WriteLine(outVarname) : Dim outtxt As String = ""
                 For i = 0 To lvw.Items.Count - 1
                     outtxt = lvw.Items(i).SubItems(colname(1)).Text
@@ -634,7 +636,7 @@ Public Class dlm2Data
             End If
             ' Listbox indices are 0-based, so +1 gives 1-based line numbers, as with obs1line + 1
             ' below. lastline1 stays 0 when no last line is set.
-            If lastline >= obs1line Then lastline1 = lastline + 1
+            If lastline > 0 AndAlso lastline >= obs1line Then lastline1 = lastline + 1
             a0.ssdname = str2ssdname(fname2name(a1_newproject.txtssdname.Text), "D")
             a1_newproject.ssdformat = getCode4Import(obs1line + 1, lastline1, fldName, txtdelim, maxfield, delvartxt)
         End If

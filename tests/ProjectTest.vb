@@ -66,6 +66,27 @@ Public Class ProjectTest
                     App.Forms.a1_newproject.btnopen.PerformClick()
                 End Sub)
         Assert.Contains("WEIGHT : $100.", File.ReadAllText(Path.Combine(dir, "bp2_dst.sas")))
+        ' A file with no header line, its first line taken as the first data line in dlm2Data, is read to its end.
+        Dim noHeader = Path.Combine(dir, "bp3.csv")
+        File.WriteAllText(noHeader, "1,70" & vbLf & "2,80" & vbLf)
+        App.Run(Sub()
+                    App.Forms.a1_newproject.txtssdname.Text = noHeader
+                    App.Forms.a1_newproject.btntxtformat.PerformClick()
+                    App.Forms.dlm2Data.lsttxtline.SelectedIndex = 0 : App.Forms.dlm2Data.getObs1.PerformClick()
+                    App.Forms.dlm2Data.menuSave.PerformClick()
+                End Sub)
+        Assert.Contains("firstobs=1", File.ReadAllText(Path.Combine(dir, "bp3_dst.sas")))
+        Assert.DoesNotContain(" obs=", File.ReadAllText(Path.Combine(dir, "bp3_dst.sas")))
+        ' A program that can't be written is reported, and SAS isn't run.
+        Dim unwritable = Path.Combine(dir, "bp4.csv")
+        File.WriteAllText(unwritable, "ID,WEIGHT" & vbLf & "1,70" & vbLf)
+        Directory.CreateDirectory(Path.Combine(dir, "bp4_dst.sas"))
+        App.Messages.Clear()
+        App.Run(Sub()
+                    App.Forms.a1_newproject.txtssdname.Text = unwritable
+                    App.Forms.a1_newproject.btnopen.PerformClick()
+                End Sub, App.Press(DialogResult.OK))
+        Assert.Equal({"Error in writing " & dir & "\bp4_dst.sas!"}, App.Messages)
         CloseNewProjectDialog()
     End Sub
 
@@ -116,6 +137,38 @@ Public Class ProjectTest
         Assert.Equal({"ID" & Tab & "AGE" & Tab & "SEX" & Tab & "SBP", "1" & Tab & "34" & Tab & "M" & Tab & "120", "2" & Tab & "51" & Tab & "F" & Tab & "135"},
                      File.ReadAllLines(Path.Combine(dir, "bp_new.xls")))
         Assert.Contains("%datadst(p.bp_new,", File.ReadAllText(Path.Combine(dir, "bp_new_dst.sas")))
+        ' An output file that can't be written is reported, and the form stays.
+        Dim other = Path.Combine(dir, "bp2.txt")
+        File.Copy(data, other)
+        Directory.CreateDirectory(Path.Combine(dir, "bp2_new.xls"))
+        App.Messages.Clear()
+        App.Run(Sub()
+                    App.Forms.a1_newproject.txtssdname.Text = other
+                    App.Forms.a1_newproject.btnopen.PerformClick()
+                    ImportLines()
+                End Sub, App.Press(DialogResult.OK))
+        Assert.Equal({"Error in writing the file!"}, App.Messages)
+        Assert.False(File.Exists(Path.Combine(dir, "bp2_dst.sas")))
+        App.Run(Sub() App.Forms.dlm2Data.Close())
+        CloseNewProjectDialog()
+    End Sub
+
+    <Fact>
+    Public Sub Dlm2DataStopsAtTheLastLineOfAPartlyReadFile()
+        Dim dir = App.NewFolder("part")
+        Dim data = Path.Combine(dir, "part.csv")
+        File.WriteAllText(data, String.Join(vbLf, {"ID,NOTE", "1,""a""", "2,""b""", "3,""c""", "4,""d""", "5,""e"""}) & vbLf)
+        NewProject(data)
+        App.Run(Sub()
+                    Dim d = App.Forms.dlm2Data
+                    ' A file over 1,000,000 bytes, with No to reading all of it, is read in part; the save reads it again.
+                    d.GetType().GetField("readAll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(d, False)
+                    d.lsttxtline.SelectedIndex = 0 : d.getVarname.PerformClick()
+                    d.lsttxtline.SelectedIndex = 2 : d.getObs1.PerformClick()
+                    d.lsttxtline.SelectedIndex = 4 : d.getObsn.PerformClick()
+                    d.menuSave2.PerformClick()
+                End Sub, App.Press(DialogResult.Yes))
+        Assert.Equal({"ID" & Tab & "NOTE", "2" & Tab & "b", "3" & Tab & "c", "4" & Tab & "d"}, File.ReadAllLines(Path.Combine(dir, "part_new.xls")))
         CloseNewProjectDialog()
     End Sub
 
