@@ -952,6 +952,7 @@ Public Class textMatch
         Dim sw As StreamWriter
         If outxlsname = "" Then
             setoutxlsname()
+            Exit Sub
         End If
         If lvw.Items.Count <= 0 Then Exit Sub
         ' Overwrite is asked once per output name. After a Yes, later saves replace the file

@@ -128,6 +128,11 @@ Public Class TextToolsTest
                 End Sub)
         Assert.Equal({"ID" & vbTab & "AGE" & vbTab & "SBP" & vbTab & "DBP", "1" & vbTab & "34" & vbTab & "120" & vbTab & "80", "2" & vbTab & "51" & vbTab & "135" & vbTab & "85"},
                      File.ReadAllLines(Path.Combine(Path.GetDirectoryName(f1), "a_new.xls")))
+        ' The save-name dialog cancelled, then a save whose name dialog is cancelled again, writes nothing.
+        App.Run(Sub()
+                    App.Forms.textMatch.txtoutfname.PerformClick()
+                    App.Forms.textMatch.btnsave.PerformClick()
+                End Sub)
     End Sub
 
     <Fact>
