@@ -972,11 +972,12 @@ Public Class textMatch
         Next
         sw.WriteLine(oneline)
         For i = 0 To lvw.Items.Count - 1
-            oneline = lvw.Items(i).SubItems(cOrder(0)).Text
+            oneline = " "
+            If cOrder(0) < lvw.Items(i).SubItems.Count Then oneline = lvw.Items(i).SubItems(cOrder(0)).Text
             For j = 1 To lvw.Columns.Count - 1
                 ' A row shorter than the header, for example a line left unmatched by
                 ' matchCombine, gets " " for each missing cell.
-                If j < lvw.Items(i).SubItems.Count Then
+                If cOrder(j) < lvw.Items(i).SubItems.Count Then
                     oneline = oneline & vbTab & lvw.Items(i).SubItems(cOrder(j)).Text
                 Else
                     oneline = oneline & vbTab & " "

@@ -115,6 +115,13 @@ Public Class TextToolsTest
         Assert.Equal({"a01,34"}, MatchedRows(f1, f2, Function() App.Forms.textMatch.matchdrop1))
         Assert.Equal({"a01,34", "B02,51,135", "c03,47,128"},
                      MatchedRows(f1, f2, Function() App.Forms.textMatch.matchcombine1, App.Fill(Of EvsaTra.matchsetting)(Sub(d) d.OK_Button.PerformClick())))
+        ' SBP dragged to the front: the row of a01, left without SBP, is saved with a blank there.
+        App.Run(Sub()
+                    App.Forms.textMatch.lvw.Columns(2).DisplayIndex = 0
+                    App.Forms.textMatch.btnsave.PerformClick()
+                End Sub)
+        Assert.Equal({"SBP" & vbTab & "ID" & vbTab & "AGE", " " & vbTab & "a01" & vbTab & "34", "135" & vbTab & "B02" & vbTab & "51", "128" & vbTab & "c03" & vbTab & "47"},
+                     File.ReadAllLines(Path.Combine(Path.GetDirectoryName(f1), "ids1_new.xls")))
     End Sub
 
     <Fact>
