@@ -411,6 +411,7 @@ Public Class textMatch
             For j = nw To lvw2.Columns.Count - 1
                 cc = lvw.Columns.Add(lvw2.Columns(cOrder2(j)).Text)
             Next
+            setColOrder(1)
         End If
         ' clear column reorder if there are no changes between line2 and line 1
         If colReorder2 Or colReorder Then

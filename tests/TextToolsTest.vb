@@ -140,6 +140,20 @@ Public Class TextToolsTest
                     App.Forms.textMatch.txtoutfname.PerformClick()
                     App.Forms.textMatch.btnsave.PerformClick()
                 End Sub)
+        ' DBP deleted, then the lines of a File II with one more column are added.
+        Dim f3 = WriteFile("e.txt", "ID" & vbTab & "AGE" & vbTab & "SBP" & vbTab & "HR", "3" & vbTab & "47" & vbTab & "128" & vbTab & "70")
+        App.Run(Sub()
+                    Dim t = App.Forms.textMatch
+                    t.GetType().GetField("curlvw", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(t, 1)
+                    ClickColumn(t, 3) : t.deleteColumn()
+                    t.btnopen2.PerformClick()
+                End Sub, App.Press(DialogResult.Yes), App.ChooseFile(Function() App.Forms.textMatch.OpenFileDialog1, f3))
+        Dim rows = App.Run(Function()
+                               App.Forms.textMatch.menuFile1.ShowDropDown() : App.Forms.textMatch.addline1.PerformClick()
+                               App.Forms.textMatch.menuFile1.HideDropDown()
+                               Return App.Forms.textMatch.lvw.Items.Cast(Of ListViewItem).Select(Function(i) String.Join(",", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))).ToArray()
+                           End Function)
+        Assert.Equal({"1,34,120", "2,51,135", "3,47,128,70"}, rows)
     End Sub
 
     <Fact>
