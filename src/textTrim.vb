@@ -1161,9 +1161,11 @@ Public Class textTrim
             Dim writer As StreamWriter = New StreamWriter(outxlsname)
             Dim rdline As Integer = obs1line - 1
 
-            ' Skips obs1line lines so that the next ReadLine is the first data line.
+            ' Skips obs1line non-blank lines, and the blank lines among them, so that the next
+            ' ReadLine is the first data line.
             For rdline = 0 To obs1line - 1
-                reader1.ReadLine()
+                Do While reader1.Peek <> -1 AndAlso reader1.ReadLine().Trim = ""
+                Loop
             Next
 
             writer.WriteLine(saveVName)
@@ -1177,8 +1179,11 @@ Public Class textTrim
 
             Do While reader1.Peek <> -1
 
+                vartext = reader1.ReadLine
+                ' Blank lines are not records, as when the lines were loaded.
+                If vartext.Trim = "" Then Continue Do
                 ncase = ncase + 1
-                vartext = removeQuotedDlm(reader1.ReadLine, txtdelim, dlmrep)
+                vartext = removeQuotedDlm(vartext, txtdelim, dlmrep)
                 If txtdelim <> vbTab Then
                     vartext = vartext.Replace(vbTab, "")
                 End If
@@ -1229,6 +1234,8 @@ Public Class textTrim
             End If
 
             For rdline = obs1line To nrd
+                ' Deleted lines are left blank in txtline and are not records.
+                If txtline(rdline).Trim = "" Then Continue For
                 Dim vartext As String
                 vartext = removeQuotedDlm(txtline(rdline), txtdelim, dlmrep)
 

@@ -36,6 +36,17 @@ Public Class TextToolsTest
                     t.menuOfname.PerformClick()
                 End Sub, App.Press(DialogResult.Yes), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
         Assert.Equal({"id" & vbTab & "sbp", "2" & vbTab & "135", "3" & vbTab & "128", "4" & vbTab & "141"}, File.ReadAllLines(out))
+        ' All lines cleared from the view, line 3 deleted, and the rows from line 2 to the end saved.
+        Dim out2 = Path.Combine(Path.GetDirectoryName(src), "out2.xls")
+        App.Run(Sub()
+                    Dim t = App.Forms.textTrim
+                    t.delAllLines()
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 3 : t.delSltTxtlines()
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 2 : t.setobs1()
+                    t.menuOfname.PerformClick()
+                End Sub, App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out2))
+        Assert.Equal({"id" & vbTab & "age" & vbTab & "sbp", "2" & vbTab & "51" & vbTab & "135", "4" & vbTab & "62" & vbTab & "141", "5" & vbTab & "29" & vbTab & "117", "6" & vbTab & "55" & vbTab & "139"}, File.ReadAllLines(out2))
     End Sub
 
     <Fact>
@@ -204,6 +215,8 @@ Public Class TextToolsTest
     Public Sub TextTrimStopsAtTheLastLineOfAPartlyReadFile()
         Dim rows = Enumerable.Range(1, 1100).Select(Function(i) i & "," & (i * 2)).ToList()
         rows.Insert(0, "id,dose")
+        ' Blank lines do not count as lines: one before the first data line and one inside the chosen rows.
+        rows.Insert(1, "") : rows.Insert(4, "")
         Dim src = WriteFile("big.csv", rows.ToArray())
         Dim out = Path.Combine(Path.GetDirectoryName(src), "big.xls")
         OpenInTextTrim(src, App.Press(DialogResult.No))
