@@ -10,8 +10,6 @@ Public Class d1_sortsltobs
         Dim str4sort As String = ""
         Dim str As String() = Split(str4d1, vbNullChar)
         parmset2CbxPopslt(str(0), cbxpopslt)
-        txt1stobs.Text = str(2).Trim
-        txtlastobs.Text = str(3).Trim
         ' Both counts empty means every matching record is kept.
         If Trim(str(2) & str(3)) = "" Then
             chksltall.Checked = True : chksltpart.Checked = False
@@ -63,6 +61,9 @@ Public Class d1_sortsltobs
                 End If
             Next
         End If
+        ' Set after the sort list is filled, so a first N naming a sort variable is kept.
+        txt1stobs.Text = str(2).Trim
+        txtlastobs.Text = str(3).Trim
         If Trim(str4sort) > "" Then MsgBox("Following variables in sort list were not exist: " & Trim(str4sort))
     End Sub
     Private Sub d1_sortsltobs_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -186,6 +186,12 @@ Public Class DataStepsTest
         Assert.True(App.Run(Function() CType(Docked(), d0_sltobsvar).rbnssd.Checked))
         Assert.Equal("descending SBP", App.Run(Function() App.Forms.d1_sortsltobs.lstsortvar.Items(0).Text & " " & App.Forms.d1_sortsltobs.lstsortvar.Items(0).SubItems(1).Text))
         Assert.Equal(4, App.Run(Function() App.Forms.d1_sortsltobs.lstvar.Items.Count))
+        ' A first N given as a sort variable's name is kept when reopened after another export cleared the sort list.
+        App.Run(Sub() Handle(Docked(), "chksltobs_click"), App.Fill(Of d1_sortsltobs)(Sub(d)
+                                                                                      d.txt1stobs.Text = "SBP"
+                                                                                      d.btnOK.PerformClick()
+                                                                                  End Sub))
+        App.Run(Sub() ClickOK())
 
         ' A new export offers each variable once; its View shows the whole data (SAS's tab file) in dataview.
         App.Run(Sub() App.Forms.MainFrame.act2menuItemName("D_300_d0_sltobsvar"))
@@ -194,6 +200,8 @@ Public Class DataStepsTest
         App.Run(Sub() CType(Docked(), d0_sltobsvar).btnview.PerformClick(), App.Press(DialogResult.No))
         Assert.Equal("6 rows, 6 columns", App.Run(Function() App.Forms.dataview.lstdata.Items.Count & " rows, " & App.Forms.dataview.lstdata.Columns.Count & " columns"))
         App.Run(Sub() App.Forms.dataview.Close())
+        App.Run(Sub() App.Forms.MainFrame.trvw.SelectedNode = App.Forms.MainFrame.trvw.Nodes(1).Nodes(2))
+        Assert.Equal("SBP", App.Run(Function() App.Forms.d1_sortsltobs.txt1stobs.Text))
     End Sub
 
     <Fact>
