@@ -238,6 +238,7 @@ Public Class d3_dtadd
         End If
     End Sub
     Public Sub removeSelectData()
+        If lstdata.Items(0).Selected Then Exit Sub
         lstdata.SelectedItems(0).Remove()
     End Sub
     Public Sub setoutid21()
@@ -376,9 +377,9 @@ Public Class d3_dtadd
 
 
     Private Sub lstdata_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstdata.SelectedIndexChanged
-        If tlp = 0 Then
+        If tlp = 0 And lstdata.SelectedItems.Count > 0 Then
             ' Each selection change alternately shows and hides the tooltip holding the full file
-            ' name.
+            ' name; a change that leaves nothing selected hides it.
             ToolTip1.Show(lstdata.SelectedItems(0).SubItems(0).Text, lstdata)
             tlp = 1
         Else
@@ -388,7 +389,7 @@ Public Class d3_dtadd
     End Sub
 
     Private Sub btndeldata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndeldata.Click
-        If lstdata.SelectedItems.Count <> 1 Then Exit Sub
+        If lstdata.SelectedItems.Count <> 1 Or lstdata.Items(0).Selected Then Exit Sub
         lstdata.SelectedItems(0).Remove()
     End Sub
 

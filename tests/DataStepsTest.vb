@@ -59,6 +59,12 @@ Public Class DataStepsTest
                 App.Run(Sub()
                             Dim f = CType(Docked(), d3_dtadd)
                             f.btnbrowstothdata.PerformClick()
+                            ' The current dataset's row stays, deleted from the list's menu or by the button.
+                            f.lstdata.Items(0).Selected = True
+                            App.ClickMenu(f.lstdata, "Delete") : f.btndeldata.PerformClick()
+                            f.lstdata.Items(0).Selected = False
+                            ' Windows raises one change when a click on blank space clears a multi-selection.
+                            Handle(f, "lstdata_SelectedIndexChanged")
                             If key.Contains("402") Then
                                 f.cbxid.SelectedIndex = 0
                                 f.lstdata.Items(1).Selected = True
