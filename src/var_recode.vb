@@ -10,6 +10,7 @@ Public Class var_recode
         Dim n As Integer
         Dim var_rcd1, var_rcd, varmin As String
         varmin = lstnewcode.Items(0).ToString
+        If chkgrpstat.Checked And lstall.SelectedIndex < 0 Then MsgBox("Please select a variable for the group statistic!") : Exit Sub
         ' Reserves the next variable slot before its record is written at that index.
         a0.nnv += 1
         For i = 0 To nn - 1

@@ -118,12 +118,13 @@ Public Class VariableToolsTest
     <InlineData("derivenew", "", "AGE+1", "Please enter the new variable name!")>
     <InlineData("derivenew", "AGE1", "", "Please enter the formula!")>
     <InlineData("adjusting", "", "", "Please enter the new variable name!")>
+    <InlineData("recode", "", "", "Please select a variable for the group statistic!")>
     Public Sub OkWithoutNameOrFormulaGivesTheToolsMessage(tool As String, newname As String, formula As String, message As String)
         Demo.OpenProject()
         App.Messages.Clear()
         Dim nnv = App.Run(Function() App.Forms.a0.nnv)
         App.Run(Sub()
-                    Pick("SBP")
+                    Pick(If(tool = "recode", "SEX", "SBP"))
                     App.Forms.MainFrame.act2menuItemName("U1_" & tool)
                     Dim f As Form = Nothing
                     Select Case tool
@@ -133,6 +134,8 @@ Public Class VariableToolsTest
                             f = App.Forms.var_derive : App.Forms.var_derive.txtnewname.Text = newname : App.Forms.var_derive.txtformula.Text = formula
                         Case "adjusting"
                             f = App.Forms.var_adjusting : App.Forms.var_adjusting.lstxvar.SelectedItems.Add("AGE") : App.Forms.var_adjusting.txtresid.Text = newname
+                        Case "recode"
+                            f = App.Forms.var_recode : App.Forms.var_recode.chkgrpstat.Checked = True
                     End Select
                     CallByName(f.Controls("btnsave"), "PerformClick", CallType.Method)
                     f.Close()
