@@ -411,6 +411,7 @@ Public Class textMatch
             For j = nw To lvw2.Columns.Count - 1
                 cc = lvw.Columns.Add(lvw2.Columns(cOrder2(j)).Text)
             Next
+            setColOrder(1)
         End If
         ' clear column reorder if there are no changes between line2 and line 1
         If colReorder2 Or colReorder Then
@@ -952,6 +953,7 @@ Public Class textMatch
         Dim sw As StreamWriter
         If outxlsname = "" Then
             setoutxlsname()
+            Exit Sub
         End If
         If lvw.Items.Count <= 0 Then Exit Sub
         ' Overwrite is asked once per output name. After a Yes, later saves replace the file
@@ -971,11 +973,12 @@ Public Class textMatch
         Next
         sw.WriteLine(oneline)
         For i = 0 To lvw.Items.Count - 1
-            oneline = lvw.Items(i).SubItems(cOrder(0)).Text
+            oneline = " "
+            If cOrder(0) < lvw.Items(i).SubItems.Count Then oneline = lvw.Items(i).SubItems(cOrder(0)).Text
             For j = 1 To lvw.Columns.Count - 1
                 ' A row shorter than the header, for example a line left unmatched by
                 ' matchCombine, gets " " for each missing cell.
-                If j < lvw.Items(i).SubItems.Count Then
+                If cOrder(j) < lvw.Items(i).SubItems.Count Then
                     oneline = oneline & vbTab & lvw.Items(i).SubItems(cOrder(j)).Text
                 Else
                     oneline = oneline & vbTab & " "

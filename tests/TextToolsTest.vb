@@ -36,6 +36,17 @@ Public Class TextToolsTest
                     t.menuOfname.PerformClick()
                 End Sub, App.Press(DialogResult.Yes), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
         Assert.Equal({"id" & vbTab & "sbp", "2" & vbTab & "135", "3" & vbTab & "128", "4" & vbTab & "141"}, File.ReadAllLines(out))
+        ' All lines cleared from the view, line 3 deleted, and the rows from line 2 to the end saved.
+        Dim out2 = Path.Combine(Path.GetDirectoryName(src), "out2.xls")
+        App.Run(Sub()
+                    Dim t = App.Forms.textTrim
+                    t.delAllLines()
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 3 : t.delSltTxtlines()
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
+                    t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 2 : t.setobs1()
+                    t.menuOfname.PerformClick()
+                End Sub, App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out2))
+        Assert.Equal({"id" & vbTab & "age" & vbTab & "sbp", "2" & vbTab & "51" & vbTab & "135", "4" & vbTab & "62" & vbTab & "141", "5" & vbTab & "29" & vbTab & "117", "6" & vbTab & "55" & vbTab & "139"}, File.ReadAllLines(out2))
     End Sub
 
     <Fact>
@@ -115,6 +126,13 @@ Public Class TextToolsTest
         Assert.Equal({"a01,34"}, MatchedRows(f1, f2, Function() App.Forms.textMatch.matchdrop1))
         Assert.Equal({"a01,34", "B02,51,135", "c03,47,128"},
                      MatchedRows(f1, f2, Function() App.Forms.textMatch.matchcombine1, App.Fill(Of EvsaTra.matchsetting)(Sub(d) d.OK_Button.PerformClick())))
+        ' SBP dragged to the front: the row of a01, left without SBP, is saved with a blank there.
+        App.Run(Sub()
+                    App.Forms.textMatch.lvw.Columns(2).DisplayIndex = 0
+                    App.Forms.textMatch.btnsave.PerformClick()
+                End Sub)
+        Assert.Equal({"SBP" & vbTab & "ID" & vbTab & "AGE", " " & vbTab & "a01" & vbTab & "34", "135" & vbTab & "B02" & vbTab & "51", "128" & vbTab & "c03" & vbTab & "47"},
+                     File.ReadAllLines(Path.Combine(Path.GetDirectoryName(f1), "ids1_new.xls")))
     End Sub
 
     <Fact>
@@ -128,6 +146,25 @@ Public Class TextToolsTest
                 End Sub)
         Assert.Equal({"ID" & vbTab & "AGE" & vbTab & "SBP" & vbTab & "DBP", "1" & vbTab & "34" & vbTab & "120" & vbTab & "80", "2" & vbTab & "51" & vbTab & "135" & vbTab & "85"},
                      File.ReadAllLines(Path.Combine(Path.GetDirectoryName(f1), "a_new.xls")))
+        ' The save-name dialog cancelled, then a save whose name dialog is cancelled again, writes nothing.
+        App.Run(Sub()
+                    App.Forms.textMatch.txtoutfname.PerformClick()
+                    App.Forms.textMatch.btnsave.PerformClick()
+                End Sub)
+        ' DBP deleted, then the lines of a File II with one more column are added.
+        Dim f3 = WriteFile("e.txt", "ID" & vbTab & "AGE" & vbTab & "SBP" & vbTab & "HR", "3" & vbTab & "47" & vbTab & "128" & vbTab & "70")
+        App.Run(Sub()
+                    Dim t = App.Forms.textMatch
+                    t.GetType().GetField("curlvw", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(t, 1)
+                    ClickColumn(t, 3) : t.deleteColumn()
+                    t.btnopen2.PerformClick()
+                End Sub, App.Press(DialogResult.Yes), App.ChooseFile(Function() App.Forms.textMatch.OpenFileDialog1, f3))
+        Dim rows = App.Run(Function()
+                               App.Forms.textMatch.menuFile1.ShowDropDown() : App.Forms.textMatch.addline1.PerformClick()
+                               App.Forms.textMatch.menuFile1.HideDropDown()
+                               Return App.Forms.textMatch.lvw.Items.Cast(Of ListViewItem).Select(Function(i) String.Join(",", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))).ToArray()
+                           End Function)
+        Assert.Equal({"1,34,120", "2,51,135", "3,47,128,70"}, rows)
     End Sub
 
     <Fact>
@@ -178,6 +215,8 @@ Public Class TextToolsTest
     Public Sub TextTrimStopsAtTheLastLineOfAPartlyReadFile()
         Dim rows = Enumerable.Range(1, 1100).Select(Function(i) i & "," & (i * 2)).ToList()
         rows.Insert(0, "id,dose")
+        ' Blank lines do not count as lines: one before the first data line and one inside the chosen rows.
+        rows.Insert(1, "") : rows.Insert(4, "")
         Dim src = WriteFile("big.csv", rows.ToArray())
         Dim out = Path.Combine(Path.GetDirectoryName(src), "big.xls")
         OpenInTextTrim(src, App.Press(DialogResult.No))
