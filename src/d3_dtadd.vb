@@ -389,7 +389,7 @@ Public Class d3_dtadd
     End Sub
 
     Private Sub btndeldata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndeldata.Click
-        If lstdata.SelectedItems.Count <> 1 Or lstdata.Items(0).Selected Then Exit Sub
+        If lstdata.SelectedItems.Count <> 1 OrElse lstdata.Items(0).Selected Then Exit Sub
         lstdata.SelectedItems(0).Remove()
     End Sub
 
