@@ -442,6 +442,7 @@ End Sub
                 day0log = fr.ReadToEnd()
                 fr.Close()
             End If
+            MainFrame.txtview.Text = MainFrame.txtview.Text + vbCrLf + day0log + "... Error, please check if your input is correct!"
         End If
     End Sub
 

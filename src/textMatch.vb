@@ -48,7 +48,7 @@ Public Class textMatch
                 ' does nothing.
                 If StrComp(thetxtfile, fname, vbTextCompare) = 0 And thetxtfile > "" Then Exit Sub
                 fname = thetxtfile
-                lvw.Items.Clear() : lvw.Columns.Clear()
+                lvw.Items.Clear() : lvw.Columns.Clear() : id = "" : idcol = -1
                 colReorder = False
                 ' The first line is the header; if it is blank or has no known delimiter, loading
                 ' stops with the table already cleared.
@@ -74,7 +74,7 @@ Public Class textMatch
             ElseIf idx = 2 Then
                 If StrComp(thetxtfile, fname2, vbTextCompare) = 0 And thetxtfile > "" Then Exit Sub
                 fname2 = thetxtfile
-                lvw2.Items.Clear() : lvw2.Columns.Clear()
+                lvw2.Items.Clear() : lvw2.Columns.Clear() : id2 = "" : idcol2 = -1
                 colReorder2 = False
                 line = Trim(sr.ReadLine())
                 If line = "" Then
@@ -178,8 +178,9 @@ Public Class textMatch
         sltcolumn = e.Column
         ' curlvw tells the shared column handlers which table was clicked last.
         curlvw = 1
-        ' Date sorting is offered only when the first row's cell in this column parses as a date.
-        isdateValue = IsDate(lvw.Items(0).SubItems(sltcolumn).Text)
+        ' Date sorting is offered only when the first row's cell in this column parses as a date;
+        ' a first row shorter than the header has no such cell.
+        isdateValue = sltcolumn < lvw.Items(0).SubItems.Count AndAlso IsDate(lvw.Items(0).SubItems(sltcolumn).Text)
         menuColumn = New ContextMenuStrip()
         If Not (sltcolumn < 0) Then
             ' At least one column must remain, so delete is hidden for the last one.
@@ -207,7 +208,7 @@ Public Class textMatch
         If lvw2.Items.Count <= 0 Then Exit Sub
         sltcolumn2 = e.Column
         curlvw = 2
-        isdateValue = IsDate(lvw2.Items(0).SubItems(sltcolumn2).Text)
+        isdateValue = sltcolumn2 < lvw2.Items(0).SubItems.Count AndAlso IsDate(lvw2.Items(0).SubItems(sltcolumn2).Text)
         menuColumn = New ContextMenuStrip()
         If Not (sltcolumn2 < 0) Then
             If lvw2.Columns.Count > 1 Then menuColumn.Items.Add("Delete this column", Nothing, AddressOf deleteColumn)
@@ -230,17 +231,23 @@ Public Class textMatch
         If MsgBox("Do you want to delete this column?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
         If curlvw = 1 Then
             lvw.Columns.RemoveAt(sltcolumn)
+            ' The ID is unset with its column, and moves left with the columns after it.
+            If sltcolumn = idcol Then id = "" : idcol = -1
+            If sltcolumn < idcol Then idcol = idcol - 1
             ' Column indexes no longer line up with display positions, so later combines must go
             ' through cOrder.
             colReorder = True
             For i = 0 To (lvw.Items.Count - 1)
-                lvw.Items(i).SubItems.RemoveAt(sltcolumn)
+                ' A row shorter than the header may end before this column.
+                If sltcolumn < lvw.Items(i).SubItems.Count Then lvw.Items(i).SubItems.RemoveAt(sltcolumn)
             Next
         Else
             lvw2.Columns.RemoveAt(sltcolumn2)
+            If sltcolumn2 = idcol2 Then id2 = "" : idcol2 = -1
+            If sltcolumn2 < idcol2 Then idcol2 = idcol2 - 1
             colReorder2 = True
             For i = 0 To (lvw2.Items.Count - 1)
-                lvw2.Items(i).SubItems.RemoveAt(sltcolumn2)
+                If sltcolumn2 < lvw2.Items(i).SubItems.Count Then lvw2.Items(i).SubItems.RemoveAt(sltcolumn2)
             Next
         End If
         Return
@@ -689,7 +696,7 @@ Public Class textMatch
         ' line becomes a single column.
         datadlm = getDelim(insidedata(0))
         If pastIdx = 1 Then
-            lvw.Columns.Clear()
+            lvw.Columns.Clear() : id = "" : idcol = -1
             colReorder = False
             ncol = getlvwColumn(insidedata(0), datadlm, 1, False)
             For i = 1 To UBound(insidedata)
@@ -697,7 +704,7 @@ Public Class textMatch
             Next
             enableSave()
         ElseIf pastIdx = 2 Then
-            lvw2.Columns.Clear()
+            lvw2.Columns.Clear() : id2 = "" : idcol2 = -1
             colReorder2 = False
             ncol2 = getlvwColumn(insidedata(0), datadlm, 2, False)
             For i = 1 To UBound(insidedata)

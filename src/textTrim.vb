@@ -313,8 +313,9 @@ Public Class textTrim
         lvw.Items.Clear()
         lvw.Columns.Clear()
 
-        ' The header is chosen first, so any earlier first and last data lines are cleared.
-        varline = lsttxtline.SelectedIndex
+        ' The header is chosen first, so any earlier first and last data lines are cleared. The
+        ' line number is taken from the "n:" prefix, as deleted lines leave the list shorter.
+        varline = Split(lsttxtline.SelectedItem.ToString, ":", -1, CompareMethod.Binary)(0)
         obs1line = -1
         lastline = 0
         showlvwColumn(txtline(varline), False)
@@ -324,7 +325,7 @@ Public Class textTrim
     Sub setobs1()
 
         If Not lsttxtline.SelectedItems.Count = 1 Then Exit Sub
-        If Not lsttxtline.SelectedIndex > varline Then Exit Sub
+        If Not CInt(Split(lsttxtline.SelectedItem.ToString, ":", -1, CompareMethod.Binary)(0)) > varline Then Exit Sub
 
         lvw.Items.Clear()
 
@@ -347,9 +348,9 @@ Public Class textTrim
     Sub setobsn()
 
         If Not lsttxtline.SelectedItems.Count = 1 Then Exit Sub
-        If lsttxtline.SelectedIndex < obs1line Then Exit Sub
 
         Dim Linenumb As String = Split(lsttxtline.SelectedItem.ToString, ":", -1, CompareMethod.Binary)(0)
+        If CInt(Linenumb) < obs1line Then Exit Sub
 
         ' Choosing the current last line again changes nothing.
         If CDbl(Linenumb) = lastline Then Exit Sub
@@ -1158,7 +1159,9 @@ Public Class textTrim
         If txtfname > "" And readAll = False Then   ''read lines from the beginning
 
             Dim reader1 As StreamReader = New StreamReader(txtfile0)
+            If reader1 Is Nothing Then MsgBox("File is open, please close it and read it again!") : Exit Sub
             Dim writer As StreamWriter = New StreamWriter(outxlsname)
+            If writer Is Nothing Then reader1.Close() : MsgBox("Error in writing the file!") : Exit Sub
             Dim rdline As Integer = obs1line - 1
 
             ' Skips obs1line non-blank lines, and the blank lines among them, so that the next
@@ -1193,6 +1196,8 @@ Public Class textTrim
                 ' column 0 holds the row number, reads varread(i) directly. For example, "a,b,c"
                 ' with ncase 3 becomes "3,a,b,c", and column 1 gets "a".
                 varread = Split(ncase & txtdelim & vartext, txtdelim, -1, CompareMethod.Binary)
+                ' A short line gets blank fields, so the columns stay aligned.
+                If UBound(varread) < nInputCol Then ReDim Preserve varread(nInputCol)
                 newvar = varread(saveVcol(1))
                 For i = 2 To nColumns
                     newvar = newvar & vbTab & varread(saveVcol(i))
@@ -1220,6 +1225,7 @@ Public Class textTrim
         ElseIf txtfname = "" Or readAll Then
 
             Dim writer As StreamWriter = New StreamWriter(outxlsname)
+            If writer Is Nothing Then MsgBox("Error in writing the file!") : Exit Sub
 
             writer.WriteLine(saveVName)
             Dim ncase, i, rdline, nrd As Integer
@@ -1247,6 +1253,8 @@ Public Class textTrim
 
                 Dim varread() As String
                 varread = Split(ncase & txtdelim & vartext, txtdelim, -1, CompareMethod.Binary)
+                ' A short line gets blank fields, so the columns stay aligned.
+                If UBound(varread) < nInputCol Then ReDim Preserve varread(nInputCol)
                 newvar = varread(saveVcol(1))
                 For i = 2 To nColumns
                     newvar = newvar & vbTab & varread(saveVcol(i))

@@ -24,7 +24,8 @@ Public Class TextToolsTest
 
     <Fact>
     Public Sub TextTrimKeepsTheChosenRowsAndColumns()
-        Dim src = WriteFile("in.csv", "id,age,sbp", "1,34,120", "2,51,135", "3,47,128", "4,62,141", "5,29,117", "6,55,139")
+        ' Line 6 is short of a field.
+        Dim src = WriteFile("in.csv", "id,age,sbp", "1,34,120", "2,51,135", "3,47,128", "4,62,141", "5,29,117", "6,55")
         Dim out = Path.Combine(Path.GetDirectoryName(src), "out.xls")
         OpenInTextTrim(src)
         App.Run(Sub()
@@ -34,7 +35,7 @@ Public Class TextToolsTest
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 4 : t.setobsn()
                     ClickColumn(t, 2) : t.deleteColumn()
                     t.menuOfname.PerformClick()
-                End Sub, App.Press(DialogResult.Yes), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
+                End Sub, App.Press(DialogResult.OK), App.Press(DialogResult.Yes), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
         Assert.Equal({"id" & vbTab & "sbp", "2" & vbTab & "135", "3" & vbTab & "128", "4" & vbTab & "141"}, File.ReadAllLines(out))
         ' All lines cleared from the view, line 3 deleted, and the rows from line 2 to the end saved.
         Dim out2 = Path.Combine(Path.GetDirectoryName(src), "out2.xls")
@@ -45,8 +46,26 @@ Public Class TextToolsTest
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 2 : t.setobs1()
                     t.menuOfname.PerformClick()
-                End Sub, App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out2))
-        Assert.Equal({"id" & vbTab & "age" & vbTab & "sbp", "2" & vbTab & "51" & vbTab & "135", "4" & vbTab & "62" & vbTab & "141", "5" & vbTab & "29" & vbTab & "117", "6" & vbTab & "55" & vbTab & "139"}, File.ReadAllLines(out2))
+                End Sub, App.Press(DialogResult.OK), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out2))
+        Assert.Equal({"id" & vbTab & "age" & vbTab & "sbp", "2" & vbTab & "51" & vbTab & "135", "4" & vbTab & "62" & vbTab & "141", "5" & vbTab & "29" & vbTab & "117", "6" & vbTab & "55" & vbTab}, File.ReadAllLines(out2))
+        ' Line 0 deleted too, so list row 0 is line 1: it becomes the header, its numbers made names. A
+        ' folder can't be written.
+        Dim out3 = Path.Combine(Path.GetDirectoryName(src), "out3.xls")
+        Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetDirectoryName(src), "folder.xls")).FullName
+        App.Messages.Clear()
+        Dim doneText = App.Run(Function()
+                                   Dim t = App.Forms.textTrim
+                                   t.delAllLines()
+                                   t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.delSltTxtlines()
+                                   t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 0 : t.setvarname()
+                                   t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 1 : t.setobs1()
+                                   t.menuOfname.PerformClick()
+                                   Return t.menuOfname.Text
+                               End Function, App.Press(DialogResult.OK), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, folder))
+        Assert.Contains("Error in writing the file!", App.Messages)
+        Assert.DoesNotContain("Done", doneText)
+        App.Run(Sub() App.Forms.textTrim.menuOfname.PerformClick(), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out3))
+        Assert.Equal({"V1" & vbTab & "V34" & vbTab & "V120", "2" & vbTab & "51" & vbTab & "135", "4" & vbTab & "62" & vbTab & "141", "5" & vbTab & "29" & vbTab & "117", "6" & vbTab & "55" & vbTab}, File.ReadAllLines(out3))
     End Sub
 
     <Fact>
@@ -95,14 +114,16 @@ Public Class TextToolsTest
 
     <Fact>
     Public Sub TextMatchMergesTwoFilesByTheirIdAndSavesFileI()
-        Dim f1 = WriteFile("visits.txt", "ID" & vbTab & "AGE", "3" & vbTab & "47", "1" & vbTab & "34", "2" & vbTab & "51", "4" & vbTab & "62", "5" & vbTab & "29")
+        Dim f1 = WriteFile("visits.txt", "SITE" & vbTab & "ID" & vbTab & "AGE", "a" & vbTab & "3" & vbTab & "47", "a" & vbTab & "1" & vbTab & "34", "b" & vbTab & "2" & vbTab & "51", "b" & vbTab & "4" & vbTab & "62", "c" & vbTab & "5" & vbTab & "29")
         Dim f2 = WriteFile("lab.csv", "SBP,ID", "135,2", "120,1", "141,4", "117,5", "128,3")
         OpenInTextMatch(f1, f2)
         App.Run(Sub()
-                    SetId(1, 0) : SetId(2, 1)
+                    ' SITE, left of the ID, is deleted after the ID is set.
+                    SetId(1, 1) : ClickColumn(App.Forms.textMatch, 0) : App.Forms.textMatch.deleteColumn()
+                    SetId(2, 1)
                     App.Forms.textMatch.menuFile1.ShowDropDown() : App.Forms.textMatch.matchcombine1.PerformClick()
                     App.Forms.textMatch.btnsave.PerformClick()
-                End Sub, App.Fill(Of EvsaTra.matchsetting)(Sub(d) d.OK_Button.PerformClick()))
+                End Sub, App.Press(DialogResult.Yes), App.Fill(Of EvsaTra.matchsetting)(Sub(d) d.OK_Button.PerformClick()))
         Dim lines = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(f1), "visits_new.xls"))
         Assert.Equal({"ID" & vbTab & "AGE" & vbTab & "SBP", "1" & vbTab & "34" & vbTab & "120", "2" & vbTab & "51" & vbTab & "135", "3" & vbTab & "47" & vbTab & "128"}, lines.Take(4).ToArray())
         Assert.Equal(6, lines.Length)
@@ -133,6 +154,16 @@ Public Class TextToolsTest
                 End Sub)
         Assert.Equal({"SBP" & vbTab & "ID" & vbTab & "AGE", " " & vbTab & "a01" & vbTab & "34", "135" & vbTab & "B02" & vbTab & "51", "128" & vbTab & "c03" & vbTab & "47"},
                      File.ReadAllLines(Path.Combine(Path.GetDirectoryName(f1), "ids1_new.xls")))
+        ' SBP's header clicked while the first row has no SBP cell, and the column deleted from its menu.
+        Dim rows = App.Run(Function()
+                               Dim t = App.Forms.textMatch
+                               GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t.lvw, {New ColumnClickEventArgs(2)})
+                               Dim m = App.ShownMenu()
+                               m.Close()
+                               m.Items.Cast(Of ToolStripItem).First(Function(x) x.Text = "Delete this column").PerformClick()
+                               Return t.lvw.Items.Cast(Of ListViewItem).Select(Function(i) String.Join(",", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))).ToArray()
+                           End Function, App.Press(DialogResult.Yes))
+        Assert.Equal({"a01,34", "B02,51", "c03,47"}, rows)
     End Sub
 
     <Fact>
@@ -178,6 +209,13 @@ Public Class TextToolsTest
                                   Return App.Forms.textMatch.lvw.Columns.Count
                               End Function, App.Fill(Of EvsaTra.matchsetting)(Sub(d) d.Cancel_Button.PerformClick()))
         Assert.Equal(2, columns)
+        ' A new File I has no ID yet, so File I can't be matched.
+        App.Run(Sub() App.Forms.textMatch.btnopen1.PerformClick(), App.ChooseFile(Function() App.Forms.textMatch.OpenFileDialog1, f2))
+        Assert.False(App.Run(Function()
+                                 App.Forms.textMatch.menuFile1.ShowDropDown()
+                                 App.Forms.textMatch.menuFile1.HideDropDown()
+                                 Return App.Forms.textMatch.matchcombine1.Enabled
+                             End Function))
     End Sub
 
     <Fact>
@@ -214,6 +252,7 @@ Public Class TextToolsTest
     <Fact>
     Public Sub TextTrimStopsAtTheLastLineOfAPartlyReadFile()
         Dim rows = Enumerable.Range(1, 1100).Select(Function(i) i & "," & (i * 2)).ToList()
+        rows(2) = "3"
         rows.Insert(0, "id,dose")
         ' Blank lines do not count as lines: one before the first data line and one inside the chosen rows.
         rows.Insert(1, "") : rows.Insert(4, "")
@@ -226,8 +265,9 @@ Public Class TextToolsTest
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 2 : t.setobs1()
                     t.lsttxtline.ClearSelected() : t.lsttxtline.SelectedIndex = 4 : t.setobsn()
                     t.menuOfname.PerformClick()
-                End Sub, App.Press(DialogResult.Yes), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
-        Assert.Equal({"id" & vbTab & "dose", "2" & vbTab & "4", "3" & vbTab & "6", "4" & vbTab & "8"}, File.ReadAllLines(out))
+                End Sub, App.Press(DialogResult.OK), App.Press(DialogResult.Yes), App.ChooseFile(Function() App.Forms.textTrim.OpenFileDialog1, out))
+        ' Row 3 is short of a field, which is left blank.
+        Assert.Equal({"id" & vbTab & "dose", "2" & vbTab & "4", "3" & vbTab, "4" & vbTab & "8"}, File.ReadAllLines(out))
     End Sub
 
     <Fact>
