@@ -325,13 +325,15 @@ Public Class textTrim
     Sub setobs1()
 
         If Not lsttxtline.SelectedItems.Count = 1 Then Exit Sub
-        If Not CInt(Split(lsttxtline.SelectedItem.ToString, ":", -1, CompareMethod.Binary)(0)) > varline Then Exit Sub
-
-        lvw.Items.Clear()
 
         ' The line number is taken from the "n:" prefix of the entry, not from the list box
         ' position.
-        obs1line = Split(lsttxtline.SelectedItem.ToString, ":", -1, CompareMethod.Binary)(0)
+        Dim Linenumb As String = Split(lsttxtline.SelectedItem.ToString, ":", -1, CompareMethod.Binary)(0)
+        If Not CInt(Linenumb) > varline Then Exit Sub
+
+        lvw.Items.Clear()
+
+        obs1line = Linenumb
         lastline = 0
 
         ' When no header line was set, columns are built from the first data line and named
